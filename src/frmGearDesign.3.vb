@@ -1,0 +1,71 @@
+Imports System.Math
+
+Partial Public Class frmGearDesign
+    Inherits System.Windows.Forms.Form
+#Region " Windows Form Designer generated code "
+
+#End Region
+
+    Private Sub cboMaterial_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles cboMaterial.SelectedIndexChanged
+        Dim i As Integer
+        i = cboMaterial.SelectedIndex
+        ' SelectedIndex is -1 when nothing is chosen, so this falls back to the first material.
+        i = Max(i, 0)
+        Dim KC As Double
+
+        ' KC is set only for gear types 1 and 2. For any other type it stays 0, and both strengths
+        ' show 0.
+        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
+            If rbEnglish.Checked = True Then
+                ' English units scale the stored strengths by this factor, so a stored 100 shows
+                ' as about 14,504.
+                KC = 145.038
+            Else
+                KC = 1
+            End If
+        Else
+        End If
+
+        ' Val turns non-numeric stored text into 0. Results are rounded to whole numbers with
+        ' thousands separators.
+        txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Bend) * KC, "#,##0.")
+        txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Contact) * KC, "#,##0.")
+    End Sub
+
+    Private Sub rbSFStandard_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles rbSFStandard.CheckedChanged
+
+        If rbSFStandard.Checked = True Then
+            txtSf_Bending.Text = "1.00"
+            ' Locking the box keeps the preset from being edited.
+            txtSf_Bending.Enabled = False
+        End If
+    End Sub
+
+    Private Sub rbSFWindT_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles rbSFWindT.CheckedChanged
+        If rbSFWindT.Checked = True Then
+            txtSf_Bending.Text = "1.56"
+            txtSf_Bending.Enabled = False
+        End If
+    End Sub
+
+    Private Sub rbSFSpecial_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles rbSFSpecial.CheckedChanged
+
+        If rbSFSpecial.Checked = True Then
+            ' The box stays empty until the user types a value.
+            txtSf_Bending.Text = ""
+            txtSf_Bending.Enabled = True
+        End If
+    End Sub
+
+    Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Handles cmdCancel.Click
+        ' Cancel still saves the current data, to the data file name with SaveForNext appended.
+        FileDataName = ProjectParameters.DataFile & SaveForNext
+        Call SaveData(FileDataName)
+        Me.Close()
+    End Sub
+End Class
