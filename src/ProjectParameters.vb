@@ -180,6 +180,10 @@ Module ProjectParameters
     Public Const ExternalGearMesh As Integer = 0  '0
     Public Const InternalGearMesh As Integer = 1 ' 0.65 constant in AG, inv = 1 - 0.65
     Public Const RackMesh As Integer = 2
+    Public Enum Mesh_Type
+        External = ExternalGearMesh
+        Internal = InternalGearMesh
+    End Enum
     ''' <summary>
     ''' This is separate from GearDesc.MeshType; the two are not kept in step.
     ''' </summary>

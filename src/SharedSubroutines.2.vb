@@ -419,6 +419,18 @@ Partial Module SharedSubroutines
     End Sub
 
     ''' <summary>
+    ''' Interim: keeps the ISO values that CalcTolerancesISO left, until the DIN 3961-3963 values
+    ''' are in.
+    ''' </summary>
+    Sub CalcTolerancesDIN(ByVal i As Integer, ByVal MeshCode As Integer, ByVal DiameterPitch As Double,
+                          ByVal QualityMod As Integer, ByVal GModule As Double, ByVal FaceWidth As Double,
+                          ByVal HelixAngleRad As Double, ByRef Tolerance_Prt As Double, ByRef Tolerance_Pt As Double,
+                          ByRef Tolerance_FPA As Double, ByRef Tolerance_Rot As Double, ByRef Tolerance_Ld As Double,
+                          ByRef Tolerance_Tct As Double, ByRef Tolerance_Ttct As Double, ByRef Tolerance_FD As Double,
+                          ByRef Tolerance_fpt As Double)
+    End Sub
+
+    ''' <summary>
     ''' A*10^B + 10^(B+G), where B and G are already divided by 20.
     ''' </summary>
     Function Tolf(ByVal Fat As Double, ByVal Fbt As Double, ByVal Fgt As Double) As Double

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports Microsoft.Win32
 
 Partial Module SharedSubroutines
 
@@ -80,6 +81,7 @@ Partial Module SharedSubroutines
   ''' </summary>
   Public Function Inst(path As String, DataName As String) As Boolean
     Dim Fm As New frmDisplayHelp
+    path = path.Replace("\"c, IO.Path.DirectorySeparatorChar)
     Dim DataFile As String = path & DataName & ".rtf"
     If File.Exists(DataFile) Then
       Fm.rtbHelp.LoadFile(DataFile, RichTextBoxStreamType.RichText)
@@ -101,9 +103,9 @@ Partial Module SharedSubroutines
   ''' When ReversionTest or GenIJ is set, no dialog appears and rNr is returned. When rNr is omitted
   ''' that is 0, which matches no button.
   ''' </summary>
-  Public Function msgboxA(MsgA As String, MsgStyle As MsgBoxStyle, MsgC As String, Optional rNr As MsgBoxResult = Nothing) As MsgBoxResult
+  Public Function msgboxA(MsgA As String, MsgStyle As MsgBoxStyle, Title As String, Optional rNr As MsgBoxResult = Nothing) As MsgBoxResult
     If ReversionTest = False And GenIJ = False Then
-      msgboxA = MsgBox(MsgA, MsgStyle, MsgC)
+      msgboxA = MsgBox(MsgA, MsgStyle, Title)
     Else
       Return rNr
     End If
@@ -125,6 +127,96 @@ Partial Module SharedSubroutines
     Next i
     ' With no argument, this closes every file opened through FileOpen, not only Mfile.
     FileClose()
+  End Sub
+
+  ''' <summary>
+  ''' Sets once, before the main window shows, what the windows read and nothing else sets.
+  ''' </summary>
+  Public Sub StartUp()
+    CurrentDate = Format(Now, "yyyy-MM-dd")
+    ReleaseVersion = My.Application.Info.Version.ToString
+    TypeCode = "STD"
+    comFolder = My.Application.Info.DirectoryPath & "\"
+    ' The folder checks don't map "\" where it isn't the separator, so the data folder is named
+    ' with the separator of this machine.
+    DataFile = DataFile.Replace("\"c, Path.DirectorySeparatorChar)
+    TempPrintFile = TempPrintFile.Replace("\"c, Path.DirectorySeparatorChar)
+    For Each Folder As String In {"Design", "Analysis", "Dimension", "Temp"}
+      Directory.CreateDirectory(DataFile & Folder)
+    Next
+    Dim rKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\EvneTo")
+    ShowReadMe = CBool(rKey.GetValue("ShowReadMe", True))
+    rKey.Close()
+    LoadMaterialData()
+  End Sub
+
+  ''' <summary>
+  ''' Reads the file that SaveMaterialData writes into MaterialData(1..N). MaterialData(0) is the
+  ''' "Select Material" entry. A missing file is made from the default table.
+  ''' </summary>
+  Public Sub LoadMaterialData()
+    Dim Materialfilename As String = ProjectParameters.DataFile + MaterialDataFileName
+    MaterialData(0).Name = MaterialTable(0, 0)
+    MaterialData(0).HeatTreat = ""
+    If Not File.Exists(Materialfilename) Then
+      RestoreDefaultMaterials()
+      Exit Sub
+    End If
+    Dim Mfile As Int32 = FreeFile()
+    Dim Header As String = ""
+    Dim N As Int32 = 0
+    FileOpen(Mfile, Materialfilename, OpenMode.Input, OpenAccess.Read)
+    Input(Mfile, Header)
+    Do While Header = MaterialDataFileID And Not EOF(Mfile) And N < MaxNoMaterials
+      N = N + 1
+      With MaterialData(N)
+        Input(Mfile, .Name)
+        Input(Mfile, .HeatTreat)
+        Input(Mfile, .Yield)
+        Input(Mfile, .Bend)
+        Input(Mfile, .Contact)
+        Input(Mfile, .CoreBHN)
+        Input(Mfile, .BHNCode)
+        Input(Mfile, .Elastic)
+        Input(Mfile, .Poissons)
+        Input(Mfile, .HTType)
+      End With
+    Loop
+    FileClose(Mfile)
+    SetMaterialCount(N)
+  End Sub
+
+  ''' <summary>
+  ''' Copies every default row into MaterialData, overwriting rows the user added or edited, then
+  ''' saves them with the default row count. Val returns 0 for a cell that does not start with a
+  ''' number.
+  ''' </summary>
+  Public Sub RestoreDefaultMaterials()
+    For i As Int32 = 1 To MaterialTable.GetLength(0) - 1
+      ProjectParameters.MaterialData(i).Name = ProjectParameters.MaterialTable(i, 0)
+      ProjectParameters.MaterialData(i).HeatTreat = ProjectParameters.MaterialTable(i, 1)
+      ProjectParameters.MaterialData(i).Yield = Val(ProjectParameters.MaterialTable(i, 2))
+      ProjectParameters.MaterialData(i).Bend = Val(ProjectParameters.MaterialTable(i, 3))
+      ProjectParameters.MaterialData(i).Contact = Val(ProjectParameters.MaterialTable(i, 4))
+      ProjectParameters.MaterialData(i).CoreBHN = CInt(Val(ProjectParameters.MaterialTable(i, 5)))
+      ProjectParameters.MaterialData(i).BHNCode = CInt(Val(ProjectParameters.MaterialTable(i, 6)))
+      ProjectParameters.MaterialData(i).Elastic = Val(ProjectParameters.MaterialTable(i, 7))
+      ProjectParameters.MaterialData(i).Poissons = Val(ProjectParameters.MaterialTable(i, 8))
+      ProjectParameters.MaterialData(i).HTType = ProjectParameters.MaterialTable(i, 9)
+    Next i
+
+    Call SharedSubroutines.SaveMaterialData(ProjectParameters.MaterialTable.GetLength(0) - 1)
+    SetMaterialCount(MaterialTable.GetLength(0) - 1)
+  End Sub
+
+  ''' <summary>
+  ''' The material count is kept in NrOfMaterials and in the registry, where the windows read it.
+  ''' </summary>
+  Public Sub SetMaterialCount(ByVal N As Int32)
+    NrOfMaterials = N
+    Dim rKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\EvneTo")
+    rKey.SetValue("NrMaterialsInFile", N)
+    rKey.Close()
   End Sub
 
   ''' <summary>

@@ -206,23 +206,7 @@ Public Class frmAddEditMaterialTable
             MsgBoxStyle.Critical + MsgBoxStyle.YesNo, "Restore Default Table")
         If result = MsgBoxResult.No Then Exit Sub
 
-        ' Copies every default row into MaterialData, overwriting rows the user added or edited,
-        ' then saves with the default row count. Val returns 0 for a cell that does not start with
-        ' a number.
-        For i = 1 To MaterialTable.GetLength(0) - 1
-            ProjectParameters.MaterialData(i).Name = ProjectParameters.MaterialTable(i, 0)
-            ProjectParameters.MaterialData(i).HeatTreat = ProjectParameters.MaterialTable(i, 1)
-            ProjectParameters.MaterialData(i).Yield = Val(ProjectParameters.MaterialTable(i, 2))
-            ProjectParameters.MaterialData(i).Bend = Val(ProjectParameters.MaterialTable(i, 3))
-            ProjectParameters.MaterialData(i).Contact = Val(ProjectParameters.MaterialTable(i, 4))
-            ProjectParameters.MaterialData(i).CoreBHN = CInt(Val(ProjectParameters.MaterialTable(i, 5)))
-            ProjectParameters.MaterialData(i).BHNCode = CInt(Val(ProjectParameters.MaterialTable(i, 6)))
-            ProjectParameters.MaterialData(i).Elastic = Val(ProjectParameters.MaterialTable(i, 7))
-            ProjectParameters.MaterialData(i).Poissons = Val(ProjectParameters.MaterialTable(i, 8))
-            ProjectParameters.MaterialData(i).HTType = ProjectParameters.MaterialTable(i, 9)
-        Next i
-
-        Call SharedSubroutines.SaveMaterialData(ProjectParameters.MaterialTable.GetLength(0) - 1)
+        RestoreDefaultMaterials()
         cmbMaterial.Items.Clear()
         st = "      Choose Material"
         cmbMaterial.Items.Add(st)
