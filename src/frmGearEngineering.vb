@@ -47,7 +47,9 @@ Public Class frmGearEngineering
     Private Sub ShowTheReadMe()
         Dim ReadMe As New frmReadMe
         ReadMe.ShowDialog()
-        Registry.CurrentUser.CreateSubKey("SOFTWARE\EvneTo").SetValue("ShowReadMe", ShowReadMe)
+        Dim rKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\EvneTo")
+        rKey.SetValue("ShowReadMe", ShowReadMe)
+        rKey.Close()
     End Sub
 
     Private Sub RestoreReadMeToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RestoreReadMeToolStripMenuItem.Click
