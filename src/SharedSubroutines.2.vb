@@ -420,9 +420,8 @@ Partial Module SharedSubroutines
 
     ''' <summary>
     ''' Overwrites the ISO values that CalcTolerancesISO left with the DIN 3962 tolerances of the
-    ''' quality, in mm. Only the ranges of the tables below are held; outside them, and for the
-    ''' run-out and composite items that no table here holds, the tolerance is 0 and a "Range
-    ''' Check" message names the items. A rack (i = 1, MeshCode 2) keeps the ISO values.
+    ''' DIN quality, in mm. A rack (i = 1, MeshCode 2) keeps the ISO values, and so do the composite
+    ''' tolerances, for which no DIN 3963 values are held here.
     ''' </summary>
     Sub CalcTolerancesDIN(ByVal i As Integer, ByVal MeshCode As Integer, ByVal DiameterPitch As Double,
                           ByVal QualityMod As Integer, ByVal GModule As Double, ByVal FaceWidth As Double,
@@ -431,86 +430,59 @@ Partial Module SharedSubroutines
                           ByRef Tolerance_Tct As Double, ByRef Tolerance_Ttct As Double, ByRef Tolerance_FD As Double,
                           ByRef Tolerance_fpt As Double)
 
-        'DIN 3962 Part 1 (August 1978), tables of normal module 1 to 2 mm, qualities 2 to 6:
-        '  Tolerance_Prt (FF) = Ff, total profile deviation
-        '  Tolerance_Pt (FP) and Tolerance_fpt = fp, individual pitch deviation
-        '  Tolerance_FD = fu, pitch error (difference of two adjacent pitches)
-        '  Tolerance_FPA = Fp, total pitch deviation
-        'DIN 3962 Part 2 (August 1978): Tolerance_Ld (FB) = F beta, total lead deviation, by face width.
-        'Not held: run-out Fr (DIN 3962 Part 1) and the working deviations of DIN 3963, whose
-        'two-flank Fi'' and fi'' would be the Total and Tooth to Tooth Composite; these are set to 0.
-        'Tables in micrometers (um), outputs in mm. Out of range inputs give 0 as in CalcTolAGMA2015.
+        'DIN 3961 equations of quality 5 in micrometers (um), each quality step a factor of 1.4:
+        '  Tolerance_Prt (FF) = Ff = Sqrt(ff^2 + fHa^2), ff = 1.5 + 0.25 (m + 9 Sqrt(m)), fHa = 2.5 + 0.25 (m + 3 Sqrt(m))
+        '  Tolerance_Pt (FP) = Tolerance_fpt = fp = 4 + 0.315 (m + 0.25 Sqrt(d))
+        '  Tolerance_FPA = Fp = 7.25 d^(1/5) m^(1/7)
+        '  Tolerance_Rot (FR) = Fr = 1.68 + 2.18 Sqrt(m) + (2.3 + 1.2 Log10(m)) d^(1/4)
+        'DIN 3962 Part 2: Tolerance_Ld (FB) = F beta, by face width, table below.
+        'm is the normal module and d the reference diameter in mm; out of range inputs give 0 as in CalcTolAGMA2015.
+        'Tolerance_FD is left as it is: no caller reads it.
 
         ' The report prints no DIN tolerances for a rack, so the ISO values stay.
         If i = 1 And MeshCode = 2 Then Exit Sub
 
-        ' Qualities 2 to 6.
-        Dim TolFf() As Double = {2, 3, 4, 6, 8}
-        ' Rows: reference diameter over 10 to 50, 125, 280, 560, 1000 mm. Columns: qualities 2 to 6.
-        Dim Tolfp(,) As Double = {{1.5, 2.5, 3.5, 5, 7}, {2, 2.5, 4, 5, 7}, {2, 3, 4, 5.5, 8}, {2, 3, 4.5, 6, 8}, {2.5, 3.5, 5, 7, 9}}
-        Dim Tolfu(,) As Double = {{2, 3, 4.5, 6, 9}, {2.5, 3, 5, 6, 9}, {2.5, 3.5, 5, 7, 10}, {2.5, 3.5, 5.5, 8, 10}, {3, 4, 6, 9, 11}}
-        Dim TolFpSum(,) As Double = {{5, 7, 10, 14, 18}, {6, 9, 14, 18, 25}, {8, 11, 16, 20, 28}, {9, 12, 18, 25, 32}, {10, 14, 20, 28, 36}}
-        Dim DiaLimits() As Double = {10, 50, 125, 280, 560, 1000}
-        ' Rows: face width up to 20, 40, 100, 160 mm. Columns: qualities 2 to 9.
-        Dim TolFbeta(,) As Double = {{3.5, 4.5, 5.5, 7, 9, 13, 18, 28}, {4, 5, 6, 8, 10, 15, 20, 32},
-                                     {5, 6, 8, 10, 12, 18, 25, 40}, {6, 8, 10, 12, 16, 22, 32, 50}}
-        Dim WidthLimits() As Double = {0, 20, 40, 100, 160}
+        ' F beta in um. Rows: face width up to 20, 40, 100, 160 mm and over. Columns: qualities 1 to 12.
+        Dim TolFbeta(,) As Double = {{2.5, 3.5, 4.5, 5.5, 7, 9, 13, 18, 28, 45, 71, 110},
+                                     {3, 4, 5, 6, 8, 10, 15, 20, 32, 50, 80, 125},
+                                     {4, 5, 6, 8, 10, 12, 18, 25, 40, 63, 100, 160},
+                                     {5, 6, 8, 10, 12, 16, 22, 32, 50, 80, 125, 200}}
+        Dim Row As Integer = 0
+        If FaceWidth > 20 Then Row = 1
+        If FaceWidth > 40 Then Row = 2
+        If FaceWidth > 100 Then Row = 3
 
-        Dim Row As Integer
+        Dim d As Double = Abs(DiameterPitch)
+        Dim m As Double = GModule
 
-        ' DiameterPitch is ByVal; an internal gear passes it negative.
-        DiameterPitch = Abs(DiameterPitch)
-
-        Dim ProfileOut As Boolean = QualityMod < 2 Or QualityMod > 6 Or GModule < 1 Or GModule > 2
-        Dim PitchOut As Boolean = ProfileOut Or DiameterPitch <= 10 Or DiameterPitch > 1000
-        Dim LeadOut As Boolean = QualityMod < 2 Or QualityMod > 9 Or FaceWidth <= 0 Or FaceWidth > 160
-
-        If ProfileOut Then
+        If QualityMod < 1 Or QualityMod > 12 Or m < 1 Or m > 70 Or d > 10000 Then
             Tolerance_Prt = 0
-        Else
-            Tolerance_Prt = TolFf(QualityMod - 2) / 1000
-        End If
-
-        If PitchOut Then
             Tolerance_Pt = 0
-            Tolerance_FD = 0
             Tolerance_FPA = 0
-        Else
-            Row = 0
-            Do While DiameterPitch > DiaLimits(Row + 1)
-                Row = Row + 1
-            Loop
-            Tolerance_Pt = Tolfp(Row, QualityMod - 2) / 1000
-            Tolerance_FD = Tolfu(Row, QualityMod - 2) / 1000
-            Tolerance_FPA = TolFpSum(Row, QualityMod - 2) / 1000
-        End If
-        Tolerance_fpt = Tolerance_Pt
-
-        If LeadOut Then
+            Tolerance_Rot = 0
             Tolerance_Ld = 0
-        Else
-            Row = 0
-            Do While FaceWidth > WidthLimits(Row + 1)
-                Row = Row + 1
-            Loop
-            Tolerance_Ld = TolFbeta(Row, QualityMod - 2) / 1000
+            Tolerance_fpt = 0
+            Dim TempStr As String
+            If i = 0 Then TempStr = "Pinion " Else TempStr = "Gear "
+            TempStr = TempStr & "Out of range of DIN quality" & vbCrLf
+            If QualityMod < 1 Or QualityMod > 12 Then TempStr = TempStr & "Quality number must be between 1 and 12" & vbCrLf
+            If m < 1 Or m > 70 Then TempStr = TempStr & "Module must be between 1 and 70" & vbCrLf
+            If d > 10000 Then TempStr = TempStr & "Diameter must be up to 10000-mm" & vbCrLf
+            TempStr = TempStr & "Tolerance for out of range items set to zero"
+            MSGBoxA((TempStr), MsgBoxStyle.Critical, "Range Check", CType(0, MsgBoxResult))
+            Exit Sub
         End If
 
-        Tolerance_Rot = 0
-        Tolerance_Tct = 0
-        Tolerance_Ttct = 0
+        Dim Phi As Double = 1.4 ^ (QualityMod - 5)
+        Dim ff As Double = 1.5 + 0.25 * (m + 9 * Sqrt(m))
+        Dim fHa As Double = 2.5 + 0.25 * (m + 3 * Sqrt(m))
 
-        Dim TempStr As String
-        If i = 0 Then TempStr = "Pinion " Else TempStr = "Gear "
-        TempStr = TempStr & "Out of range of the DIN 3962 tolerances held" & vbCrLf
-        If QualityMod < 2 Or QualityMod > 6 Then TempStr = TempStr & "Profile and pitch tolerances are held for DIN 2 to DIN 6" & vbCrLf
-        If GModule < 1 Or GModule > 2 Then TempStr = TempStr & "Profile and pitch tolerances are held for module 1 to 2-mm" & vbCrLf
-        If DiameterPitch <= 10 Or DiameterPitch > 1000 Then TempStr = TempStr & "Pitch tolerances are held for diameter over 10 up to 1000-mm" & vbCrLf
-        If QualityMod < 2 Or QualityMod > 9 Then TempStr = TempStr & "Quality number must be between 2 and 9" & vbCrLf
-        If FaceWidth <= 0 Or FaceWidth > 160 Then TempStr = TempStr & "Lead tolerance is held for face width up to 160-mm" & vbCrLf
-        TempStr = TempStr & "Run-out and composite tolerances are not held for DIN" & vbCrLf
-        TempStr = TempStr & "Tolerance for out of range items set to zero"
-        MSGBoxA((TempStr), MsgBoxStyle.Critical, "Range Check", CType(0, MsgBoxResult))
+        Tolerance_Prt = Sqrt(ff ^ 2 + fHa ^ 2) * Phi / 1000
+        Tolerance_Pt = (4 + 0.315 * (m + 0.25 * Sqrt(d))) * Phi / 1000
+        Tolerance_fpt = Tolerance_Pt
+        Tolerance_FPA = 7.25 * d ^ (1 / 5) * m ^ (1 / 7) * Phi / 1000
+        Tolerance_Rot = (1.68 + 2.18 * Sqrt(m) + (2.3 + 1.2 * Log10(m)) * d ^ (1 / 4)) * Phi / 1000
+        Tolerance_Ld = TolFbeta(Row, QualityMod - 1) / 1000
     End Sub
 
     ''' <summary>

@@ -1,31 +1,26 @@
 Public Class DINToleranceTests
     ''' <summary>
-    ''' DIN 6, module 1.5, d 75, b 15: DIN 3962 Part 1 (module 1 to 2 mm, d over 50 to 125 mm) gives
-    ''' Ff 8, fp 7, fu 9, Fp 25 um and Part 2 (b up to 20 mm) F beta 9 um. Run-out and composite
-    ''' are not held and come back 0, with the range message answered quietly.
+    ''' DIN 6, module 1.5, d 75, b 15: the tables of DIN 3962 Part 1 (module 1 to 2 mm, d over 50 to
+    ''' 125 mm) give Ff 8, fp 7, Fp 25, Fr 16 um, and Part 2 (b up to 20 mm) F beta 9 um. The
+    ''' tables round the equations' values to steps of 0.5 up to 5 um, 1 up to 12 and then 2 or 3.
     ''' </summary>
     <Fact>
-    Public Sub QualitySixTakesTheTableValues()
+    Public Sub QualitySixGivesTheStandardsValues()
         Dim FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt As Double
-        FR = 1 : Tct = 1 : Ttct = 1
-        ProjectParameters.ReversionTest = True
-        Try
-            CalcTolerancesDIN(0, 0, 75, 6, 1.5, 15, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
-        Finally
-            ProjectParameters.ReversionTest = False
-        End Try
-        Assert.Equal(0.008, FF, 9)
-        Assert.Equal(0.007, FP, 9)
-        Assert.Equal(0.007, Fpt, 9)
-        Assert.Equal(0.009, FD, 9)
-        Assert.Equal(0.025, FPA, 9)
+        Tct = 0.02 : Ttct = 0.01
+        CalcTolerancesDIN(0, 0, 75, 6, 1.5, 15, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
+        Assert.InRange(FF * 1000, 7.5, 8.5)
+        Assert.InRange(FP * 1000, 6.5, 7.5)
+        Assert.Equal(FP, Fpt)
+        Assert.InRange(FPA * 1000, 24, 26.5)
+        Assert.InRange(FR * 1000, 15, 17)
         Assert.Equal(0.009, FB, 9)
-        Assert.Equal(0.0, FR + Tct + Ttct)
+        Assert.Equal(0.03, Tct + Ttct, 9)
     End Sub
 
     ''' <summary>
-    ''' A rack keeps the ISO values; DIN 8 at module 3 is outside the profile and pitch tables,
-    ''' so those come back 0 while the lead (b over 20 to 40 mm, DIN 8: 20 um) is still given.
+    ''' A rack keeps the ISO values; a module under 1 mm is outside DIN 3962, so the tolerances
+    ''' come back 0, with the range message answered quietly.
     ''' </summary>
     <Fact>
     Public Sub RackKeepsISOAndOutOfRangeGivesZero()
@@ -36,9 +31,8 @@ Public Class DINToleranceTests
             CalcTolerancesDIN(1, 2, 75, 6, 1.5, 15, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
             Assert.Equal(7.0, FF + FP + FPA + FR + FB + Tct + Ttct)
 
-            CalcTolerancesDIN(1, 0, -300, 8, 3, 30, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
-            Assert.Equal(0.0, FF + FP + FPA + FD + Fpt)
-            Assert.Equal(0.02, FB, 9)
+            CalcTolerancesDIN(1, 0, -60, 6, 0.75, 30, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
+            Assert.Equal(0.0, FF + FP + FPA + FR + FB + Fpt)
         Finally
             ProjectParameters.ReversionTest = False
         End Try
