@@ -214,6 +214,7 @@ Public Class frmAddEditMaterialTable
             st = ProjectParameters.MaterialData(i).Name & " " & ProjectParameters.MaterialData(i).HeatTreat
             cmbMaterial.Items.Add(st)
         Next i
+        cmbMaterial.SelectedIndex = 0
     End Sub
 
     Private Sub rbViewMaterial_CheckedChanged(ByVal sender As System.Object, _

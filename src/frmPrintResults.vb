@@ -48,6 +48,7 @@ Public Class frmPrintResults
             MessageBox.Show("Print canceled")
             Exit Sub
         End If
+        PrinterNameSelected = PrintDialog1.PrinterSettings.PrinterName
 
         ' Print all selected pages
         If PrintDialog1.PrinterSettings.PrintRange = Printing.PrintRange.AllPages Then

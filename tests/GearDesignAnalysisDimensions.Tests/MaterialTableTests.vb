@@ -1,0 +1,186 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports Microsoft.Win32
+
+''' <summary>
+''' The material table window, opened as Gear Engineering opens it, driven through its handlers.
+''' ReversionTest lets msgboxA answer 0, which is neither No nor Cancel, so every question goes on.
+''' </summary>
+Public Class MaterialTableTests
+    Implements IDisposable
+
+    Private ReadOnly N As Integer
+    Private ReadOnly Form As frmAddEditMaterialTable
+
+    Public Sub New()
+        StartInNewFolder()
+        N = ProjectParameters.MaterialTable.GetLength(0) - 1
+        ProjectParameters.ReversionTest = True
+        Form = New frmAddEditMaterialTable
+        Form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Form.Dispose()
+        ProjectParameters.ReversionTest = False
+    End Sub
+
+    Private Shared Function RegistryCount() As Integer
+        Return CInt(Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo").GetValue("NrMaterialsInFile"))
+    End Function
+
+    Private Sub ClickUnits()
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance) _
+            .Invoke(Form.lblUnitsUsed, {EventArgs.Empty})
+    End Sub
+
+    Private Sub TypeMaterial(Name As String, Modulus As String, Yield As String)
+        Form.txtMaterialName.Text = Name
+        Form.txtDescriptionOfHT.Text = "Q&T"
+        Form.txtModulusOfElasticity.Text = Modulus
+        Form.txtYieldStrength.Text = Yield
+        Form.txtBendingFatigueStrength.Text = "40,000"
+        Form.txtSurfaceFatigueStrength.Text = "150,000"
+        Form.txtBHNCore.Text = "300"
+        Form.txtPoissonsRatio.Text = "0.3"
+        Form.rbNitride.Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub ViewShowsAMaterialInEnglishUnitsAndCancelCloses()
+        Assert.Equal(N + 1, Form.cmbMaterial.Items.Count)
+        Form.cmbMaterial.SelectedIndex = 2
+        Assert.Equal(ProjectParameters.MaterialData(2).Name, Form.txtMaterialName.Text)
+        Assert.Equal(Format(771 * 145.038, "#,##0."), Form.txtYieldStrength.Text)
+        Assert.False(Form.txtYieldStrength.Enabled)
+        Form.btnCancel.PerformClick()
+        Assert.True(Form.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub UnitsToggleShowsTheStoredValuesInNewtonPerSquareMillimetre()
+        Form.cmbMaterial.SelectedIndex = 2
+        ClickUnits()
+        Assert.Equal("Metric", Form.lblUnitsUsed.Text)
+        Assert.Equal("771", Form.txtYieldStrength.Text)
+        Assert.Equal(Format(ProjectParameters.MaterialData(2).Elastic, "###,##0"), Form.txtModulusOfElasticity.Text)
+        Assert.Equal("Yield Strength [N/mm^2]", Form.gbYieldStrength.Text)
+        ClickUnits()
+        Assert.Equal(Format(771 * 145.038, "###,##0"), Form.txtYieldStrength.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AddedMaterialIsSavedAndReadBackByTheStart()
+        Form.rbAddMaterial.Checked = True
+        TypeMaterial("Added steel", "29,000,000", "100,000")
+        Form.btnSaveChanges.PerformClick()
+        Assert.Equal(N + 1, RegistryCount())
+        Assert.Equal(N + 2, Form.cmbMaterial.Items.Count)
+
+        ProjectParameters.MaterialData(N + 1).Name = ""
+        LoadMaterialData()
+        Assert.Equal(N + 1, ProjectParameters.NrOfMaterials)
+        With ProjectParameters.MaterialData(N + 1)
+            Assert.Equal("Added steel", .Name)
+            Assert.Equal(199947.6, .Elastic, 1)
+            Assert.Equal(689.5, .Yield, 1)
+            Assert.Equal(200, .BHNCode)
+            Assert.Equal("N", .HTType)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub EditedMaterialIsSavedInMetricUnits()
+        ClickUnits()
+        Form.rbEditMaterial.Checked = True
+        Form.cmbMaterial.SelectedIndex = 1
+        TypeMaterial("Edited steel", "210,000", "800")
+        Form.btnSaveChanges.PerformClick()
+        LoadMaterialData()
+        Assert.Equal(N, ProjectParameters.NrOfMaterials)
+        Assert.Equal("Edited steel", ProjectParameters.MaterialData(1).Name)
+        Assert.Equal(210000.0, ProjectParameters.MaterialData(1).Elastic)
+        Assert.Equal(800.0, ProjectParameters.MaterialData(1).Yield)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedMaterialMovesTheLaterOnesUp()
+        Dim Third As String = ProjectParameters.MaterialData(3).Name
+        Form.rbDeleteMaterial.Checked = True
+        Form.cmbMaterial.SelectedIndex = 2
+        Form.btnSaveChanges.PerformClick()
+        Assert.Equal(N - 1, RegistryCount())
+        LoadMaterialData()
+        Assert.Equal(N - 1, ProjectParameters.NrOfMaterials)
+        Assert.Equal(Third, ProjectParameters.MaterialData(2).Name)
+    End Sub
+
+    <Fact>
+    Public Sub RestoreDefaultsSetsTheDefaultCountForTheNextSave()
+        Form.rbAddMaterial.Checked = True
+        TypeMaterial("Added steel", "29,000,000", "100,000")
+        Form.btnSaveChanges.PerformClick()
+        Form.rbViewMaterial.Checked = True
+        Form.cmbMaterial.SelectedIndex = N + 1
+        Form.btnRestoreDefaults.PerformClick()
+        Assert.Equal(N, RegistryCount())
+        Assert.Equal(N + 1, Form.cmbMaterial.Items.Count)
+        Assert.Equal(0, Form.cmbMaterial.SelectedIndex)
+        Assert.Equal("", Form.txtMaterialName.Text)
+
+        ' The next save writes the default rows only.
+        Form.rbEditMaterial.Checked = True
+        Form.cmbMaterial.SelectedIndex = N
+        Form.txtMaterialName.Text = "Last"
+        Form.btnSaveChanges.PerformClick()
+        LoadMaterialData()
+        Assert.Equal(N, ProjectParameters.NrOfMaterials)
+        Assert.Equal(ProjectParameters.MaterialTable(1, 0), ProjectParameters.MaterialData(1).Name)
+    End Sub
+
+    <Fact>
+    Public Sub SaveRefusesAnUnnamedOrZeroMaterialAndAFullTable()
+        Form.rbAddMaterial.Checked = True
+        TypeMaterial(" ", "29,000,000", "100,000")
+        Form.btnSaveChanges.PerformClick()
+        TypeMaterial("Zero yield", "29,000,000", "0")
+        Form.btnSaveChanges.PerformClick()
+        Assert.Equal(N, RegistryCount())
+
+        SetMaterialCount(ProjectParameters.MaxNoMaterials)
+        TypeMaterial("One too many", "29,000,000", "100,000")
+        Form.btnSaveChanges.PerformClick()
+        Assert.Equal(ProjectParameters.MaxNoMaterials, RegistryCount())
+
+        Form.rbEditMaterial.Checked = True
+        Form.btnSaveChanges.PerformClick()
+        LoadMaterialData()
+        Assert.Equal(N, ProjectParameters.NrOfMaterials)
+    End Sub
+End Class
+
+''' <summary>
+''' The results window every report opens.
+''' </summary>
+Public Class PrintResultsTests
+    <Fact>
+    Public Sub CopyWindowDropsFontLinesAndMarksPageBreaks()
+        Dim Folder As String = StartInNewFolder()
+        ProjectParameters.ResultsFile = Folder & "Report.txt"
+        File.WriteAllLines(ProjectParameters.ResultsFile, {"<<*Courier New,14,1", "Title", "<<NEW PAGE>>", "Page 2"})
+        Using Form As New frmPrintResults
+            Form.Show()
+            Form.btnCutPaste.PerformClick()
+            Assert.True(Form.rtbData.Visible)
+            Assert.Equal({"Title", "", New String("#"c, 74), "Page 2", ""}, Form.rtbData.Lines)
+            Form.SelectAllToolStripMenuItem.PerformClick()
+            Assert.Equal(Form.rtbData.Text, Form.rtbData.SelectedText)
+
+            Form.btnCloseCutPaste.PerformClick()
+            Assert.False(Form.rtbData.Visible)
+            Assert.True(Form.btnCutPaste.Visible)
+            Form.btnExit.PerformClick()
+            Assert.True(Form.IsDisposed)
+        End Using
+    End Sub
+End Class
