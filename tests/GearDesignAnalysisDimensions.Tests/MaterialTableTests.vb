@@ -182,5 +182,6 @@ Public Class PrintResultsTests
             Form.btnExit.PerformClick()
             Assert.True(Form.IsDisposed)
         End Using
+        ProjectParameters.ResultsFile = Nothing
     End Sub
 End Class
