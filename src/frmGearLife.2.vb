@@ -9,7 +9,7 @@ Partial Public Class frmGearLife
     Dim PGParms_X As ProjectParameters.GearDesc = New ProjectParameters.GearDesc
     Dim SaveForNext As String = "LastAnalysisRun.txt"
     ''' <summary>
-    ''' One instance lives as long as the form, not one per calculation.
+    ''' Calculate replaces it with a fresh instance on each run.
     ''' </summary>
     Dim Testfactors As New AGMAFactors
     ''' <summary>

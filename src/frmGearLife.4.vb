@@ -123,9 +123,9 @@ Partial Public Class frmGearLife
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
 
-        ' Exit saves under the path already held in fileDataName. Unlike Cancel, it does not
-        ' rebuild that path first.
-        SaveData(fileDataName)
+        ' Exit saves under the path already held in fileDataName, if any. Unlike Cancel, it does
+        ' not rebuild that path first.
+        If fileDataName <> "" Then SaveData(fileDataName)
         Me.Close()
 
     End Sub

@@ -9,9 +9,10 @@ Partial Public Class frmGearLife
 
     Private Sub btnCalculate_Click(sender As Object, e As EventArgs) Handles btnCalculate.Click
         Dim DP As Double, DPStub As Double, Lowerlimit As Integer
-        ' A new GearDesc is created on each click so no geometry carries over from a previous run.
-        ' Testfactors, Hours and the other shared values are not reset here.
+        ' A new GearDesc and new Testfactors are created on each click so no geometry or factor
+        ' carries over from a previous run. Hours and the other shared values are not reset here.
         PGParms = New ProjectParameters.GearDesc
+        Testfactors = New AGMAFactors
         Dim Qv As Integer, Bending As Boolean
         Dim Coptemp As String = ""
         Dim HoursEntered As Double, L As Integer
@@ -42,11 +43,12 @@ Partial Public Class frmGearLife
         If DBG Then PrintLine(FileDebug, "Start debug analysis ", CurrentDate)
 
         ' Five service lives are rated: the entered hours and 80, 60, 40 and 20 percent of it. For
-        ' example, 10000 gives 10000, 8000, 6000, 4000 and 2000. A non-positive entry leaves the
-        ' previous Hours values in place. The report loops run 0 To 4 and the result arrays are
-        ' sized 4, so Hours must hold five entries.
+        ' example, 10000 gives 10000, 8000, 6000, 4000 and 2000. A non-positive entry, or the
+        ' Hours(0) the box already shows, leaves the previous Hours values in place, so the lives
+        ' set by Options > Hours of Life or read from a file are kept. The report loops run 0 To 4
+        ' and the result arrays are sized 4, so Hours must hold five entries.
         HoursEntered = Value(txtHoursOfLife.Text, "Hours of life")
-        If HoursEntered > 0 Then
+        If HoursEntered > 0 And HoursEntered <> Hours(0) Then
             Hours(0) = HoursEntered : Hours(1) = 0.8 * HoursEntered : Hours(2) = 0.6 * HoursEntered : Hours(3) = 0.4 * HoursEntered : Hours(4) = 0.2 * HoursEntered
         End If
         DebugString = "" : DebugStringA = ""
@@ -56,9 +58,9 @@ Partial Public Class frmGearLife
             FileDataName = DataFile & SaveForNext
             SaveData(FileDataName)
 
-            ' Face width and cutter tip radii are entered in the displayed unit and multiplied by
-            ' AtoUnit into mm. A module derived from diametral pitch is already in mm through
-            ' 25.4/DP.
+            ' Face width, cone distance and cutter tip radii are entered in the displayed unit and
+            ' multiplied by AtoUnit into mm. A module derived from diametral pitch is already in mm
+            ' through 25.4/DP.
             If rbMetric.Checked Then AtoUnit = 1 Else AtoUnit = 25.4
 
 
@@ -262,7 +264,7 @@ Partial Public Class frmGearLife
                     Exit Sub
                 End If
                 If rbConeDist.Checked Then
-                    PGParms.ConeDist = Value(txtConeDist.Text, "Cone distance")
+                    PGParms.ConeDist = Value(txtConeDist.Text, "Cone distance") * AtoUnit
                     If PGParms.ConeDist <= 0 Then
                         optDM = msgboxa("Cone distance must be greater than zero." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
@@ -672,17 +674,18 @@ Partial Public Class frmGearLife
             Nr_pts = 10
 
             ' First is cleared so DebugStringA is written only once. DebugString is appended on
-            ' every run.
+            ' every run. The Int/Ext table takes the same heading and record.
+            If EITest Then StrB89A &= DebugStringA : StrB89 &= DebugString
             If First Then
                 DebugStringA = DebugStringA & vbCrLf
-                My.Computer.FileSystem.WriteAllText("C:\Fabrikam\Temp\DebugList.txt", DebugStringA, True)
+                My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugStringA, True)
 
                 DebugStringA = ""
                 First = False
             End If
 
             DebugString = DebugString & vbCrLf
-            My.Computer.FileSystem.WriteAllText("C:\Fabrikam\Temp\DebugList.txt", DebugString, True)
+            My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugString, True)
             DebugString = ""
             Nr_pts = 11
             FileClose(VOLTN)
@@ -813,6 +816,7 @@ Partial Public Class frmGearLife
             If Abs(PGParms.alpha_N - PGParms.alpha_Pt) > 0.01 Then
                 Atext = "Normal Pressure angle operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format((PGParms.alpha_Pt), "0.###").PadLeft(10) & " deg"
+                PrintLine(VOLTN, Atext)
             End If
             If GearType = 2 Then
                 Atext = "Transverse pressure angle    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
@@ -824,6 +828,7 @@ Partial Public Class frmGearLife
                 If Abs(PGParms.beta - PGParms.beta_r) > 0.01 Then
                     Atext = "Helix angle - Operating   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                     Atext = Atext & Format(PGParms.beta_r, "0.###").PadLeft(10) & " deg"
+                    PrintLine(VOLTN, Atext)
                 End If
             ElseIf GearType = 4 Then
                 Atext = "Spiral angle  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
@@ -888,7 +893,7 @@ Partial Public Class frmGearLife
                     Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
                 End If
                 Atext = "Circular Pitch   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(PI / (25.4 / PGParms.mn_Module), "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format(PI * PGParms.mn_Module * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
             Else
                 Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & metameterU
@@ -981,6 +986,7 @@ Partial Public Class frmGearLife
             If rbFailRate100.Checked Then Atext = "B-1 Load/Life values" _
                 Else If rbFailRate1000.Checked Then Atext = "B-0.1 Load/Life values - Very conservative" _
                     Else If rbFailRate10000.Checked Then Atext = "B-0.01 Load/Life values - Extremely conservative"
+            PrintLine(VOLTN, Atext)
 
             Atext = " ".PadRight(15) & ("Pinion Capacity " & unittxt).PadLeft(21).PadRight(25) & ("Gear Capacity " & unittxt).PadLeft(22)
             PrintLine(VOLTN, Atext)
@@ -1283,7 +1289,7 @@ Partial Public Class frmGearLife
                         Atext = "YX (Ks) - Size Factor for bending 11".PadRight(47)
                         Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
                     End If
-                    Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ * SigmaT, "0").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
                     Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(VOLTN, Atext)
                     Atext = "ZI (I) - Geometry Factor - Pitting 15".PadRight(47) & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(VOLTN, Atext)
                     Atext = "ZW (CH) - Hardness Ratio Factor 17".PadRight(47) & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)

@@ -7,6 +7,8 @@ Partial Public Class frmGearLife
         ' Printing is suppressed for the whole table run and turned back on only after the file is
         ' closed at the end.
         ProjectParameters.SuppressPrint = True
+        ProjectParameters.FileIj = FreeFile() : FileOpen(ProjectParameters.FileIj, ProjectParameters.FilePathIJ, OpenMode.Append)
+        rbModuleDP.Checked = True
         rbModule.Checked = True
         txtModule.Text = "1"
         rbExternal.Checked = True

@@ -295,6 +295,7 @@ Partial Public Class frmGearLife
         Pinz = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Dim ProfileShift() As Double = New Double() {0.0, 0.25, 0.5}
 
+        ProjectParameters.FileIj = FreeFile() : FileOpen(ProjectParameters.FileIj, ProjectParameters.FilePathIJ, OpenMode.Append)
         PrintLine(ProjectParameters.FileIj, "Start IJ Calculation for Ansi/Agma 908B89  " + ProjectParameters.CurrentDate)
 
         ProjectParameters.Dstr = "PA".PadLeft(3) + "HA".PadLeft(6) + "Ps Pin".PadLeft(7) + "PS G".PadLeft(7) + "L".PadLeft(3) + "Pt".PadLeft(4) +
@@ -373,9 +374,8 @@ Partial Public Class frmGearLife
                                                       Format(Testfactors.YJ(0), "0.00").PadLeft(6).PadRight(9) +
                                                       Format(Testfactors.YJ(1), "0.00").PadLeft(5).PadRight(9)
                                         ' Closing and reopening in append mode after each row puts
-                                        ' every row on disk as it is written. FileIj must already
-                                        ' be open when the test starts, because the heading is
-                                        ' printed to it first.
+                                        ' every row on disk as it is written. Calculate's SaveData
+                                        ' has closed FileIj with every other open file.
                                         FileClose(ProjectParameters.FileIj) : FileOpen(ProjectParameters.FileIj, ProjectParameters.FilePathIJ, OpenMode.Append)
                                         PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
                                     End If
