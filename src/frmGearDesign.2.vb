@@ -187,7 +187,7 @@ Partial Public Class frmGearDesign
         Input(FileNr, FileDataInput)
         Dim x As Integer = InStr(FileDataInput, "InputDataForGearDesign", CompareMethod.Text)
         If x <= 0 Then
-            msgboxA(ProjectParameters.File_LoadLifeInput & " is not a valid input file for gear design", MsgBoxStyle.Critical, "Data Check")
+            msgboxA(FileDataName & " is not a valid input file for gear design", MsgBoxStyle.Critical, "Data Check")
             FileClose(FileNr)
             Exit Sub
         End If
@@ -356,8 +356,8 @@ Partial Public Class frmGearDesign
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles ExitToolStripMenuItem.Click
-        ' This saves to the current name without a dialog.
-        SaveData(FileDataName)
+        ' This saves to the current name without a dialog, when there is one.
+        If FileDataName <> "" Then SaveData(FileDataName)
         Me.Close()
     End Sub
 

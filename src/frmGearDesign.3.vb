@@ -14,17 +14,13 @@ Partial Public Class frmGearDesign
         i = Max(i, 0)
         Dim KC As Double
 
-        ' KC is set only for gear types 1 and 2. For any other type it stays 0, and both strengths
-        ' show 0.
-        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
-            If rbEnglish.Checked = True Then
-                ' English units scale the stored strengths by this factor, so a stored 100 shows
-                ' as about 14,504.
-                KC = 145.038
-            Else
-                KC = 1
-            End If
+        ' KC applies to every gear type.
+        If rbEnglish.Checked = True Then
+            ' English units scale the stored strengths by this factor, so a stored 100 shows
+            ' as about 14,504.
+            KC = 145.038
         Else
+            KC = 1
         End If
 
         ' Val turns non-numeric stored text into 0. Results are rounded to whole numbers with

@@ -357,6 +357,7 @@ Partial Public Class frmGearDesign
                 msgboxA("Select type of gear", MsgBoxStyle.Critical, "Input Check")
                 Exit Sub
         End Select
+        PGParms.alpha_N = PAPN
 
         NQ = cmbQuality.SelectedIndex
         If rbMetric.Checked = True Then
@@ -1067,6 +1068,7 @@ Partial Public Class frmGearDesign
                 PGParms.mn_Module = P
                 N = 25.4 / P
                 S(0) = SG(Idx)
+                S(1) = ShaftAng - S(0)
                 ConeDist = SD(Idx)
                 FaceWidth = SFW(Idx)
                 Dia(0) = NTI(0) * P
@@ -1084,8 +1086,8 @@ Partial Public Class frmGearDesign
                 ' Append keeps the lines already written to the report.
                 FileOpen(FP, TempPrintFile, OpenMode.Append)
                 PrintLine(FP, SA)
-                SA = ("Gear Diameter ".PadRight(35) & Format(D * RATIO / 25.4, "0.000") & "-in").PadRight(55) &
-                     Format(D * RATIO, "0.00").PadLeft(6) & "-mm"
+                SA = ("Gear Diameter ".PadRight(35) & Format(Dia(1) / 25.4, "0.000") & "-in").PadRight(55) &
+                     Format(Dia(1), "0.00").PadLeft(6) & "-mm"
                 PrintLine(FP, SA)
                 SA = ("Diametral Pitch/Module ".PadRight(35) & Format(N, "0.00#") & " Normal DP").PadRight(55) &
                      Format(P, "0.00#").PadLeft(6) & " Normal Module "
@@ -1116,7 +1118,7 @@ Partial Public Class frmGearDesign
             FileOpen(FP, TempPrintFile, OpenMode.Append)
             PrintLine(FP, SA)
             SA = ("Gear Pitch Diameter ".PadRight(35) & Format(D * Rv8, "0.000") & "-in").PadRight(55) &
-                 Format(25.4 * D * RATIO, "0.00").PadLeft(6) & "-mm"
+                 Format(25.4 * D * Rv8, "0.00").PadLeft(6) & "-mm"
             PrintLine(FP, SA)
             SA = ("Diametral Pitch/Module ".PadRight(35) & Format(N, "0.00#") & " Normal DP").PadRight(55) &
                  Format(P, "0.00#").PadLeft(6) & " Normal Module "
