@@ -181,11 +181,11 @@ Partial Public Class frmGearDesign
 
         WriteLine(fn, rbEnglish.Checked)
         WriteLine(fn, rbMetric.Checked)
-        ' For gear types 1 and 2 these lines hold the standard module and pitch choice. Other
-        ' types write the unit flags instead, which keeps the line count the same.
+        ' For gear types 1 and 2 these lines hold the module or pitch choice, standard or special.
+        ' Other types write the unit flags instead, which keeps the line count the same.
         If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
-            WriteLine(fn, rbStandardModule.Checked)
-            WriteLine(fn, rbStandardDP.Checked)
+            WriteLine(fn, rbStandardModule.Checked Or rbSpecialModule.Checked)
+            WriteLine(fn, rbStandardDP.Checked Or rbSpecialDP.Checked)
         Else
             WriteLine(fn, rbMetric.Checked)
             WriteLine(fn, rbEnglish.Checked)

@@ -1190,6 +1190,7 @@ Partial Public Class frmGearDesign
         End If
         txtProfileShiftPinion.Text = Format(ProfShift(0), "0.000")
         txtProfileShiftGear.Text = Format(ProfShift(1), "0.000")
+        gbxResults.Visible = True
         ' The results window is skipped when ReversionTest is set.
         If Not ReversionTest Then
             Dim PrintForm As New frmPrintResults

@@ -146,4 +146,70 @@ Public Class GearDesignTests
         Assert.False(Form.btnTransfer.Enabled)
         Form.Close()
     End Sub
+
+    <Fact>
+    Public Sub CancelKeepsTheRunForTheNextWindowAndExitClosesIt()
+        StartInNewFolder()
+        DesignInput(Sub(F) F.txtRatio.Text = "2.5")
+        Dim Form As New frmGearDesign
+        Form.Show()
+        Assert.Equal("2.5", Form.txtRatio.Text)
+        Assert.Equal(11, Form.cboMaterial.SelectedIndex)
+        Form.ExitToolStripMenuItem.PerformClick()
+        Assert.True(Form.IsDisposed)
+    End Sub
+
+    ''' <summary>Stored strengths are N/mm^2; English shows them times 145.038, bevels too.</summary>
+    <Fact>
+    Public Sub UnitsSwitchConvertsTheInputsAndClearScreenEmptiesThem()
+        StartInNewFolder()
+        Dim Form As New frmGearDesign
+        Form.Show()
+        Form.rbBevel.Checked = True
+        Form.txtPower.Text = "50"
+        Form.cboMaterial.SelectedIndex = 11
+        Assert.Equal("379", Form.txtBendingFatigue.Text)
+        Form.rbEnglish.Checked = True
+        Assert.Equal("67.051", Form.txtPower.Text)
+        Assert.Equal("54,969", Form.txtBendingFatigue.Text)
+        Form.cboMaterial.SelectedIndex = 12
+        Assert.Equal("58,015", Form.txtBendingFatigue.Text)
+        Assert.Equal("190,000", Form.txtSurfaceFatigue.Text)
+        Form.btnClearScreen.PerformClick()
+        Assert.Equal({"", "-1"}, {Form.txtPower.Text, CStr(Form.cboMaterial.SelectedIndex)})
+        Assert.True(Form.rbMetric.Checked)
+        Form.Close()
+    End Sub
+
+    ''' <summary>
+    ''' Transfer writes LastAnalysisRun.txt, which Gear Life restores when it opens. Its click ends
+    ''' on a plain MsgBox, so the test calls the transfer itself.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub TransferHandsThePairToGearLife(SpecialModule As Boolean)
+        StartInNewFolder()
+        DesignInput(Sub(F) F.rbCalculateCD.Checked = True)
+        Dim Form As frmGearDesign = Calculated(
+            Sub(F)
+                If Not SpecialModule Then Exit Sub
+                F.rbSpecifyCD.Checked = True
+                F.rbSpecialModule.Checked = True
+                F.txtSpecialModule.Text = "2"
+                F.txtCenterDistance.Text = "150"
+            End Sub)
+        Assert.True(Form.gbxResults.Visible)
+        Assert.True(Form.btnTransfer.Enabled)
+        GetType(frmGearDesign).GetMethod("TransferData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(Form, Nothing)
+        Dim Life As New frmGearLife
+        Life.Show()
+        Assert.Equal({Form.txtPinionTeeth.Text, Form.txtGearTeeth.Text, Form.txtModule.Text, Form.txtFWCalcmm.Text.Substring(0, 4), "50.0"},
+                     {Life.txtNrOfTeethPinion.Text, Life.txtNrOfTeethGear.Text, Life.txtModule.Text, Life.txtFaceWidth.Text.Substring(0, 4), Life.txtPower.Text})
+        Assert.True(Life.rbSpur.Checked)
+        Assert.True(Life.rbMetric.Checked)
+        Assert.Equal(11, Life.cmbMaterialPinion.SelectedIndex)
+        Life.Close()
+        Form.Close()
+    End Sub
 End Class
