@@ -31,6 +31,7 @@ Public Class GearDesignTests
             Call New frmGearDesign().Show()
         Finally
             ReversionTest = False
+            ReversionFileDataInput = Nothing
         End Try
         Return File.ReadAllLines(InputFile.Replace("Input", "Output"))
     End Function
