@@ -4,21 +4,16 @@ Imports System.Windows.Forms
 Public Class HelpTextTests
     ''' <summary>
     ''' Help > FAQs of Gear Design: Inst finds the help text shipped beside the program and shows
-    ''' it in the help window. The runner shadow-copies the program, so comFolder is pointed at the
-    ''' build output, where the program and its Instructions folder lie; GenIJ keeps a "not found"
-    ''' message from blocking the run.
+    ''' it in the help window. GenIJ keeps a "not found" message from blocking the run.
     ''' </summary>
     <Fact>
     Public Sub InstShowsTheShippedHelpText()
         StartInNewFolder()
-        Dim ExeFolder As String = ProjectParameters.comFolder
-        ProjectParameters.comFolder = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("\"c, "/"c) & "\"
         ProjectParameters.GenIJ = True
         Try
             Assert.True(Inst(ProjectParameters.comFolder & "Instructions\", "FAQ Design"))
         Finally
             ProjectParameters.GenIJ = False
-            ProjectParameters.comFolder = ExeFolder
         End Try
         Dim Help As frmDisplayHelp = Application.OpenForms.OfType(Of frmDisplayHelp)().Last()
         Try
