@@ -1,0 +1,42 @@
+''' <summary>
+''' The sample inputs shipped in "Sample Input" (copied beside the exe and these tests) load and
+''' calculate through each window's regression mode, which reads a file without dialogs.
+''' </summary>
+Public Class SampleTests
+    ''' <summary>Runs a window on a copy of a shipped sample; returns the Output file it wrote.</summary>
+    Private Function Regression(Sample As String, Open As Action) As String
+        Directory.CreateDirectory(DataFile & "Input")
+        Directory.CreateDirectory(DataFile & "Output")
+        Dim InputFile As String = Path.Combine(DataFile & "Input", Sample)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sample Input", Sample), InputFile, True)
+        ReversionTest = True
+        ReversionFileDataInput = InputFile
+        Try
+            Open()
+        Finally
+            ReversionTest = False
+            ReversionFileDataInput = Nothing
+        End Try
+        Return File.ReadAllText(InputFile.Replace("Input", "Output"))
+    End Function
+
+    <Fact>
+    Public Sub GearDesignSamplesLoadAndCalculate()
+        StartInNewFolder()
+        For Each Sample In {({"01", "Spur"}), ({"02", "Helical"}), ({"03", "Spiral Bevel"})}
+            Dim Output As String = Regression("Sample-Design" & Sample(0) & ".txt", Sub() Call New frmGearDesign().Show())
+            Assert.Contains("Gear Type is " & Sample(1) & """", Output)
+            Assert.Contains("Ratio - Actual", Output)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub GearLifeSamplesLoadAndCalculate()
+        StartInNewFolder()
+        For Each Sample In {({"01", "External Spur Gear"}), ({"02", "External Helical Gear"}), ({"03", "Spiral Bevel Gear"})}
+            Dim Output As String = Regression("Sample-Analysis" & Sample(0) & ".txt", Sub() Call New frmGearLife().Show())
+            Assert.Contains("""" & Sample(1), Output)
+            Assert.Contains("B-1 Load/Life values", Output)
+        Next
+    End Sub
+End Class
