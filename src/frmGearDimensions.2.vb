@@ -6,7 +6,7 @@ Partial Public Class frmGearDimensions
     '-------select file path to save
 
 #Region "Form Load"
-    Private Sub frmGearDimensions_Load(sender As Object, e As EventArgs)
+    Private Sub frmGearDimensions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim filenr As Integer, SaveString As String
 
         NrErrorMessages = 0

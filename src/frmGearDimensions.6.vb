@@ -1471,8 +1471,8 @@ Partial Public Class frmGearDimensions
             End If
 
             For iq = 0 To 1
-                ' Tct is in microns, so times 2 sin an / 1000 it gives the backlash spread in mm.
-                If ((2.0# * Math.Sin(ArgInv) * Tolerance_Tct(iq) / 1000.0#) > Math.Abs(BackLashMax(iq) - BackLashMin(iq))) Then
+                ' Tct is in mm, so times 2 sin an it gives the backlash spread in mm.
+                If ((2.0# * Math.Sin(ArgInv) * Tolerance_Tct(iq)) > Math.Abs(BackLashMax(iq) - BackLashMin(iq))) Then
                     If (iq = 0) Then
                         MessageText = "** Pinion"
                     Else

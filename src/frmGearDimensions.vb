@@ -15,6 +15,21 @@ Partial Public Class frmGearDimensions
 #End Region
 
     ''' <summary>
+    ''' The controls are created in InitializeComponent, and the arrays are sized as the
+    ''' calculation indexes them: [0] pinion, [1] gear, and a second index 0 to 2.
+    ''' </summary>
+    Public Sub New()
+        InitializeComponent()
+        ReDim AllowanceMax(1), AllowanceMin(1), BackLashMax(1), BackLashMin(1), BallDiameter(1), CrestThickness(1)
+        ReDim CrownMax(1), CrownMin(1), DiameterBase(1), DiameterForm(1), DiameterODMax(1), DiameterODMin(1), DiameterPitch(1)
+        ReDim FaceWidth(1), Nteeth(1), OD_Hcr(1), PartNumber(1), ProfileShift(1), QualityDIN_ISO_AGMA_A(1), RollFinish(1), RollStart(1)
+        ReDim TeethSpanned(1), Tolerance_FB(1), Tolerance_FPA(1), Tolerance_FF(1), Tolerance_FP(1), Tolerance_FR(1), Tolerance_Tct(1), Tolerance_Ttct(1)
+        ReDim TolFalphaT(1), TolFfalphaT(1), TolFHalphaT(1), TolFbetaT(1), TolFfbetaT(1), TolFHbetaT(1), TolFisT(1), TolFisTtt(1), TolfptT(1), TolFpT(1), WholeDepth(1)
+        ReDim BaseTangentMax(1, 2), BaseTangentMin(1, 2), DimensionOverBallsMax(1, 2), DimensionOverBallsMin(1, 2), DimensionOverOneBallMax(1, 2), DimensionOverOneBallMin(1, 2)
+        ReDim ReferenceDiameters(1, 2), Tolerance_Bore(1, 2), Tolerance_shaft(1, 2), Tolerance_Run(1, 2), ErrorMessages(9)
+    End Sub
+
+    ''' <summary>
     ''' These fields are Public and have no initializers, so any code holding the form can
     ''' change them. Each scalar starts at its type default until a calculation or a loaded file
     ''' sets it: 0 for Double and Integer, False for Boolean, Nothing for String.
@@ -95,7 +110,7 @@ Partial Public Class frmGearDimensions
     Public QualityIndexP As Integer
     Public QualityDIN_ISO_AGMA_A() As Integer    'DIN and AGMA Accuracy Quality/Grade
     Public ReferenceDiameters(,) As Double       'Reference Circle in IN                           ! [0] Diameter [2] DiamP [4] Module
-    Public SaveForNext As String                           'Save File String from Write Module
+    Public SaveForNext As String = "LastDimensionRun.txt"  'Save File String from Write Module
     ''' <summary>
     ''' Holds Nothing until assigned. Members such as Length or Split called on Nothing throw,
     ''' but VB string functions such as Len return 0 for Nothing.
