@@ -287,12 +287,12 @@ Partial Class frmGearDimensions
         '
         Me.gbUnits.Controls.Add(Me.rbEnglish)
         Me.gbUnits.Controls.Add(Me.rbMetric)
-        Me.gbUnits.Visible = False
         Me.gbUnits.Location = New System.Drawing.Point(1020, 26)
         Me.gbUnits.Name = "gbUnits"
         Me.gbUnits.Size = New System.Drawing.Size(150, 42)
         Me.gbUnits.TabIndex = 7
         Me.gbUnits.Text = "Units"
+        Me.gbUnits.Visible = False
         '
         'rbEnglish
         '
@@ -404,20 +404,20 @@ Partial Class frmGearDimensions
         '
         'lblSlash
         '
-        Me.lblSlash.Visible = False
         Me.lblSlash.Location = New System.Drawing.Point(196, 45)
         Me.lblSlash.Name = "lblSlash"
         Me.lblSlash.Size = New System.Drawing.Size(8, 16)
         Me.lblSlash.TabIndex = 4
         Me.lblSlash.Text = "/"
+        Me.lblSlash.Visible = False
         '
         'txtDiametralPitchStub
         '
-        Me.txtDiametralPitchStub.Visible = False
         Me.txtDiametralPitchStub.Location = New System.Drawing.Point(205, 42)
         Me.txtDiametralPitchStub.Name = "txtDiametralPitchStub"
         Me.txtDiametralPitchStub.Size = New System.Drawing.Size(30, 20)
         Me.txtDiametralPitchStub.TabIndex = 5
+        Me.txtDiametralPitchStub.Visible = False
         '
         'rbCircularPitchMm
         '
@@ -579,12 +579,12 @@ Partial Class frmGearDimensions
         Me.gbHelixAngle.Controls.Add(Me.gbHelixAngleSec)
         Me.gbHelixAngle.Controls.Add(Me.chkCalculateHelixAngle)
         Me.gbHelixAngle.Controls.Add(Me.gbPinionHand)
-        Me.gbHelixAngle.Visible = False
         Me.gbHelixAngle.Location = New System.Drawing.Point(10, 488)
         Me.gbHelixAngle.Name = "gbHelixAngle"
         Me.gbHelixAngle.Size = New System.Drawing.Size(240, 140)
         Me.gbHelixAngle.TabIndex = 13
         Me.gbHelixAngle.Text = "Helix Angle"
+        Me.gbHelixAngle.Visible = False
         '
         'gbHelixAngleDeg
         '
@@ -636,12 +636,12 @@ Partial Class frmGearDimensions
         '
         'chkCalculateHelixAngle
         '
-        Me.chkCalculateHelixAngle.Visible = False
         Me.chkCalculateHelixAngle.Location = New System.Drawing.Point(10, 62)
         Me.chkCalculateHelixAngle.Name = "chkCalculateHelixAngle"
         Me.chkCalculateHelixAngle.Size = New System.Drawing.Size(225, 20)
         Me.chkCalculateHelixAngle.TabIndex = 3
         Me.chkCalculateHelixAngle.Text = "Calculate from center distance"
+        Me.chkCalculateHelixAngle.Visible = False
         '
         'gbPinionHand
         '
@@ -800,12 +800,12 @@ Partial Class frmGearDimensions
         Me.gbSpecialBacklash.Controls.Add(Me.txtSpecialBklashMin)
         Me.gbSpecialBacklash.Controls.Add(Me.lblMaximumBacklash)
         Me.gbSpecialBacklash.Controls.Add(Me.txtSpecialBklashMax)
-        Me.gbSpecialBacklash.Visible = False
         Me.gbSpecialBacklash.Location = New System.Drawing.Point(8, 122)
         Me.gbSpecialBacklash.Name = "gbSpecialBacklash"
         Me.gbSpecialBacklash.Size = New System.Drawing.Size(214, 70)
         Me.gbSpecialBacklash.TabIndex = 8
         Me.gbSpecialBacklash.Text = "Special Backlash"
+        Me.gbSpecialBacklash.Visible = False
         '
         'lblMinimumBacklash
         '
@@ -867,11 +867,11 @@ Partial Class frmGearDimensions
         '
         'txtNonStandardCD
         '
-        Me.txtNonStandardCD.Visible = False
         Me.txtNonStandardCD.Location = New System.Drawing.Point(125, 40)
         Me.txtNonStandardCD.Name = "txtNonStandardCD"
         Me.txtNonStandardCD.Size = New System.Drawing.Size(80, 20)
         Me.txtNonStandardCD.TabIndex = 2
+        Me.txtNonStandardCD.Visible = False
         '
         'rbCalculateCD
         '
@@ -901,12 +901,12 @@ Partial Class frmGearDimensions
         '
         'rbLACR
         '
-        Me.rbLACR.Visible = False
         Me.rbLACR.Location = New System.Drawing.Point(10, 38)
         Me.rbLACR.Name = "rbLACR"
         Me.rbLACR.Size = New System.Drawing.Size(200, 20)
         Me.rbLACR.TabIndex = 1
         Me.rbLACR.Text = "High contact ratio (HCR)"
+        Me.rbLACR.Visible = False
         '
         'btnCalculateDimensions
         '
@@ -1060,11 +1060,11 @@ Partial Class frmGearDimensions
         '
         'txtSpecifiedProfileShiftP
         '
-        Me.txtSpecifiedProfileShiftP.Visible = False
         Me.txtSpecifiedProfileShiftP.Location = New System.Drawing.Point(200, 54)
         Me.txtSpecifiedProfileShiftP.Name = "txtSpecifiedProfileShiftP"
         Me.txtSpecifiedProfileShiftP.Size = New System.Drawing.Size(70, 20)
         Me.txtSpecifiedProfileShiftP.TabIndex = 3
+        Me.txtSpecifiedProfileShiftP.Visible = False
         '
         'rbStandardProfileShiftP
         '
@@ -1092,21 +1092,21 @@ Partial Class frmGearDimensions
         '
         'lblExistingMeasurementsP
         '
-        Me.lblExistingMeasurementsP.Visible = False
         Me.lblExistingMeasurementsP.Location = New System.Drawing.Point(10, 140)
         Me.lblExistingMeasurementsP.Name = "lblExistingMeasurementsP"
         Me.lblExistingMeasurementsP.Size = New System.Drawing.Size(290, 16)
         Me.lblExistingMeasurementsP.TabIndex = 7
         Me.lblExistingMeasurementsP.Text = "Measurements of the existing pinion"
+        Me.lblExistingMeasurementsP.Visible = False
         '
         'rbBallDimensionP
         '
-        Me.rbBallDimensionP.Visible = False
         Me.rbBallDimensionP.Location = New System.Drawing.Point(10, 158)
         Me.rbBallDimensionP.Name = "rbBallDimensionP"
         Me.rbBallDimensionP.Size = New System.Drawing.Size(200, 20)
         Me.rbBallDimensionP.TabIndex = 8
         Me.rbBallDimensionP.Text = "Dimension over balls"
+        Me.rbBallDimensionP.Visible = False
         '
         'gbBallDimensionsP
         '
@@ -1114,12 +1114,12 @@ Partial Class frmGearDimensions
         Me.gbBallDimensionsP.Controls.Add(Me.txtDimensionOverPinsExistingP)
         Me.gbBallDimensionsP.Controls.Add(Me.lblBallDiaP)
         Me.gbBallDimensionsP.Controls.Add(Me.txtBallDiaKnownP)
-        Me.gbBallDimensionsP.Visible = False
         Me.gbBallDimensionsP.Location = New System.Drawing.Point(24, 178)
         Me.gbBallDimensionsP.Name = "gbBallDimensionsP"
         Me.gbBallDimensionsP.Size = New System.Drawing.Size(282, 48)
         Me.gbBallDimensionsP.TabIndex = 9
         Me.gbBallDimensionsP.Text = ""
+        Me.gbBallDimensionsP.Visible = False
         '
         'lblDimensionOverBallsP
         '
@@ -1153,12 +1153,12 @@ Partial Class frmGearDimensions
         '
         'rbBaseTanDimensionKnownP
         '
-        Me.rbBaseTanDimensionKnownP.Visible = False
         Me.rbBaseTanDimensionKnownP.Location = New System.Drawing.Point(10, 230)
         Me.rbBaseTanDimensionKnownP.Name = "rbBaseTanDimensionKnownP"
         Me.rbBaseTanDimensionKnownP.Size = New System.Drawing.Size(200, 20)
         Me.rbBaseTanDimensionKnownP.TabIndex = 10
         Me.rbBaseTanDimensionKnownP.Text = "Base tangent"
+        Me.rbBaseTanDimensionKnownP.Visible = False
         '
         'gbBaseTanDimensionsP
         '
@@ -1166,12 +1166,12 @@ Partial Class frmGearDimensions
         Me.gbBaseTanDimensionsP.Controls.Add(Me.txtBaseTangentKnownP)
         Me.gbBaseTanDimensionsP.Controls.Add(Me.lblTeethSpannedP)
         Me.gbBaseTanDimensionsP.Controls.Add(Me.txtKnownTeethSpannedP)
-        Me.gbBaseTanDimensionsP.Visible = False
         Me.gbBaseTanDimensionsP.Location = New System.Drawing.Point(24, 250)
         Me.gbBaseTanDimensionsP.Name = "gbBaseTanDimensionsP"
         Me.gbBaseTanDimensionsP.Size = New System.Drawing.Size(282, 48)
         Me.gbBaseTanDimensionsP.TabIndex = 11
         Me.gbBaseTanDimensionsP.Text = ""
+        Me.gbBaseTanDimensionsP.Visible = False
         '
         'lblBaseTanDimenP
         '
@@ -1221,12 +1221,12 @@ Partial Class frmGearDimensions
         '
         'rbNoCrownP
         '
+        Me.rbNoCrownP.Checked = True
         Me.rbNoCrownP.Location = New System.Drawing.Point(10, 16)
         Me.rbNoCrownP.Name = "rbNoCrownP"
         Me.rbNoCrownP.Size = New System.Drawing.Size(70, 20)
         Me.rbNoCrownP.TabIndex = 0
         Me.rbNoCrownP.Text = "None"
-        Me.rbNoCrownP.Checked = True
         '
         'rbCrownDefaultP
         '
@@ -1308,11 +1308,11 @@ Partial Class frmGearDimensions
         '
         'txtInspectionBallDiameterP
         '
-        Me.txtInspectionBallDiameterP.Visible = False
         Me.txtInspectionBallDiameterP.Location = New System.Drawing.Point(220, 16)
         Me.txtInspectionBallDiameterP.Name = "txtInspectionBallDiameterP"
         Me.txtInspectionBallDiameterP.Size = New System.Drawing.Size(70, 20)
         Me.txtInspectionBallDiameterP.TabIndex = 1
+        Me.txtInspectionBallDiameterP.Visible = False
         '
         'chkInspectionBaseTanTeethSpannedP
         '
@@ -1324,11 +1324,11 @@ Partial Class frmGearDimensions
         '
         'txtInspTeethSpannedP
         '
-        Me.txtInspTeethSpannedP.Visible = False
         Me.txtInspTeethSpannedP.Location = New System.Drawing.Point(220, 40)
         Me.txtInspTeethSpannedP.Name = "txtInspTeethSpannedP"
         Me.txtInspTeethSpannedP.Size = New System.Drawing.Size(70, 20)
         Me.txtInspTeethSpannedP.TabIndex = 3
+        Me.txtInspTeethSpannedP.Visible = False
         '
         'gbTolForP
         '
@@ -1357,12 +1357,12 @@ Partial Class frmGearDimensions
         'gbAddendumP
         '
         Me.gbAddendumP.Controls.Add(Me.txtHCRAddendumP)
-        Me.gbAddendumP.Visible = False
         Me.gbAddendumP.Location = New System.Drawing.Point(214, 576)
         Me.gbAddendumP.Name = "gbAddendumP"
         Me.gbAddendumP.Size = New System.Drawing.Size(108, 46)
         Me.gbAddendumP.TabIndex = 12
         Me.gbAddendumP.Text = "HCR O.D."
+        Me.gbAddendumP.Visible = False
         '
         'txtHCRAddendumP
         '
@@ -1499,11 +1499,11 @@ Partial Class frmGearDimensions
         '
         'txtSpecifiedProfileShiftG
         '
-        Me.txtSpecifiedProfileShiftG.Visible = False
         Me.txtSpecifiedProfileShiftG.Location = New System.Drawing.Point(200, 54)
         Me.txtSpecifiedProfileShiftG.Name = "txtSpecifiedProfileShiftG"
         Me.txtSpecifiedProfileShiftG.Size = New System.Drawing.Size(70, 20)
         Me.txtSpecifiedProfileShiftG.TabIndex = 3
+        Me.txtSpecifiedProfileShiftG.Visible = False
         '
         'rbStandardProfileShiftG
         '
@@ -1531,21 +1531,21 @@ Partial Class frmGearDimensions
         '
         'lblExistingMeasurementsG
         '
-        Me.lblExistingMeasurementsG.Visible = False
         Me.lblExistingMeasurementsG.Location = New System.Drawing.Point(10, 140)
         Me.lblExistingMeasurementsG.Name = "lblExistingMeasurementsG"
         Me.lblExistingMeasurementsG.Size = New System.Drawing.Size(290, 16)
         Me.lblExistingMeasurementsG.TabIndex = 7
         Me.lblExistingMeasurementsG.Text = "Measurements of the existing gear"
+        Me.lblExistingMeasurementsG.Visible = False
         '
         'rbBallDimensionG
         '
-        Me.rbBallDimensionG.Visible = False
         Me.rbBallDimensionG.Location = New System.Drawing.Point(10, 158)
         Me.rbBallDimensionG.Name = "rbBallDimensionG"
         Me.rbBallDimensionG.Size = New System.Drawing.Size(200, 20)
         Me.rbBallDimensionG.TabIndex = 8
         Me.rbBallDimensionG.Text = "Dimension over balls"
+        Me.rbBallDimensionG.Visible = False
         '
         'gbBallDimensionsG
         '
@@ -1553,12 +1553,12 @@ Partial Class frmGearDimensions
         Me.gbBallDimensionsG.Controls.Add(Me.txtDimensionOverPinsExistingG)
         Me.gbBallDimensionsG.Controls.Add(Me.lblBallDiaG)
         Me.gbBallDimensionsG.Controls.Add(Me.txtBallDiaKnownG)
-        Me.gbBallDimensionsG.Visible = False
         Me.gbBallDimensionsG.Location = New System.Drawing.Point(24, 178)
         Me.gbBallDimensionsG.Name = "gbBallDimensionsG"
         Me.gbBallDimensionsG.Size = New System.Drawing.Size(282, 48)
         Me.gbBallDimensionsG.TabIndex = 9
         Me.gbBallDimensionsG.Text = ""
+        Me.gbBallDimensionsG.Visible = False
         '
         'lblDimensionOverBallsG
         '
@@ -1592,12 +1592,12 @@ Partial Class frmGearDimensions
         '
         'rbBaseTanDimensionKnownG
         '
-        Me.rbBaseTanDimensionKnownG.Visible = False
         Me.rbBaseTanDimensionKnownG.Location = New System.Drawing.Point(10, 230)
         Me.rbBaseTanDimensionKnownG.Name = "rbBaseTanDimensionKnownG"
         Me.rbBaseTanDimensionKnownG.Size = New System.Drawing.Size(200, 20)
         Me.rbBaseTanDimensionKnownG.TabIndex = 10
         Me.rbBaseTanDimensionKnownG.Text = "Base tangent"
+        Me.rbBaseTanDimensionKnownG.Visible = False
         '
         'gbBaseTanDimensionsG
         '
@@ -1605,12 +1605,12 @@ Partial Class frmGearDimensions
         Me.gbBaseTanDimensionsG.Controls.Add(Me.txtBaseTangentKnownG)
         Me.gbBaseTanDimensionsG.Controls.Add(Me.lblTeethSpannedG)
         Me.gbBaseTanDimensionsG.Controls.Add(Me.txtKnownTeethSpannedG)
-        Me.gbBaseTanDimensionsG.Visible = False
         Me.gbBaseTanDimensionsG.Location = New System.Drawing.Point(24, 250)
         Me.gbBaseTanDimensionsG.Name = "gbBaseTanDimensionsG"
         Me.gbBaseTanDimensionsG.Size = New System.Drawing.Size(282, 48)
         Me.gbBaseTanDimensionsG.TabIndex = 11
         Me.gbBaseTanDimensionsG.Text = ""
+        Me.gbBaseTanDimensionsG.Visible = False
         '
         'lblBaseTanDimenG
         '
@@ -1660,12 +1660,12 @@ Partial Class frmGearDimensions
         '
         'rbNoCrownG
         '
+        Me.rbNoCrownG.Checked = True
         Me.rbNoCrownG.Location = New System.Drawing.Point(10, 16)
         Me.rbNoCrownG.Name = "rbNoCrownG"
         Me.rbNoCrownG.Size = New System.Drawing.Size(70, 20)
         Me.rbNoCrownG.TabIndex = 0
         Me.rbNoCrownG.Text = "None"
-        Me.rbNoCrownG.Checked = True
         '
         'rbCrownDefaultG
         '
@@ -1747,11 +1747,11 @@ Partial Class frmGearDimensions
         '
         'txtInspectionBallDiameterG
         '
-        Me.txtInspectionBallDiameterG.Visible = False
         Me.txtInspectionBallDiameterG.Location = New System.Drawing.Point(220, 16)
         Me.txtInspectionBallDiameterG.Name = "txtInspectionBallDiameterG"
         Me.txtInspectionBallDiameterG.Size = New System.Drawing.Size(70, 20)
         Me.txtInspectionBallDiameterG.TabIndex = 1
+        Me.txtInspectionBallDiameterG.Visible = False
         '
         'chkInspectionBaseTanTeethSpannedG
         '
@@ -1763,11 +1763,11 @@ Partial Class frmGearDimensions
         '
         'txtInspTeethSpannedG
         '
-        Me.txtInspTeethSpannedG.Visible = False
         Me.txtInspTeethSpannedG.Location = New System.Drawing.Point(220, 40)
         Me.txtInspTeethSpannedG.Name = "txtInspTeethSpannedG"
         Me.txtInspTeethSpannedG.Size = New System.Drawing.Size(70, 20)
         Me.txtInspTeethSpannedG.TabIndex = 3
+        Me.txtInspTeethSpannedG.Visible = False
         '
         'gbTolForG
         '
@@ -1796,12 +1796,12 @@ Partial Class frmGearDimensions
         'gbAddendumG
         '
         Me.gbAddendumG.Controls.Add(Me.txtHCRAddendumG)
-        Me.gbAddendumG.Visible = False
         Me.gbAddendumG.Location = New System.Drawing.Point(214, 576)
         Me.gbAddendumG.Name = "gbAddendumG"
         Me.gbAddendumG.Size = New System.Drawing.Size(108, 46)
         Me.gbAddendumG.TabIndex = 12
         Me.gbAddendumG.Text = "HCR O.D."
+        Me.gbAddendumG.Visible = False
         '
         'txtHCRAddendumG
         '
