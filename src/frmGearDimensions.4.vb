@@ -731,8 +731,10 @@ Partial Public Class frmGearDimensions
     End Sub
 
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles ExitToolStripMenuItem.Click
-        ' Application.Exit closes every open form of the application, not just this one.
+        ' Application.Exit closes every open form of the application, not just this one; End then
+        ' ends the program, which Mono's Application.Exit leaves running when called from a dialog.
         Application.Exit()
+        End
     End Sub
 
     Private Sub optStandardCD_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbStandardCD.CheckedChanged
