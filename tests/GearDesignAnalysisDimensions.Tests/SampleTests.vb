@@ -39,4 +39,16 @@ Public Class SampleTests
             Assert.Contains("B-1 Load/Life values", Output)
         Next
     End Sub
+
+    <Fact>
+    Public Sub GearDimensionsSamplesLoadAndCalculate()
+        StartInNewFolder()
+        For Each Sample In {({"01", "* External Gear * G-3047 (ISO) Module", "Ctr. Dist  100.151"}),
+                            ({"02", "* Internal Gear * R-1084 AGMA Diametral Pitch Helical", "Ctr. Dist   3.1058"}),
+                            ({"03", "* Rack * R-2500 (DIN) Module Spur Rack", "Rack Pitch Line  22.000"})}
+            Dim Output As String = Regression("Sample-Dimension" & Sample(0) & ".txt", Sub() Call New frmGearDimensions().Show())
+            Assert.Contains(Sample(1), Output)
+            Assert.Contains(Sample(2), Output)
+        Next
+    End Sub
 End Class
