@@ -25,15 +25,7 @@ Public Class GearDesignTests
     End Function
 
     Private Function Regression(InputFile As String) As String()
-        ReversionTest = True
-        ReversionFileDataInput = InputFile
-        Try
-            Call New frmGearDesign().Show()
-        Finally
-            ReversionTest = False
-            ReversionFileDataInput = Nothing
-        End Try
-        Return File.ReadAllLines(InputFile.Replace("Input", "Output"))
+        Return TestFolders.Regression(InputFile, Sub() Call New frmGearDesign().Show()).Split({vbCrLf, vbLf}, StringSplitOptions.None)
     End Function
 
     ''' <summary>The numbers on the report line that starts with Label.</summary>

@@ -270,16 +270,9 @@ Public Class GearLifeTests
         Directory.CreateDirectory(Folder & "Input")
         Directory.CreateDirectory(Folder & "Output")
         File.Copy(Folder & "LastAnalysisRun.txt", Path.Combine(Folder & "Input", "spur.txt"))
-        ProjectParameters.ReversionTest = True
-        ProjectParameters.ReversionFileDataInput = Path.Combine(Folder & "Input", "spur.txt")
-        Try
-            Dim Form As New frmGearLife
-            Form.Show()
-            Assert.True(Form.IsDisposed)
-        Finally
-            ProjectParameters.ReversionTest = False
-        End Try
-        Dim Output As String = File.ReadAllText(Path.Combine(Folder & "Output", "spur.txt"))
+        Dim Form As New frmGearLife
+        Dim Output As String = Regression(Path.Combine(Folder & "Input", "spur.txt"), AddressOf Form.Show)
+        Assert.True(Form.IsDisposed)
         Assert.StartsWith("""InputDataForGearAnalysis", Output)
         Assert.Contains("Circular Pitch   .  .  .  .  .  .  .  .  .  .    15.708 mm", Output)
         Assert.Contains("""B-1 Load/Life values""", Output)

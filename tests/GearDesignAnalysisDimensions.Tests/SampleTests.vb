@@ -4,27 +4,19 @@
 ''' </summary>
 Public Class SampleTests
     ''' <summary>Runs a window on a copy of a shipped sample; returns the Output file it wrote.</summary>
-    Private Function Regression(Sample As String, Open As Action) As String
+    Private Function RunSample(Sample As String, Open As Action) As String
         Directory.CreateDirectory(DataFile & "Input")
         Directory.CreateDirectory(DataFile & "Output")
         Dim InputFile As String = Path.Combine(DataFile & "Input", Sample)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sample Input", Sample), InputFile, True)
-        ReversionTest = True
-        ReversionFileDataInput = InputFile
-        Try
-            Open()
-        Finally
-            ReversionTest = False
-            ReversionFileDataInput = Nothing
-        End Try
-        Return File.ReadAllText(InputFile.Replace("Input", "Output"))
+        Return Regression(InputFile, Open)
     End Function
 
     <Fact>
     Public Sub GearDesignSamplesLoadAndCalculate()
         StartInNewFolder()
         For Each Sample In {({"01", "Spur"}), ({"02", "Helical"}), ({"03", "Spiral Bevel"})}
-            Dim Output As String = Regression("Sample-Design" & Sample(0) & ".txt", Sub() Call New frmGearDesign().Show())
+            Dim Output As String = RunSample("Sample-Design" & Sample(0) & ".txt", Sub() Call New frmGearDesign().Show())
             Assert.Contains("Gear Type is " & Sample(1) & """", Output)
             Assert.Contains("Ratio - Actual", Output)
         Next
@@ -34,7 +26,7 @@ Public Class SampleTests
     Public Sub GearLifeSamplesLoadAndCalculate()
         StartInNewFolder()
         For Each Sample In {({"01", "External Spur Gear"}), ({"02", "External Helical Gear"}), ({"03", "Spiral Bevel Gear"})}
-            Dim Output As String = Regression("Sample-Analysis" & Sample(0) & ".txt", Sub() Call New frmGearLife().Show())
+            Dim Output As String = RunSample("Sample-Analysis" & Sample(0) & ".txt", Sub() Call New frmGearLife().Show())
             Assert.Contains("""" & Sample(1), Output)
             Assert.Contains("B-1 Load/Life values", Output)
         Next
@@ -46,7 +38,7 @@ Public Class SampleTests
         For Each Sample In {({"01", "* External Gear * G-3047 (ISO) Module", "Ctr. Dist  100.151"}),
                             ({"02", "* Internal Gear * R-1084 AGMA Diametral Pitch Helical", "Ctr. Dist   3.1058"}),
                             ({"03", "* Rack * R-2500 (DIN) Module Spur Rack", "Rack Pitch Line  22.000"})}
-            Dim Output As String = Regression("Sample-Dimension" & Sample(0) & ".txt", Sub() Call New frmGearDimensions().Show())
+            Dim Output As String = RunSample("Sample-Dimension" & Sample(0) & ".txt", Sub() Call New frmGearDimensions().Show())
             Assert.Contains(Sample(1), Output)
             Assert.Contains(Sample(2), Output)
         Next

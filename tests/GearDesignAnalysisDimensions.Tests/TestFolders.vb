@@ -12,4 +12,21 @@ Module TestFolders
         StartUp()
         Return ProjectParameters.DataFile
     End Function
+
+    ''' <summary>
+    ''' Regression mode, as "/R InputFile" runs it: Open shows the window, whose Load reads the
+    ''' file, calculates, writes the Output file (the path with "Input" replaced by "Output") and
+    ''' closes. Returns that Output file.
+    ''' </summary>
+    Function Regression(InputFile As String, Open As Action) As String
+        ProjectParameters.ReversionTest = True
+        ProjectParameters.ReversionFileDataInput = InputFile
+        Try
+            Open()
+        Finally
+            ProjectParameters.ReversionTest = False
+            ProjectParameters.ReversionFileDataInput = Nothing
+        End Try
+        Return File.ReadAllText(InputFile.Replace("Input", "Output"))
+    End Function
 End Module
