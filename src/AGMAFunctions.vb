@@ -567,9 +567,10 @@ Module AGMAFunctions
                     Rb2 = R2 * Math.Cos(phi_nrRad)
                     Ro2 = R2 + 1
                     C6n = (Rb2 + Rb1) * Math.Tan(phi_nrRad)
-                    C1n = C6n - Math.Sqrt(Ro2 ^ 2 - Rb2 ^ 2)
+                    ' Each member's load point is one normal base pitch inside its mate's tip contact.
+                    If PorG = 0 Then C1n = C6n - Math.Sqrt(Ro2 ^ 2 - Rb2 ^ 2) Else C1n = C6n - Math.Sqrt(Ro1 ^ 2 - Rb1 ^ 2)
                     C4n = C1n + pN
-                    tanPhiNW = C4n / Rb1
+                    tanPhiNW = C4n / Rnb
                 Else
                     tanPhiNW = Math.Sqrt((Rno / Rnb) ^ 2 - 1)
                 End If

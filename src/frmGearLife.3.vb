@@ -326,6 +326,7 @@ Partial Public Class frmGearLife
             Input(filenr, Hours(2))
             Input(filenr, Hours(3))
             Input(filenr, Hours(4))
+            txtHoursOfLife.Text = Format(Hours(0), "#,##0.")
             Input(filenr, txtDPStub.Text)
             Input(filenr, txtConeDist.Text)
             ' These are the last fields. A file ending before them raises an error at end of file,

@@ -178,6 +178,37 @@ Public Class GearLifeTests
         Assert.Equal(Alone, Row(Calculate(Form), "100,000"))
     End Sub
 
+    ''' <summary>Samples > Sample 1, opened after a 30,000 h run, rates the sample's own five lives.</summary>
+    <Fact>
+    Public Sub SampleLivesAreRated()
+        StartInNewFolder()
+        Dim Form As frmGearLife = SpurWindow()
+        Form.txtHoursOfLife.Text = "30,000"
+        Calculate(Form)
+        Answering(AddressOf Form.Sample01ToolStripMenuItem.PerformClick)
+        Assert.Equal("100,000", Form.txtHoursOfLife.Text)
+        Dim Report As String = Calculate(Form)
+        Assert.True(Row(Report, "100,000")(0) > 0)
+        Assert.True(Row(Report, "5,000")(0) > 0)
+    End Sub
+
+    ''' <summary>
+    ''' Helical pairs with an axial contact ratio of 1 (b sin 30 deg = pi m): equal teeth get equal
+    ''' bending factors J, and the gear of 26/135 keeps a J below 1.
+    ''' </summary>
+    <Fact>
+    Public Sub NarrowHelicalGearTakesItsOwnLoadPoint()
+        StartInNewFolder()
+        Dim Form As frmGearLife = SpurWindow()
+        Form.rbHelical.Checked = True : Form.txtHelixAngleDeg.Text = "30" : Form.txtPressureAngleDeg.Text = "14.5"
+        Form.txtModule.Text = "2" : Form.txtFaceWidth.Text = "12.566" : Form.txtNrOfTeethPinion.Text = "26" : Form.txtNrOfTeethGear.Text = "26"
+        Dim J As Double() = Row(Calculate(Form), "YJ - Geometry Factor - bending 6.2")
+        Assert.Equal(J(0), J(1))
+        Form.txtNrOfTeethGear.Text = "135"
+        J = Row(Calculate(Form), "YJ - Geometry Factor - bending 6.2")
+        Assert.InRange(J(1), J(0), 1)
+    End Sub
+
     <Fact>
     Public Sub FileMenuKeepsTheLastRun()
         Dim Folder As String = StartInNewFolder()

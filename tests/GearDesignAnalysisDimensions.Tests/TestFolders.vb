@@ -29,4 +29,23 @@ Module TestFolders
         End Try
         Return File.ReadAllText(InputFile.Replace("Input", "Output"))
     End Function
+
+    ''' <summary>
+    ''' Runs Act as a user who answers each message box it shows with OK (the program's plain
+    ''' MsgBox calls wait for a user).
+    ''' </summary>
+    Sub Answering(Act As Action)
+        Dim Answer As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler Answer.Tick, Sub()
+                                    For Each Dialog As Windows.Forms.Form In Windows.Forms.Application.OpenForms
+                                        If Dialog.Modal Then Dialog.DialogResult = Windows.Forms.DialogResult.OK : Exit For
+                                    Next
+                                End Sub
+        Answer.Start()
+        Try
+            Act()
+        Finally
+            Answer.Dispose()
+        End Try
+    End Sub
 End Module
