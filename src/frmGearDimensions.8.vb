@@ -32,13 +32,13 @@ Partial Public Class frmGearDimensions
 
         ElseIf rbDiametralPitch.Checked Then
             '-------------------update DiametralPitch------------------
-            txtDiametralPitch.Text = txtDiametralPitch.Text
+            DiametralPitchChosen()
         ElseIf rbCircularPitchMm.Checked Then
             '-------------------update rbCircularPitchMm------------------
-            txtCircularPitchMM.Text = txtCircularPitchMM.Text
+            CircularPitchMMChosen()
         ElseIf rbCircularPitchIn.Checked Then
             '-------------------update  rbCircularPitchIn------------------
-            txtCircularPitchIN.Text = txtCircularPitchIN.Text
+            CircularPitchInChosen()
         End If
     End Sub
 

@@ -134,6 +134,25 @@ Public Class DimensionsTests
     End Sub
 
     ''' <summary>
+    ''' Circular pitch 10 mm given at helix 15 deg, then the helix changed to 20 deg: the module
+    ''' follows the pitch, 10 cos 20 deg / pi = 2.991, and d = z m / cos 20 deg with the module the box
+    ''' shows (63.659; the stale 3.075 gave 65.447).
+    ''' </summary>
+    <Fact>
+    Public Sub HelixChangeRecalculatesTheModuleFromTheGivenPitch()
+        Dim R As String = Report(Sub(F)
+                                     F.rbCircularPitchMm.Checked = True
+                                     F.txtCircularPitchMM.Text = "10"
+                                     F.rbHelical.Checked = True
+                                     F.txtHelixAngleDeg.Text = "15"
+                                     F.txtHelixAngleDeg.Text = "20"
+                                     Assert.Equal("2.991", F.txtModule.Text)
+                                     Pair(F, "20", "40", "20")
+                                 End Sub)
+        Assert.Equal(20 * 2.991 / Math.Cos(20 * Math.PI / 180), Nums(R, "Pitch Diameter (Ref.)")(0), 0.001)
+    End Sub
+
+    ''' <summary>
     ''' DIN 3963, circular pitch 15.708 mm (m = 5) against a rack: the pinion page has the DIN
     ''' tolerance lines, the rack page says ISO is used; pinion centre to pitch line = z m / 2 = 50.
     ''' </summary>
