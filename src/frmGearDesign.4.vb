@@ -1111,6 +1111,8 @@ Partial Public Class frmGearDesign
         Next
 
         If GearType = 1 Or GearType = 2 Then 'Spur, helical
+            ' The pitch diameters are those of the final tooth counts in every sizing option.
+            D = NTI(0) / N / Math.Cos(HelixAng * DegToRad)
             Rv8 = NTI(1) / NTI(0)
             SA = ("Pinion Pitch Diameter ".PadRight(35) & Format(D, "0.000") & "-in").PadRight(55) &
                  Format(25.4 * D, "0.00").PadLeft(6) & "-mm"

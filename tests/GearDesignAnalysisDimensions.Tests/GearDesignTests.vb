@@ -52,7 +52,8 @@ Public Class GearDesignTests
 
     ''' <summary>
     ''' Ratio 2.9 rounds the gear's teeth, so both diameter columns must follow the actual ratio;
-    ''' a specified centre distance or face width is what the pair gets.
+    ''' a specified centre distance or face width is what the pair gets, and the pitch diameters are
+    ''' those of the chosen teeth and module.
     ''' </summary>
     <Theory>
     <InlineData("spur", "module", "150", "")>
@@ -83,6 +84,9 @@ Public Class GearDesignTests
         Assert.NotEqual(2.9, Ratio)
         Assert.Equal(Gear(0) * 25.4, Gear(1), 0.02)
         Assert.Equal(Pinion(1) * Ratio, Gear(1), 0.1)
+        ' Pitch diameter z mn / cos beta of the chosen pair.
+        Dim Helix As Double = If(Type = "helical", Values(Report, "Helix Angle is")(0), 0) * Math.PI / 180
+        Assert.Equal(Values(Report, "Number of teeth - Pinion")(0) * Values(Report, "Diametral Pitch/Module")(1) / Math.Cos(Helix), Pinion(1), 0.02)
         If CD <> "" Then Assert.Equal(Val(CD), Values(Report, "Center Distance - Actual")(If(Sizing.EndsWith("DP 10"), 0, 1)), Val(CD) * 0.002)
         If FW <> "" Then Assert.Equal(Val(FW), Values(Report, "Face Width")(1))
     End Sub
