@@ -207,10 +207,6 @@ Partial Public Class frmGearLife
             fileDataName = ""
         End If
 
-        ' This is done after any restore, so a file's Hours(0) takes precedence over the default.
-        ' It is shown with thousands separators and no decimals.
-        txtHoursOfLife.Text = Format(Hours(0), "#,##0.")
-
     End Sub
     Private Sub OpenToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OpenToolStripMenuItem.Click
         Dim Temp As String
@@ -326,7 +322,6 @@ Partial Public Class frmGearLife
             Input(filenr, Hours(2))
             Input(filenr, Hours(3))
             Input(filenr, Hours(4))
-            txtHoursOfLife.Text = Format(Hours(0), "#,##0.")
             Input(filenr, txtDPStub.Text)
             Input(filenr, txtConeDist.Text)
             ' These are the last fields. A file ending before them raises an error at end of file,
@@ -351,6 +346,9 @@ Partial Public Class frmGearLife
             rbEnglish.Checked = True
             lblPower.Text = "Power [HP]"
         End If
+        ' This is done after any restore (Load, Open, Samples), so a file's Hours(0) takes
+        ' precedence over the box. It is shown with thousands separators and no decimals.
+        txtHoursOfLife.Text = Format(Hours(0), "#,##0.")
         ' The flag is cleared before SetBackgroundColors runs.
         RestoreAnalysisScreen = False
         SetBackgroundColors()
