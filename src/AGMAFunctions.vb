@@ -86,12 +86,12 @@ Module AGMAFunctions
         Dim SumXns As Double = PGParms.ProfileShift1 + PGParms.ProfileShift2    'Actual sum nondimensional profile shifts
         Dim WTNT As Integer = PGParms.Z1 + PGParms.Z2   'Operating WheelTeeth for center distance 
         Dim Pst As Double = PGParms.alpha_Pt * (Math.PI / 180)  'Actual transverse pressure angle
-        ' With a zero shift sum the involute is unchanged, so Psans = Pn and CDop = CDstd.
-        WTSstuff = 2 * Math.Tan(Pst) * SumXns / WTNT     'Operating pressure angle is function of tooth numbers and shifts
-        WTSstuff = Involute(Pn) + WTSstuff
+        ' With a zero shift sum the involute is unchanged, so Psans = Pst and CDop = CDstd.
+        WTSstuff = 2 * Math.Tan(Pn) * SumXns / WTNT     'Operating pressure angle is function of tooth numbers and shifts
+        WTSstuff = Involute(Pst) + WTSstuff
         Psans = InverseInvolute(WTSstuff)
 
-        CDop = CDstd * Math.Cos(Pn) / Math.Cos(Psans)  'operating center distance
+        CDop = CDstd * Math.Cos(Pst) / Math.Cos(Psans)  'operating center distance
 
         Return CDop
 
@@ -234,7 +234,7 @@ Module AGMAFunctions
     Function PhiTOperating(ByRef PGParms As ProjectParameters.GearDesc) As Double
         Dim aw, inv_aw As Double
         Dim alpha_n As Double = PGParms.alpha_N * (Math.PI / 180)          'convert to radians
-        Dim alpha_t As Double = PGParms.alpha_N * (Math.PI / 180)
+        Dim alpha_t As Double = Math.Atan(Math.Tan(alpha_n) / Math.Cos(PGParms.beta * (Math.PI / 180)))
         Dim N1, N2, E1, E2, MTExt As Double
         N1 = PGParms.Z1
         N2 = PGParms.Z2
@@ -242,7 +242,7 @@ Module AGMAFunctions
         E2 = PGParms.ProfileShift2
         If PGParms.MeshType = 1 Then MTExt = -1 Else MTExt = 1
         ' For MeshType 1 the signs flip, so the shift and tooth sums become differences.
-        aw = (2 * Math.Tan(alpha_t)) * (E1 + E2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_n)
+        aw = (2 * Math.Tan(alpha_n)) * (E1 + E2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
         PhiTOperating = InverseInvolute(aw)
     End Function
 

@@ -265,7 +265,7 @@ Module BevelGearSubs
             For itr = 1 To 200
                 lineSq = diagLength ^ 2 - 4 * y_I ^ 2
                 l_b = Math.Sqrt(lineSq)
-                x_I = g_van / 2 + g_van ^ 2 * y_I * Math.Cos(beta_vb) ^ 2 / diagSq + b * g_van * l_b * k_prime * Math.Sin(beta_vb) / lineSq - g_va(1)
+                x_I = g_van / 2 + g_van ^ 2 * y_I * Math.Cos(beta_vb) ^ 2 / diagSq + b * g_van * l_b * k_prime * Math.Sin(beta_vb) / diagSq - g_va(1)
                 Dim rho_I(1) As Double
                 rho_I(0) = rho_t(0) + x_I
                 rho_I(1) = rho_t(1) - x_I
@@ -1257,7 +1257,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 1000 * (48.0 * HRcmin1 + 5980)
+                sigmaflimit = 48.0 * HRcmin1 + 5980
             Case "N"
                 sigmaflimit = 22000.0
             Case "C"
@@ -1270,8 +1270,8 @@ Module BevelGearSubs
         Return sigmaflimit
     End Function
     ''' <summary>
-    ''' Same selection as sigmaFlimFunction. For "T", hardness 300 gives 2.51 * 300 + 220.86 =
-    ''' 973.86; an unlisted type gets 900.
+    ''' Same selection as sigmaFlimFunction. For "T", hardness 300 gives 2.51 * 300 + 203.86 =
+    ''' 956.86; an unlisted type gets 900.
     ''' </summary>
     Public Function sigmaHlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
         Dim HRcmin1 As Integer
@@ -1289,7 +1289,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 2.51 * HRcmin1 + 220.86
+                sigmaflimit = 2.51 * HRcmin1 + 203.86
             Case "N"
                 sigmaflimit = 1000.0
             Case "C"
@@ -1320,7 +1320,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 1000 * (363.6 * HRcmin1 + 29560)
+                sigmaflimit = 363.6 * HRcmin1 + 29560
             Case "N"
                 sigmaflimit = 145000.0
             Case "C"
@@ -1364,7 +1364,7 @@ Module BevelGearSubs
         mn = PGParms.mn_Module / Math.Cos(betam * (Math.PI / 180))
         Ko = TestFactors.Ko
         Kv = TestFactors.Kv
-        Ks = TestFactors.Ks(0)
+        Ks = TestFactors.Ks(PorG)
 
         KYI = TestFactors.Ky(PorG)
         YN = TestFactors.YTheta
@@ -1396,7 +1396,7 @@ Module BevelGearSubs
             End If
         Next
         Ybeta = TestFactors.Ybeta
-        Ks = TestFactors.Ks(0)
+        Ks = TestFactors.Ks(PorG)
         KH_Beta = TestFactors.KHBeta
         Ko = TestFactors.Ko
         d = PGParms.dw1

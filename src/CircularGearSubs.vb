@@ -155,7 +155,7 @@ Module CircularGearSubs
 		KH = TestFactors.KH
 		Ko = TestFactors.Ko
 		Kv = TestFactors.Kv
-		Ks = TestFactors.Ks(0)
+		Ks = TestFactors.Ks(PorG)
 		KY = TestFactors.Ky(PorG)
 		SF_Bending = TestFactors.SF_Bending
 		YTheta = TestFactors.YTheta
