@@ -230,7 +230,7 @@ Partial Module SharedSubroutines
                 TolfptT_Range = (0.3 * GModule_MM + 0.003 * DIN3961_Dia + 5.2) * u ^ (AQual - 5)
                 TolFpT_Range = (0.3 * GModule_MM + 0.03 * DIN3961_Dia + 20) * u ^ (AQual - 5)
             Else
-                TolfptT_Range = (0.3 * GModule_MM + 0.12 * Sqrt(DIN3961_Dia)) * u ^ (AQual - 5)
+                TolfptT_Range = (0.3 * GModule_MM + 0.12 * Sqrt(DIN3961_Dia) + 4) * u ^ (AQual - 5)
                 TolFpT_Range = (0.3 * GModule_MM + 1.25 * Sqrt(DIN3961_Dia) + 7) * u ^ (AQual - 5)
             End If
         End If
@@ -257,8 +257,8 @@ Partial Module SharedSubroutines
             OutOfRange = True
         Else
             TolFalphaT_Range = (3.2 * Sqrt(GModule_MM) + 0.22 * Sqrt(DIN3961_Dia) + 0.7) * u ^ (AQual - 5)
-            TolFfalphaT_Range = (2.0 * Sqrt(GModule_MM) + 0.14 * Sqrt(DIN3961_Dia) + 0.5) * u ^ (AQual - 5)
-            TolFHalphaT_Range = (2.5 * Sqrt(GModule_MM) + 0.17 * Sqrt(DIN3961_Dia) + 0.5) * u ^ (AQual - 5)
+            TolFfalphaT_Range = (2.5 * Sqrt(GModule_MM) + 0.17 * Sqrt(DIN3961_Dia) + 0.5) * u ^ (AQual - 5)
+            TolFHalphaT_Range = (2.0 * Sqrt(GModule_MM) + 0.14 * Sqrt(DIN3961_Dia) + 0.5) * u ^ (AQual - 5)
         End If
 
         If AQual < 2 Or AQual > 11 Or GModule_MM < 0.5 Or GModule_MM > 50 Or NrTeeth_Abs <= 5 Or NrTeeth_Abs > 1000 Or

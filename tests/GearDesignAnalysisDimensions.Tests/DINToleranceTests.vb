@@ -37,4 +37,18 @@ Public Class DINToleranceTests
             ProjectParameters.ReversionTest = False
         End Try
     End Sub
+
+    ''' <summary>
+    ''' AGMA 2015 A5, module 2, 225 teeth, tip 454 so d = 450 mm (over 400): fptT = 0.3 m + 0.12
+    ''' sqrt(d) + 4 = 7.146 um, meeting 0.3 m + 0.003 d + 5.2 at 400; form ffalphaT = 2.5 sqrt(m) +
+    ''' 0.17 sqrt(d) + 0.5 = 7.642 um and slope fHalphaT = 2 sqrt(m) + 0.14 sqrt(d) + 0.5 = 6.298 um.
+    ''' </summary>
+    <Fact>
+    Public Sub AGMA2015PitchFormAndSlopeTolerances()
+        Dim Falpha, Ffalpha, FHalpha, Fbeta, Ffbeta, FHbeta, Fis, Fistt, fpt, Fp As Double
+        CalcTolAGMA2015(0, 0, 225, 5, 454, 2, 20, 0, Falpha, Ffalpha, FHalpha, Fbeta, Ffbeta, FHbeta, Fis, Fistt, fpt, Fp)
+        Assert.Equal(7.146, fpt * 1000, 3)
+        Assert.Equal(7.642, Ffalpha * 1000, 3)
+        Assert.Equal(6.298, FHalpha * 1000, 3)
+    End Sub
 End Class
