@@ -80,8 +80,8 @@ Partial Module SharedSubroutines
 
         D = D + "-ZE".PadRight(16) + strDelemeter + Format(P.ZE, "0.###").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
         D = D + "-Z_I".PadRight(16) + strDelemeter + Format(P.Z_I, "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
-        D = D + "-Zr(pinion)".PadRight(16) + strDelemeter + Format(P.Zr(1), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
-        D = D + "-Zr(Gear)".PadRight(16) + strDelemeter + Format(P.Zr(0), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "-Zr(pinion)".PadRight(16) + strDelemeter + Format(P.Zr(0), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "-Zr(Gear)".PadRight(16) + strDelemeter + Format(P.Zr(1), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
         D = D + "-Zw(pinion)".PadRight(16) + strDelemeter + Format(P.Zw(0), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
         D = D + "-Zw(Gear)".PadRight(16) + strDelemeter + Format(P.Zw(1), "0.000").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
         D = D + "Zxc".PadRight(16) + strDelemeter + Format(P.Zxc, "0.0##").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)

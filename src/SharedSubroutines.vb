@@ -158,7 +158,8 @@ fExitFunction:
 		ProfileShiftEB(0) = CLng(1000 * ProfileShiftEB(0)) / 1000.0
 		ProfileShiftEB(1) = ProfileShiftSum - ProfileShiftEB(0)
 		If ProfileShiftEB(1) < ProfileShiftMin(1) And Not MeshCode = 1 Then
-			ProfileShiftEB(0) = ProfileShiftMin(0)
+			ProfileShiftEB(1) = ProfileShiftMin(1)
+			ProfileShiftEB(0) = ProfileShiftSum - ProfileShiftEB(1)
 			IsPreferredProfileShift = False
 		End If
 		ProfileShiftEB(1) = CLng(1000 * ProfileShiftEB(1)) / 1000.0

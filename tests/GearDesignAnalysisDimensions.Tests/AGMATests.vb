@@ -78,4 +78,31 @@ Public Class AGMATests
         Assert.InRange(sigmaFlimFunction(Parms, 0) * 145.038 / 20380.0, 0.995, 1.005)
         Assert.InRange(sigmaHlimFunction(Parms, 0) * 145.038 / 138640.0, 0.995, 1.005)
     End Sub
+
+    ''' <summary>
+    ''' The factor list puts index 0 on the pinion's row and 1 on the gear's, for Zr as elsewhere.
+    ''' </summary>
+    <Fact>
+    Public Sub FactorListShowsEachMembersZr()
+        Dim Factors As New AGMAFactors
+        Factors.Zr(0) = 1.0 : Factors.Zr(1) = 0.9
+        Dim Text As String = PrintTestfactors(Factors)
+        Assert.Contains("-Zr(pinion)".PadRight(16) & ";" & "1.000".PadLeft(10) & ";", Text)
+        Assert.Contains("-Zr(Gear)".PadRight(16) & ";" & "0.900".PadLeft(10) & ";", Text)
+    End Sub
+
+    ''' <summary>
+    ''' 20/40 teeth, module 2, shift sum -0.5, minima -0.3 and -0.4: u = 2 gives the pinion 0.3 *
+    ''' 0.5 - 0.5 * 0.5 / 1.5 = -0.017, leaving -0.483 for the gear, below its minimum. The gear is
+    ''' raised to -0.4 and the pinion takes -0.1, so the pair keeps its sum.
+    ''' </summary>
+    <Fact>
+    Public Sub PreferredShiftRaisesTheGearToItsMinimum()
+        Dim Shift(1) As Double
+        Dim Preferred As Boolean
+        Kpref(2, 2, -0.5, 60, New Integer() {20, 40}, False, 0, New Double() {-0.3, -0.4}, Shift, Preferred)
+        Assert.False(Preferred)
+        Assert.Equal(-0.4, Shift(1), 9)
+        Assert.Equal(-0.1, Shift(0), 9)
+    End Sub
 End Class
