@@ -324,6 +324,7 @@ Public Class frmAddEditMaterialTable
         ' The printed count comes from the registry, not from the combo list. A missing value
         ' gives -1, so only the heading is printed.
         slmt = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        rKey.Close()
         ProjectParameters.NrOfMaterials = slmt
 
         Dim outfrl As Integer
@@ -443,11 +444,13 @@ Public Class frmAddEditMaterialTable
         Dim j As Integer
         Dim result As MsgBoxResult
         Dim Ht As String
+        Dim Stored As GearMaterial
 
         Dim rKey As RegistryKey
         rKey = Registry.CurrentUser
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         Ten = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        rKey.Close()
         ' A missing registry value gives -1 and an empty table gives 0, and both fall back to the
         ' default table's row count. Row 0 of the table is never read as a material, hence the
         ' minus one.
@@ -544,9 +547,13 @@ Public Class frmAddEditMaterialTable
                 Exit Sub
             End If
 
+            ' The edit is written into the table as it is checked; a refused or cancelled edit puts
+            ' the stored material back.
+            Stored = ProjectParameters.MaterialData(i)
             ProjectParameters.MaterialData(i).Name = txtMaterialName.Text
             If txtMaterialName.Text.Length < 1 Then
                 result = SharedSubroutines.msgboxA("Material must have a name", MsgBoxStyle.Critical, "Addition Check")
+                ProjectParameters.MaterialData(i) = Stored
                 Exit Sub
             End If
             ProjectParameters.MaterialData(i).HeatTreat = txtDescriptionOfHT.Text
@@ -560,7 +567,7 @@ Public Class frmAddEditMaterialTable
                 ProjectParameters.MaterialData(i).Elastic < 100000.0 Then
                 result = SharedSubroutines.msgboxA("Modulus of elasticity outside normal range." & vbCrLf & "Proceed?", _
                     MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Range check")
-                If result = MsgBoxResult.No Then Exit Sub
+                If result = MsgBoxResult.No Then ProjectParameters.MaterialData(i) = Stored : Exit Sub
             End If
 
             ProjectParameters.MaterialData(i).Yield = ProjectParameters.StressMult _
@@ -599,7 +606,7 @@ Public Class frmAddEditMaterialTable
             result = SharedSubroutines.msgboxA("Confirm change to Material " _
                                                & ProjectParameters.MaterialData(i).Name, _
                                                MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, "Confirm Change")
-            If result = MsgBoxResult.Cancel Then Exit Sub
+            If result = MsgBoxResult.Cancel Then ProjectParameters.MaterialData(i) = Stored : Exit Sub
 
             ' An edit leaves the material count unchanged.
             Call SharedSubroutines.SaveMaterialData(Ten)
@@ -646,6 +653,7 @@ Public Class frmAddEditMaterialTable
         End If
         ' Every branch ends here, so the registry count, NrOfMaterials and the combo list are all
         ' rebuilt from Ten.
+        rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         rKey.SetValue("NrMaterialsInFile", CInt(Ten))
         rKey.Close()
         ProjectParameters.NrOfMaterials = Ten

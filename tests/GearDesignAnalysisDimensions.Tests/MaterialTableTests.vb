@@ -154,8 +154,33 @@ Public Class MaterialTableTests
 
         Form.rbEditMaterial.Checked = True
         Form.btnSaveChanges.PerformClick()
+        Form.cmbMaterial.SelectedIndex = 1
+        Dim First As String = ProjectParameters.MaterialData(1).Name
+        Form.txtMaterialName.Text = ""
+        Form.btnSaveChanges.PerformClick()
+        Assert.Equal(First, ProjectParameters.MaterialData(1).Name)
         LoadMaterialData()
         Assert.Equal(N, ProjectParameters.NrOfMaterials)
+    End Sub
+
+    <Fact>
+    Public Sub EditCancelledAtTheConfirmationLeavesTheMaterialAsStored()
+        Dim First As GearMaterial = ProjectParameters.MaterialData(1)
+        Form.rbEditMaterial.Checked = True
+        Form.cmbMaterial.SelectedIndex = 1
+        TypeMaterial("Edited steel", "29,000,000", "100,000")
+        ' The user answers Cancel to "Confirm change to Material".
+        ProjectParameters.ReversionTest = False
+        Dim Answer As New Timer With {.Interval = 100}
+        AddHandler Answer.Tick, Sub()
+                                    For Each Dialog As Windows.Forms.Form In Application.OpenForms
+                                        If Dialog.Modal Then Dialog.DialogResult = DialogResult.Cancel : Exit For
+                                    Next
+                                End Sub
+        Answer.Start()
+        Form.btnSaveChanges.PerformClick()
+        Answer.Dispose()
+        Assert.Equal(First, ProjectParameters.MaterialData(1))
     End Sub
 End Class
 
