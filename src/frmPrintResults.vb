@@ -71,9 +71,9 @@ Public Class frmPrintResults
         Try
             PrintPath = FilePath
             ' docToPrint is WithEvents, so assigning a new document moves the PrintPage handler to
-            ' it; each preview starts with a fresh document.
+            ' it; each preview starts with a fresh document, set up as chosen in the print dialog.
             docToPrint = New Printing.PrintDocument
-            docToPrint.PrinterSettings.PrinterName = PrinterNameSelected
+            docToPrint.PrinterSettings = PrintDialog1.PrinterSettings
             With docToPrint
 
                 .DefaultPageSettings.Landscape = False
@@ -98,6 +98,7 @@ Public Class frmPrintResults
         ' again, so each pass must leave PageNr at 0 when it ends.
         pd.ShowDialog()
         pd.Close()
+        pd.Dispose()
         ' Clearing the WithEvents field also unhooks PrintPage from the finished document.
         docToPrint = Nothing
         Return True
@@ -144,7 +145,8 @@ Public Class frmPrintResults
                 PageNr = 1
             End If
 
-            ' Each call moves past at most one page break before laying out.
+            ' Pages before the start page are read past without drawing, so the first sheet is the
+            ' start page.
             NewLine = PageNr >= StartPage And PageNr <= EndPage
 
             'Find First Page to Print
@@ -161,7 +163,6 @@ Public Class frmPrintResults
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
                     PageNr += 1
                     NewLine = PageNr >= StartPage And PageNr <= EndPage
-                    Exit While
                 End If
             End While
 
@@ -177,6 +178,7 @@ Public Class frmPrintResults
                     ' The logo is drawn at a fixed spot near the page corner, inside the 0.8 in
                     ' top margin.
                     e.Graphics.DrawImage(patLogoImage, -10, 0)
+                    patLogoImage.Dispose()
 
                 End If
             End If
@@ -198,12 +200,6 @@ Public Class frmPrintResults
                 If TempStr Is Nothing Then
                     Exit While
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
-                    ' CurrentY still at TopMargin means nothing has been drawn on this page yet.
-                    If CurrentY = TopMargin Then
-                        'Happens only when do not want the page break
-                        TempStr = FileToPrint.ReadLine
-                        If TempStr Is Nothing Then Exit While
-                    End If
                     PageNr += 1
                     NewLine = PageNr >= StartPage And PageNr <= EndPage
                     ' Once past the last wanted page, the file is closed and PageNr is reset so
@@ -213,7 +209,9 @@ Public Class frmPrintResults
                         PageNr = 0
                         Exit Sub
                     End If
-                    Exit While
+                    ' CurrentY still at TopMargin means nothing has been drawn on this sheet yet, as
+                    ' after a sheet that filled up, so the next page goes on this sheet.
+                    If CurrentY > TopMargin Then Exit While
                 ElseIf InStr(TempStr, "<<*", CompareMethod.Binary) Then
                     'Set font style
                     Call UnpackFont(TempStr, FontName, FontSize, FontStyleNr)

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports Microsoft.Win32
@@ -208,5 +209,43 @@ Public Class PrintResultsTests
             Assert.True(Form.IsDisposed)
         End Using
         ProjectParameters.ResultsFile = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Lays out Lines as pages FirstPage to LastPage through the window's PrintPage handler, one
+    ''' bitmap a sheet whose margins hold one and a half lines, and tells for each sheet whether
+    ''' anything was drawn on it.
+    ''' </summary>
+    Private Shared Function InkedSheets(Lines As String(), FirstPage As Integer, LastPage As Integer) As List(Of Boolean)
+        Dim Report As String = StartInNewFolder() & "Report.txt"
+        File.WriteAllLines(Report, Lines)
+        Dim Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim Inked As New List(Of Boolean)
+        Dim Args As Printing.PrintPageEventArgs
+        Using Results As New frmPrintResults
+            GetType(frmPrintResults).GetField("PrintPath", Flags).SetValue(Results, Report)
+            GetType(frmPrintResults).GetField("StartPage", Flags).SetValue(Results, FirstPage)
+            GetType(frmPrintResults).GetField("EndPage", Flags).SetValue(Results, LastPage)
+            Do
+                Using Sheet As New Bitmap(300, 100), G As Graphics = Graphics.FromImage(Sheet)
+                    G.Clear(Color.White)
+                    Dim LineHeight As Single = New Font("Courier New", 10).GetHeight(G)
+                    Args = New Printing.PrintPageEventArgs(G, New Rectangle(10, 10, 280, CInt(1.5 * LineHeight)), New Rectangle(0, 0, 300, 100), Nothing)
+                    GetType(frmPrintResults).GetMethod("PrintSheet_PrintPage", Flags).Invoke(Results, {Nothing, Args})
+                    Inked.Add(False)
+                    For P As Integer = 0 To 300 * 100 - 1
+                        If Sheet.GetPixel(P Mod 300, P \ 300).R < 128 Then Inked(Inked.Count - 1) = True : Exit For
+                    Next
+                End Using
+            Loop While Args.HasMorePages
+        End Using
+        Return Inked
+    End Function
+
+    <Fact>
+    Public Sub PrintedPagesStartAtTheFirstWantedPageAndBreakAfterAFullSheetOnce()
+        Assert.Equal({True}, InkedSheets({"P1", "<<NEW PAGE>>", "P2", "<<NEW PAGE>>", "P3"}, 3, 3))
+        ' The second line fills the first sheet, so the page break right after it starts no sheet.
+        Assert.Equal({True, True}, InkedSheets({"AAA", "AAA", "<<NEW PAGE>>", "BBB"}, 1, 100))
     End Sub
 End Class
