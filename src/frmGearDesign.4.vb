@@ -374,6 +374,8 @@ Partial Public Class frmGearDesign
         If SFin > 0 Then
             SFB = SFin
         Else
+            ' A box left empty or zero takes the value of the option chosen.
+            SFB = If(rbSFWindT.Checked, 1.56, 1)
             If rbSFSpecial.Checked Then
                 Dim Ans As MsgBoxResult = msgboxA("No value entered when special Bending safety factor selected" &
                             vbNewLine & "Proceed using a safety factor of 1.0?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Error Check")

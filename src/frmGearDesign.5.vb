@@ -178,7 +178,7 @@ Partial Public Class frmGearDesign
 
             UBound = ProjectParameters.AllowableModules.GetUpperBound(0)
 
-            If GMod > ProjectParameters.AllowableModules(UBound) Then
+            If GMod >= ProjectParameters.AllowableModules(UBound) Then
                 index = UBound
                 Return (ProjectParameters.AllowableModules(UBound))
             ElseIf GMod < ProjectParameters.AllowableModules(0) Then
@@ -203,7 +203,7 @@ Partial Public Class frmGearDesign
             ' search. For example, module 5 gives 5.08.
             Dim Dp As Double = 25.4 / GMod
 
-            If Dp > ProjectParameters.AllowableDPs(UBound) Then
+            If Dp >= ProjectParameters.AllowableDPs(UBound) Then
                 index = UBound
                 Return (ProjectParameters.AllowableDPs(UBound))
             ElseIf Dp < ProjectParameters.AllowableDPs(0) Then
@@ -220,8 +220,8 @@ Partial Public Class frmGearDesign
             End If
         End If
 
-        ' Reached when no entry exceeds an in-range input, which happens when it equals the last
-        ' entry. index is left as the caller passed it.
+        ' Reached only by an input that is not a number; one equal to the last entry is taken by
+        ' the first test above.
         Return 0
     End Function
 

@@ -48,6 +48,21 @@ Public Class GearDesignTests
         Assert.Equal({2.835, 72.0}, Values(Report, "Pinion Pitch Diameter"))
         Assert.Equal({8.504, 216.0}, Values(Report, "Gear Pitch Diameter"))
         Assert.Equal({5.669, 144.0}, Values(Report, "Center Distance - Standard"))
+        ' A saved design whose Standard safety factor box is empty is sized with 1.0 all the same.
+        Dim InputFile As String = Path.Combine(DataFile & "Input", "design.txt")
+        File.WriteAllText(InputFile, File.ReadAllText(InputFile).Replace("""1.00""", """"""))
+        Report = Regression(InputFile)
+        Assert.Equal({1.0, 48.0}, {Values(Report, "Safety Factor")(0), Values(Report, "Number of teeth - Pinion")(0)})
+    End Sub
+
+    ''' <summary>A module or pitch equal to the last entry of its standard table rounds to it.</summary>
+    <Fact>
+    Public Sub RndModKeepsTheLastStandardSize()
+        Dim Index As Integer = -1
+        Assert.Equal(25.0, New frmGearDesign().RndMod(True, 25, Index))
+        Assert.Equal(27, Index)
+        Assert.Equal(1.0, New frmGearDesign().RndMod(False, 25.4, Index))
+        Assert.Equal(23, Index)
     End Sub
 
     ''' <summary>
