@@ -182,9 +182,13 @@ Partial Public Class frmGearDesign
         FileDataName = OpenFileDialog1.FileName
         Dim FileNr As Integer
         FileNr = FreeFile()
-        FileOpen(FileNr, FileDataName, OpenMode.Input, OpenAccess.Read)
-        FileDataInput = ""
-        Input(FileNr, FileDataInput)
+        Try
+            FileOpen(FileNr, FileDataName, OpenMode.Input, OpenAccess.Read)
+            FileDataInput = ""
+            Input(FileNr, FileDataInput)
+        Catch ex As Exception
+            ' An empty or unreadable file fails the check below, which closes it.
+        End Try
         Dim x As Integer = InStr(FileDataInput, "InputDataForGearDesign", CompareMethod.Text)
         If x <= 0 Then
             msgboxA(FileDataName & " is not a valid input file for gear design", MsgBoxStyle.Critical, "Data Check")

@@ -1054,7 +1054,7 @@ Partial Public Class frmGearDesign
                     Else
                         'choose the solution closest to the specified ratio
                         Dim MP As Double = (SS(0) - RATIO) ^ 2
-                        For K2 As Integer = 1 To Math.Min(3, JTCount)
+                        For K2 As Integer = 1 To Math.Min(3, JTCount - 1)
                             If (SS(K2) - RATIO) ^ 2 < MP Then
                                 MP = (SS(K2) - RATIO) ^ 2
                                 Idx = K2
