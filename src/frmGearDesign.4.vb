@@ -374,6 +374,8 @@ Partial Public Class frmGearDesign
         If SFin > 0 Then
             SFB = SFin
         Else
+            ' A box left empty or zero takes the value of the option chosen.
+            SFB = If(rbSFWindT.Checked, 1.56, 1)
             If rbSFSpecial.Checked Then
                 Dim Ans As MsgBoxResult = msgboxA("No value entered when special Bending safety factor selected" &
                             vbNewLine & "Proceed using a safety factor of 1.0?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "Error Check")
@@ -1052,7 +1054,7 @@ Partial Public Class frmGearDesign
                     Else
                         'choose the solution closest to the specified ratio
                         Dim MP As Double = (SS(0) - RATIO) ^ 2
-                        For K2 As Integer = 1 To Math.Min(3, JTCount)
+                        For K2 As Integer = 1 To Math.Min(3, JTCount - 1)
                             If (SS(K2) - RATIO) ^ 2 < MP Then
                                 MP = (SS(K2) - RATIO) ^ 2
                                 Idx = K2
