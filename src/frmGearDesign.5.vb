@@ -168,9 +168,9 @@ Partial Public Class frmGearDesign
     '*************************************************************
     Function RndMod(ByVal ModuleGear As Boolean, ByVal GMod As Double, ByRef index As Integer) As Double
 
-        ' Returns the first table entry strictly greater than the input and clamps at both ends.
-        ' index receives the position of the returned entry. Entry 0 is taken as the minimum and
-        ' the last entry as the maximum, so both tables must be in ascending order.
+        ' Returns the first table entry toward coarser teeth (a larger module, a smaller pitch) and
+        ' clamps at both ends. index receives the position of the returned entry. Entry 0 is the
+        ' finest and the last entry the coarsest, so the modules ascend and the pitches descend.
         Dim UBound As Integer
         Dim J As Integer
 
@@ -203,15 +203,15 @@ Partial Public Class frmGearDesign
             ' search. For example, module 5 gives 5.08.
             Dim Dp As Double = 25.4 / GMod
 
-            If Dp >= ProjectParameters.AllowableDPs(UBound) Then
+            If Dp <= ProjectParameters.AllowableDPs(UBound) Then
                 index = UBound
                 Return (ProjectParameters.AllowableDPs(UBound))
-            ElseIf Dp < ProjectParameters.AllowableDPs(0) Then
+            ElseIf Dp > ProjectParameters.AllowableDPs(0) Then
                 index = 0
                 Return (ProjectParameters.AllowableDPs(0))
             Else
                 For J = 0 To UBound
-                    Dim delta As Double = ProjectParameters.AllowableDPs(J) - Dp
+                    Dim delta As Double = Dp - ProjectParameters.AllowableDPs(J)
                     If delta > 0 Then
                         index = J
                         Return (ProjectParameters.AllowableDPs(J))

@@ -55,7 +55,10 @@ Public Class GearDesignTests
         Assert.Equal({1.0, 48.0}, {Values(Report, "Safety Factor")(0), Values(Report, "Number of teeth - Pinion")(0)})
     End Sub
 
-    ''' <summary>A module or pitch equal to the last entry of its standard table rounds to it.</summary>
+    ''' <summary>
+    ''' A module or pitch equal to the last entry of its standard table rounds to it; module 5 is
+    ''' pitch 5.08, whose next coarser standard pitch is 5.
+    ''' </summary>
     <Fact>
     Public Sub RndModKeepsTheLastStandardSize()
         Dim Index As Integer = -1
@@ -63,6 +66,7 @@ Public Class GearDesignTests
         Assert.Equal(27, Index)
         Assert.Equal(1.0, New frmGearDesign().RndMod(False, 25.4, Index))
         Assert.Equal(23, Index)
+        Assert.Equal(5.0, New frmGearDesign().RndMod(False, 5, Index))
     End Sub
 
     ''' <summary>
