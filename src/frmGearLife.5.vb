@@ -1329,7 +1329,7 @@ Partial Public Class frmGearLife
             msgboxa("Error in analysis calculation" & vbCrLf & ex.Message & vbCrLf & "point " & Format(Nr_pts, "0"), MsgBoxStyle.Critical, "Data Check", 0)
 
             FileClose(FileDebug)
-            Stop
+            If Debugger.IsAttached Then Stop
         End Try
 
         ' Regression runs and suppressed printing still leave the report in TempPrintFile, but
