@@ -1329,6 +1329,7 @@ Partial Public Class frmGearLife
             msgboxa("Error in analysis calculation" & vbCrLf & ex.Message & vbCrLf & "point " & Format(Nr_pts, "0"), MsgBoxStyle.Critical, "Data Check", 0)
 
             FileClose(FileDebug)
+            FileClose(VOLTN)
             If Debugger.IsAttached Then Stop
         End Try
 
