@@ -71,6 +71,7 @@ Partial Public Class frmGearLife
         For i = 0 To DefaultHours.GetUpperBound(0)
             Hours(i) = DefaultHours(i)
         Next i
+        txtHoursOfLife.Text = Format(Hours(0), "#,##0.")
 
 
         ' TypeCode decides which gear families are offered. "BEV" shows only the bevel options,
@@ -227,6 +228,8 @@ Partial Public Class frmGearLife
             Try
                 FileOpen(fileinputnumber, fileDataName, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception
+                msgboxA(fileDataName & " cannot be opened" & vbCrLf & ex.Message, vbCritical, "Data Check", 0)
+                fileDataName = ""
                 Exit Sub
             End Try
             Temp = ""

@@ -999,7 +999,7 @@ Partial Public Class frmGearLife
             ' One number format is chosen from the first row's pinion pitting value and used for
             ' every capacity cell.
             If Units * PvTorque(0, 0) >= 100 Then Temp4 = "#,##0" _
-                Else If PvTorque(0, 0) >= 10 Then Temp4 = "0.0" _
+                Else If Units * PvTorque(0, 0) >= 10 Then Temp4 = "0.0" _
                     Else If Units * PvTorque(0, 0) >= 1 Then Temp4 = "0.00" _
                         Else If Units * PvTorque(0, 0) >= 0.1 Then Temp4 = "0.000" Else Temp4 = "0.0000"
 
