@@ -34,15 +34,15 @@ Partial Public Class frmGearDimensions
         txtCircularPitchIN.Enabled = True
         txtCircularPitchMM.Enabled = False
 
-        ' Only the AGMA standards are offered for inch pitch. DIN and ISO are disabled but not
-        ' unchecked, so their checked state must be handled before SetQualityList runs.
+        ' Only the AGMA standards are offered for inch pitch. DIN and ISO are disabled, so a
+        ' checked one is moved to AGMA 2000 before SetQualityList runs.
         rbDIN3963.Enabled = False
         rbISOStandards.Enabled = False
         rbAGMA2000.Enabled = True
         rbAGMA2015.Enabled = True
 
         If rbDIN3963.Checked Or rbISOStandards.Checked Then
-            rbISOStandards.Checked = True
+            rbAGMA2000.Checked = True
         End If
         ' This must run after the standard radios are settled, because SetQualityList picks the
         ' list from them. If no AGMA standard is checked, it returns early and leaves both quality

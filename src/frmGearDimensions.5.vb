@@ -335,6 +335,9 @@ Partial Public Class frmGearDimensions
 
         txtBallDiaKnownG.Text = Format(Mult * Value(txtBallDiaKnownG.Text, ""), Fmt)
 
+        txtHCRAddendumP.Text = Format(Mult * Value(txtHCRAddendumP.Text, ""), Fmt)
+        txtHCRAddendumG.Text = Format(Mult * Value(txtHCRAddendumG.Text, ""), Fmt)
+
     End Sub
     ''' <summary>
     ''' The unit label and colours follow rbEnglish.Checked rather than UnitsAreMetric, so the radio

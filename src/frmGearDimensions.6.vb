@@ -957,7 +957,12 @@ Partial Public Class frmGearDimensions
                 ' helix angle, because every later formula depends on them.
                 DiameterBalls = Math.Acos(WorkValue)
                 HelixAngleDeg = DiameterBalls * 57.29577951308232
+                HelixAngleRad = DiameterBalls
                 DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
+                For iq = 0 To 1
+                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
+                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                Next iq
                 ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating)
             End If
 
@@ -1026,13 +1031,14 @@ Partial Public Class frmGearDimensions
 
             End If
 
-            If BDogClutch = True Then
+            If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
                 InvArgB = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
                 ' GP is the operating centre distance at shift sum AW2. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
-                ' A dog clutch gets 0.
+                ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
+                ' for the helix angle before it was solved and whose branch reads no GP.
                 GP = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(InvArgB)
             End If
 

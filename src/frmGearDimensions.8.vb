@@ -53,7 +53,7 @@ Partial Public Class frmGearDimensions
     ''' become 2.001 - 1.999 = 0.002. Neither argument is changed despite ByRef.
     ''' </summary>
     Private Function rndchk3(ByRef CresW As Double, ByRef CresMin As Double) As Double
-        rndchk3 = Val(Format(CresW, "0.000")) - Val(Format(CresMin, "0.000"))
+        rndchk3 = CDbl(Format(CresW, "0.000")) - CDbl(Format(CresMin, "0.000"))
     End Function
 
 End Class

@@ -153,6 +153,64 @@ Public Class DimensionsTests
     End Sub
 
     ''' <summary>
+    ''' Helix calculated from the center distance 160 for 20/40 teeth, m = 5: cos b = 300 / 320,
+    ''' d = 20 m / cos b = 106.667, and the ISO 7 profile tolerance (m + d / 80 + 10^0.9) / cos b
+    ''' = 15.23 um takes the solved helix (14.28 as for spur). A pinion shift 0.5 leaves
+    ''' a = 160 - 0.5 m = 157.5 for the helix, cos b = 300 / 315, so d = 105 and its O.D. 120.
+    ''' </summary>
+    <Fact>
+    Public Sub CalculatedHelixAngleEntersTheTolerances()
+        Dim R As String = Report(Sub(F)
+                                     Pair(F, "20", "40", "20")
+                                     F.rbHelical.Checked = True
+                                     F.chkCalculateHelixAngle.Checked = True
+                                     F.txtNonStandardCD.Text = "160"
+                                 End Sub)
+        Assert.Equal(106.667, Nums(R, "Pitch Diameter (Ref.)")(0), 0.001)
+        Assert.Equal(0.0152, Nums(R, "Profile Tolerance")(0))
+        R = Report(Sub(F)
+                       Pair(F, "20", "40", "20")
+                       F.rbHelical.Checked = True
+                       F.chkCalculateHelixAngle.Checked = True
+                       F.txtNonStandardCD.Text = "160"
+                       F.rbSpecifiedProfileShiftP.Checked = True
+                       F.txtSpecifiedProfileShiftP.Text = "0.5"
+                   End Sub)
+        Assert.Equal(105.0, Nums(R, "Pitch Diameter (Ref.)")(0), 0.001)
+        Assert.Equal(120.0, Nums(R, "Addendum Diameter")(0))
+    End Sub
+
+    ''' <summary>
+    ''' A saved screen with inch circular pitch under ISO, as an older file may hold, reopens
+    ''' under AGMA 2000 with its qualities and every later field. The HCR outside diameter changes
+    ''' units with the other lengths: 115 mm = 4.5276 in.
+    ''' </summary>
+    <Fact>
+    Public Sub OptionSwitchesKeepTheScreenConsistent()
+        StartInNewFolder()
+        SaveScreen(Sub(F)
+                       F.rbCircularPitchIn.Checked = True
+                       F.txtCircularPitchIN.Text = "0.5"
+                       Pair(F, "20", "40", "1")
+                       F.rbISOStandards.Checked = True
+                   End Sub)
+        Dim G As New frmGearDimensions
+        Answering(Sub() G.Show())
+        Try
+            Assert.True(G.rbAGMA2000.Checked)
+            Assert.Equal("  Q 10", G.cmbQualityP.Text)
+            Assert.Equal("40", G.txtNTeethG.Text)
+            G.rbModule.Checked = True
+            G.rbLACR.Checked = True
+            G.txtHCRAddendumP.Text = "115"
+            G.rbDiametralPitch.Checked = True
+            Assert.Equal("4.5276", G.txtHCRAddendumP.Text)
+        Finally
+            G.Close()
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' DIN 3963, circular pitch 15.708 mm (m = 5) against a rack: the pinion page has the DIN
     ''' tolerance lines, the rack page says ISO is used; pinion centre to pitch line = z m / 2 = 50.
     ''' </summary>
@@ -176,20 +234,31 @@ Public Class DimensionsTests
     ''' <summary>
     ''' Specified shifts 0.5 and 0 with the center distance calculated: inv aw = inv a + 2 (x1 + x2)
     ''' tan a / (z1 + z2) gives aw = 22.317 deg, a' = 150 cos a / cos aw = 152.366, and the pinion
-    ''' O.D. grows by 2 x m to 115. Preferred (equal sliding) shifts at the standard center distance
-    ''' cancel each other, and each O.D. is d + 2 m + 2 x m.
+    ''' O.D. grows by 2 x m to 115. Its crest, about 2.37, is under the case hardened minimum
+    ''' 0.5 m + 0.12 = 2.62 in a comma locale too. Preferred (equal sliding) shifts at the standard
+    ''' center distance cancel each other, and each O.D. is d + 2 m + 2 x m.
     ''' </summary>
     <Fact>
     Public Sub ProfileShiftChoices()
-        Dim R As String = Report(Sub(F)
-                                     Pair(F, "20", "40", "20")
-                                     F.rbCalculateCD.Checked = True
-                                     F.txtSpecifiedProfileShiftP.Text = "0.5"
-                                     F.txtSpecifiedProfileShiftG.Text = "0"
-                                 End Sub)
+        Dim Shifted As Action(Of frmGearDimensions) = Sub(F)
+                                                          Pair(F, "20", "40", "20")
+                                                          F.rbCalculateCD.Checked = True
+                                                          F.txtSpecifiedProfileShiftP.Text = "0.5"
+                                                          F.txtSpecifiedProfileShiftG.Text = "0"
+                                                      End Sub
+        Dim R As String = Report(Shifted)
         Assert.Equal(152.366, Nums(R, "Part Number")(0), 0.001)
         Assert.Equal(0.5, Nums(R, "Profile Shift")(0))
         Assert.Equal(115.0, Nums(R, "Addendum Diameter")(0))
+        Assert.Contains("Pinion tooth crest width to thin for case hardening", R)
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            R = Report(Shifted)
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        Assert.Contains("Pinion tooth crest width to thin for case hardening", R)
 
         R = Report(Sub(F)
                        Pair(F, "20", "40", "20")
