@@ -133,7 +133,7 @@ Partial Public Class frmGearDimensions
             End Try
         End If
         Dim FileString1 As String = ""
-        Input(filenr, FileString1)
+        If Not EOF(filenr) Then Input(filenr, FileString1)
         Dim itest1 As Integer = InStr(FileString1, "InputDataForGearDimensions", CompareMethod.Text)
         ' If the file is not a dimension file, the defaults are kept but the colors are still
         ' applied.
@@ -176,7 +176,7 @@ Partial Public Class frmGearDimensions
             filenr = FreeFile()
             FileOpen(filenr, FileDataName, OpenMode.Input, OpenAccess.Read)
             FileString = ""
-            Input(filenr, FileString)
+            If Not EOF(filenr) Then Input(filenr, FileString)
             Dim itest As Integer = InStr(FileString, "InputDataForGearDimensions", CompareMethod.Text)
 
             If itest <= 0 Then

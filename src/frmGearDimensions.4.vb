@@ -98,8 +98,8 @@ Partial Public Class frmGearDimensions
             Else
 
             End If
-            txtSpecifiedProfileShiftP.Visible = True
-            txtSpecifiedProfileShiftP.Enabled = True
+            txtSpecifiedProfileShiftP.Visible = rbSpecifiedProfileShiftP.Checked
+            txtSpecifiedProfileShiftP.Enabled = rbSpecifiedProfileShiftP.Checked
             If rbPrefProfileShiftESG.Checked = True Or rbPrefProfileShiftEBG.Checked = True Then rbUnspecifiedProfileShiftG.Checked = True ' Change 05/10/31 rbPrefProfileShiftESP error fix
             gbBallDimensionsP.Visible = False
             gbBaseTanDimensionsP.Visible = False
@@ -121,7 +121,7 @@ Partial Public Class frmGearDimensions
                     Response = msgboxA("Two Profile shifts cannot be specified when" & vbCrLf & _
                             "the center distance is specified and" & vbCrLf & "Calculate Helix angle is checked", vbExclamation, "Input Data Check", vbYes)
                     rbUnspecifiedProfileShiftG.Checked = True
-                    txtSpecifiedProfileShiftP.Visible = False
+                    txtSpecifiedProfileShiftG.Visible = False
                 Else
                     Dim Response As MsgBoxResult
                     Response = msgboxA("Two Profile shifts cannot be specified when" & vbCrLf & _
@@ -131,7 +131,7 @@ Partial Public Class frmGearDimensions
                         rbCalculateCD.Checked = True
                     Else
                         rbUnspecifiedProfileShiftG.Checked = True
-                        txtSpecifiedProfileShiftP.Visible = False
+                        txtSpecifiedProfileShiftG.Visible = False
                     End If
                 End If
             Else
@@ -198,8 +198,8 @@ Partial Public Class frmGearDimensions
             Else
 
             End If
-            txtSpecifiedProfileShiftG.Visible = True
-            txtSpecifiedProfileShiftG.Enabled = True
+            txtSpecifiedProfileShiftG.Visible = rbSpecifiedProfileShiftG.Checked
+            txtSpecifiedProfileShiftG.Enabled = rbSpecifiedProfileShiftG.Checked
             If rbPrefProfileShiftESP.Checked = True Or rbPrefProfileShiftEBP.Checked = True Then rbUnspecifiedProfileShiftP.Checked = True ' Change 05/10/31 rbPrefProfileShiftESP error fix
             gbBallDimensionsG.Visible = False
             gbBaseTanDimensionsG.Visible = False
@@ -614,10 +614,10 @@ Partial Public Class frmGearDimensions
         ' Change 02/10/16 simplified gear coding
         If rbInternalGear.Checked Then
             txtNTeethG.Enabled = True
-            ' A checked radio is moved off the preferred ES options before they are disabled
-            ' below.
-            If rbPrefProfileShiftESP.Checked Then rbUnspecifiedProfileShiftP.Checked = True ' Change 02/05/16 Selection error fix
-            If rbPrefProfileShiftESG.Checked Then rbUnspecifiedProfileShiftG.Checked = True ' Change 02/05/16 Selection error fix
+            ' A checked radio is moved off the preferred ES and EB options before they are
+            ' disabled below.
+            If rbPrefProfileShiftESP.Checked Or rbPrefProfileShiftEBP.Checked Then rbUnspecifiedProfileShiftP.Checked = True ' Change 02/05/16 Selection error fix
+            If rbPrefProfileShiftESG.Checked Or rbPrefProfileShiftEBG.Checked Then rbUnspecifiedProfileShiftG.Checked = True ' Change 02/05/16 Selection error fix
             rbPrefProfileShiftESP.Enabled = False
             rbPrefProfileShiftESG.Enabled = False
             rbPrefProfileShiftEBP.Enabled = False

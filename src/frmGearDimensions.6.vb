@@ -1591,6 +1591,7 @@ Partial Public Class frmGearDimensions
         FPrintForm = New frmPrintResults
         ResultsFile = TempPrintFile
         FPrintForm.ShowDialog(Me)
+        FPrintForm.Dispose()
 
     End Sub
 

@@ -69,9 +69,6 @@ Partial Public Class frmGearDimensions
                 Line2 = ErrorMessages(I) + vbNewLine
                 PrintLine(OutPutHandle, Line2)
             Next
-            ' The count is cleared once the warnings are written, so the same messages are not
-            ' printed again by a later run.
-            NrErrorMessages = 0
         End If
 
         ' Print output data
@@ -598,6 +595,9 @@ Partial Public Class frmGearDimensions
             End If
 
         Next I
+        ' The count is cleared once the pages are written, so the same messages are not printed
+        ' again by a later run.
+        NrErrorMessages = 0
 
         FileClose(OutPutHandle)
 
