@@ -65,7 +65,9 @@ Partial Public Class frmGearDimensions
         Dim FPrintForm As frmPrintResults
 
         ' These arrays are not declared here and outlive the call, so values from an earlier run
-        ' are cleared. Index 0 is the pinion and 1 is the gear.
+        ' are cleared, and so are the warnings of a run that stopped before its report. Index 0
+        ' is the pinion and 1 is the gear.
+        NrErrorMessages = 0
         For iq = 0 To 1
             BallDiameter(iq) = 0.0#
             DiameterOverOneBall(iq) = 0.0#

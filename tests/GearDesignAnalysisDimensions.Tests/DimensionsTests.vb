@@ -333,6 +333,34 @@ Public Class DimensionsTests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' A run stopped by a gear ball over 2 m, after the pinion's thin crest (x = 0.5) was
+    ''' logged, leaves that warning out of the next run's report, which logs it once.
+    ''' </summary>
+    <Fact>
+    Public Sub AStoppedRunLeavesNoWarningsForTheNext()
+        StartInNewFolder()
+        Dim F As New frmGearDimensions
+        F.Show()
+        Pair(F, "20", "40", "20")
+        F.rbCalculateCD.Checked = True
+        F.txtSpecifiedProfileShiftP.Text = "0.5"
+        F.txtSpecifiedProfileShiftG.Text = "0"
+        ProjectParameters.ReversionTest = True
+        Try
+            F.chkInspectionBallDiaG.Checked = True
+            F.txtInspectionBallDiameterG.Text = "11"
+            F.btnCalculateDimensions.PerformClick()
+            Assert.False(File.Exists(ProjectParameters.TempPrintFile))
+            F.chkInspectionBallDiaG.Checked = False
+            F.btnCalculateDimensions.PerformClick()
+            Assert.Single(Regex.Matches(File.ReadAllText(ProjectParameters.TempPrintFile), "crest width to thin").Cast(Of Match)())
+        Finally
+            ProjectParameters.ReversionTest = False
+            F.Close()
+        End Try
+    End Sub
+
     ''' <summary>Cancel saves the screen and the reopened window shows it; Clear Screen empties it.</summary>
     <Fact>
     Public Sub CancelKeepsTheScreenForNextTimeAndClearScreenEmptiesIt()
