@@ -65,7 +65,9 @@ Partial Public Class frmGearDimensions
         Dim FPrintForm As frmPrintResults
 
         ' These arrays are not declared here and outlive the call, so values from an earlier run
-        ' are cleared. Index 0 is the pinion and 1 is the gear.
+        ' are cleared, and so are the warnings of a run that stopped before its report. Index 0
+        ' is the pinion and 1 is the gear.
+        NrErrorMessages = 0
         For iq = 0 To 1
             BallDiameter(iq) = 0.0#
             DiameterOverOneBall(iq) = 0.0#
@@ -957,7 +959,12 @@ Partial Public Class frmGearDimensions
                 ' helix angle, because every later formula depends on them.
                 DiameterBalls = Math.Acos(WorkValue)
                 HelixAngleDeg = DiameterBalls * 57.29577951308232
+                HelixAngleRad = DiameterBalls
                 DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
+                For iq = 0 To 1
+                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
+                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                Next iq
                 ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating)
             End If
 
@@ -1026,13 +1033,14 @@ Partial Public Class frmGearDimensions
 
             End If
 
-            If BDogClutch = True Then
+            If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
                 InvArgB = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
                 ' GP is the operating centre distance at shift sum AW2. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
-                ' A dog clutch gets 0.
+                ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
+                ' for the helix angle before it was solved and whose branch reads no GP.
                 GP = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(InvArgB)
             End If
 
@@ -1585,6 +1593,7 @@ Partial Public Class frmGearDimensions
         FPrintForm = New frmPrintResults
         ResultsFile = TempPrintFile
         FPrintForm.ShowDialog(Me)
+        FPrintForm.Dispose()
 
     End Sub
 
