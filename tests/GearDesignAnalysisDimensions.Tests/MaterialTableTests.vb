@@ -172,15 +172,7 @@ Public Class MaterialTableTests
         TypeMaterial("Edited steel", "29,000,000", "100,000")
         ' The user answers Cancel to "Confirm change to Material".
         ProjectParameters.ReversionTest = False
-        Dim Answer As New Timer With {.Interval = 100}
-        AddHandler Answer.Tick, Sub()
-                                    For Each Dialog As Windows.Forms.Form In Application.OpenForms
-                                        If Dialog.Modal Then Dialog.DialogResult = DialogResult.Cancel : Exit For
-                                    Next
-                                End Sub
-        Answer.Start()
-        Form.btnSaveChanges.PerformClick()
-        Answer.Dispose()
+        Answering(Sub() Form.btnSaveChanges.PerformClick(), DialogResult.Cancel)
         Assert.Equal(First, ProjectParameters.MaterialData(1))
     End Sub
 End Class

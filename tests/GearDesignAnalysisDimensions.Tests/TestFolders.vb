@@ -31,14 +31,14 @@ Module TestFolders
     End Function
 
     ''' <summary>
-    ''' Runs Act as a user who answers each message box it shows with OK (the program's plain
-    ''' MsgBox calls wait for a user).
+    ''' Runs Act as a user who answers each message box it shows with Reply, OK unless given (the
+    ''' program's plain MsgBox calls wait for a user).
     ''' </summary>
-    Sub Answering(Act As Action)
+    Sub Answering(Act As Action, Optional Reply As Windows.Forms.DialogResult = Windows.Forms.DialogResult.OK)
         Dim Answer As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler Answer.Tick, Sub()
                                     For Each Dialog As Windows.Forms.Form In Windows.Forms.Application.OpenForms
-                                        If Dialog.Modal Then Dialog.DialogResult = Windows.Forms.DialogResult.OK : Exit For
+                                        If Dialog.Modal Then Dialog.DialogResult = Reply : Exit For
                                     Next
                                 End Sub
         Answer.Start()
