@@ -12,7 +12,7 @@ Partial Module SharedSubroutines
                         ByVal AllowanceMin As Double) As Double
 
         Dim K_ProfileShift, K_DiameterAddendum, K_RollAngle As Double
-        Dim K_Thickness_Top, K_Thickness_Pitch, Kf_HelixAngle As Double
+        Dim K_Thickness_Pitch, K_Thickness_Top, Kf_HelixAngle As Double
 
         K_ProfileShift = ProfileShift
 
@@ -29,16 +29,16 @@ Partial Module SharedSubroutines
 
             ' Transverse thickness at the pitch diameter for this shift, widened by twice the
             ' minimum allowance taken through the pressure angle.
-            K_Thickness_Top = ((PI / 2 + 2 * K_ProfileShift * Tan(FI)) * GModule + 2 * AllowanceMin / Cos(FI)) / Cos(HelixAngleRad)
+            K_Thickness_Pitch = ((PI / 2 + 2 * K_ProfileShift * Tan(FI)) * GModule + 2 * AllowanceMin / Cos(FI)) / Cos(HelixAngleRad)
 
             ' Carries that thickness out to the tip diameter along the involute, then multiplies
             ' by the cosine of the tip helix angle.
-            K_Thickness_Pitch = K_DiameterAddendum * (K_Thickness_Top / DiameterPitch + Involute(FI) - Involute(K_RollAngle)) * Cos(Kf_HelixAngle)
+            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_RollAngle)) * Cos(Kf_HelixAngle)
 
             ' Stops at the first shift whose tip thickness exceeds CrestMin, or at the -0.5 floor.
             ' If DiameterBase exceeds the tip diameter, Acos returns NaN and the thickness test is
             ' false, so the loop runs on to the floor.
-            If K_ProfileShift <= -0.5 Or K_Thickness_Pitch > CrestMin Then Exit Do
+            If K_ProfileShift <= -0.5 Or K_Thickness_Top > CrestMin Then Exit Do
 
             K_ProfileShift = K_ProfileShift - 0.001
 
