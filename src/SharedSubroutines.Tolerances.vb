@@ -65,7 +65,7 @@ Partial Module SharedSubroutines
         ' Tolerances and Measuring Methods for Unassembled Spur and Helical Gears (Inch or Metric version):
         ' Errors are expressed in inch (or metric) units and also in units of 0.001-inch (or micrometers)
 
-        Dim DiameterPitchMet, FaceWidthMet As Double
+        Dim DiameterPitchIn, FaceWidthIn As Double
 
         Dim Cfaexp, Cfa, Cf, Cpb As Double
         Dim Ctb, Ct, Cp As Double
@@ -73,10 +73,10 @@ Partial Module SharedSubroutines
 
         Dim Tolerance_LF As Double
 
-        DiameterPitchMet = DiameterPitch / 25.4
-        FaceWidthMet = FaceWidth / 25.4
+        DiameterPitchIn = DiameterPitch / 25.4
+        FaceWidthIn = FaceWidth / 25.4
 
-        DiameterPitchMet = Abs(DiameterPitchMet)
+        DiameterPitchIn = Abs(DiameterPitchIn)
 
         Dim DiametralPitch_Trans As Double
         DiametralPitch_Trans = DiametralPitch
@@ -84,7 +84,7 @@ Partial Module SharedSubroutines
         Dim DiameterPitch_Trans As Double
         ' The size term d*P/cos(helix) drives the banding below. Example: a 101.6 mm (4 in) spur
         ' gear at P = 6 gives 24, so Clf takes the 20-to-32 band.
-        DiameterPitch_Trans = DiameterPitchMet * DiametralPitch_Trans / Cos(HelixAngleRad)
+        DiameterPitch_Trans = DiameterPitchIn * DiametralPitch_Trans / Cos(HelixAngleRad)
 
         ' Each quality step scales a tolerance by 1.4 (1.42 for pitch). Quality 10 gives 1.4^-2,
         ' about 0.51 of the Quality 8 value.
@@ -103,7 +103,7 @@ Partial Module SharedSubroutines
 
             ' Quality 8 gives a polynomial of about 4.94 before the width factor. A negative face
             ' width makes the power NaN.
-            Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthMet ^ 0.72
+            Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthIn ^ 0.72
             Ctb = Ctb / 10000.0
             Tolerance_Index = (3 * Cpb)
 
@@ -117,10 +117,10 @@ Partial Module SharedSubroutines
 
             ' Faces of 1 in or less use the polynomial unscaled, so the width factor never drops
             ' below 1 here.
-            If FaceWidthMet <= 1 Then
+            If FaceWidthIn <= 1 Then
                 Ctb = -0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995
             Else
-                Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthMet ^ 0.72
+                Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthIn ^ 0.72
             End If
 
             Ctb = Ctb / 10000.0
