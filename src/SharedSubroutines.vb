@@ -506,12 +506,12 @@ fExitFunction:
 		'Local Variables:
 		Dim Increment, FProgressive As Double
 		Dim ZWS As Integer
-		Dim WorkingRadiusAt(1) As Double 'base radius
+		Dim BaseRadius(1) As Double 'base radius
 		Dim FfDist, Dif1, Dif2 As Double
 		Dim teilr(1) As Double 'tip radius
 
-		WorkingRadiusAt(0) = DiameterBase(0) / 2
-		WorkingRadiusAt(1) = DiameterBase(1) / 2
+		BaseRadius(0) = DiameterBase(0) / 2
+		BaseRadius(1) = DiameterBase(1) / 2
 		' For an external pair this is the line-of-action length between the two base-circle
 		' tangent points.
 		FfDist = CenterDistance_Operating * Math.Sin(FIOperating)
@@ -527,7 +527,7 @@ fExitFunction:
 		teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
 		teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 
-		Dif1 = SliDif(FfDist, teilr(0), teilr(1), WorkingRadiusAt(0), WorkingRadiusAt(1), Ratio, ProfileShift(0))
+		Dif1 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 		' This is a secant search for SliDif = 0. The first step is 0.0004, and later steps come
 		' from the last two differences, capped at 0.01 in size.
 		Increment = 0.0004
@@ -538,7 +538,7 @@ fExitFunction:
 			ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
 			teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
 			teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
-			Dif2 = SliDif(FfDist, teilr(0), teilr(1), WorkingRadiusAt(0), WorkingRadiusAt(1), Ratio, ProfileShift(0))
+			Dif2 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 			' Bounds are tested before convergence, so a balance point below the minimum or above
 			' 1 is reported as no solution.
 			If ProfileShift(0) < ProfileShiftMin(0) Then
