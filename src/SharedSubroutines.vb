@@ -453,31 +453,31 @@ fExitFunction:
 
 
 		'Local variables:
-		' fBudget As Double: Auxiliary value
-		' fBudget2 As Double: Auxiliary value
+		' AuxValue As Double: Auxiliary value
+		' AuxValue2 As Double: Auxiliary value
 
-		Dim fBudget2, fbudget As Double
+		Dim AuxValue2, AuxValue As Double
 
-		fBudget2 = Math.Abs(Nteeth(1))
+		AuxValue2 = Math.Abs(Nteeth(1))
 		ProfileShift(0) = 0
 		If Not DogClutch Then
-			fbudget = (1 - Nteeth(0) / fBudget2) * ModuleStub / GModule
-			If Nteeth(0) < 20 Or fBudget2 / Nteeth(0) > 6 Then
-				ProfileShift(0) = 0.5 * fbudget
-			ElseIf fBudget2 / Nteeth(0) <= 2 Then
-				ProfileShift(0) = 0.3 * fbudget
-			ElseIf fBudget2 / Nteeth(0) < 4 Then
-				ProfileShift(0) = 0.35 * fbudget
+			AuxValue = (1 - Nteeth(0) / AuxValue2) * ModuleStub / GModule
+			If Nteeth(0) < 20 Or AuxValue2 / Nteeth(0) > 6 Then
+				ProfileShift(0) = 0.5 * AuxValue
+			ElseIf AuxValue2 / Nteeth(0) <= 2 Then
+				ProfileShift(0) = 0.3 * AuxValue
+			ElseIf AuxValue2 / Nteeth(0) < 4 Then
+				ProfileShift(0) = 0.35 * AuxValue
 			Else
-				ProfileShift(0) = 0.4 * fbudget
+				ProfileShift(0) = 0.4 * AuxValue
 			End If
-			ProfileShift(0) = ProfileShift(0) + ProfileShiftSum * Nteeth(0) / fBudget2 / (1 + Nteeth(0) / fBudget2)
+			ProfileShift(0) = ProfileShift(0) + ProfileShiftSum * Nteeth(0) / AuxValue2 / (1 + Nteeth(0) / AuxValue2)
 		End If
 		If MeshCode <> 1 Then
 			If ProfileShiftSum = 0.0 And VirtualTeethSum < 60 Then
-				ProfileShift(0) = Math.Log10(fBudget2 / Nteeth(0))
-				If fBudget2 / Nteeth(0) > 1.5 Then
-					ProfileShift(0) = 0.07 + Math.Log10(fBudget2 / Nteeth(0)) / 1.7
+				ProfileShift(0) = Math.Log10(AuxValue2 / Nteeth(0))
+				If AuxValue2 / Nteeth(0) > 1.5 Then
+					ProfileShift(0) = 0.07 + Math.Log10(AuxValue2 / Nteeth(0)) / 1.7
 				End If
 			End If
 		End If
