@@ -221,7 +221,7 @@ fExitFunction:
 	'AGMA
 	Public Sub BackLashAllowanceAGMA(ByVal MeshCode As Integer, ByVal DiameterPitch() As Double, ByVal gModule As Double, ByVal QualityMod() As Integer,
 	 ByVal BacklashSpecialMin As Double, ByVal BacklashSpecialMax As Double, ByVal BacklashLetters As String,
-	 ByRef Success As Integer, ByRef AllowanceMin() As Double, ByRef AllowanceMax() As Double)
+	 ByRef ErrorFlag As Integer, ByRef AllowanceMin() As Double, ByRef AllowanceMax() As Double)
 
 		' UCase makes the letter match case-insensitive.
 		Select Case UCase(BacklashLetters)
@@ -238,7 +238,7 @@ fExitFunction:
 				AllowanceMin(1) = -0.5 * BacklashSpecialMin
 				AllowanceMax(0) = -0.5 * BacklashSpecialMax
 				AllowanceMax(1) = -0.5 * BacklashSpecialMax
-				Success = 0
+				ErrorFlag = 0
 				Exit Sub
 			Case Else
 				' End terminates the whole application after the message, so an unknown letter
@@ -249,7 +249,7 @@ fExitFunction:
 		AllowanceMax(0) = 1.5 * AllowanceMin(0)
 		AllowanceMin(1) = AllowanceMin(0)
 		AllowanceMax(1) = AllowanceMax(0)
-		Success = 0
+		ErrorFlag = 0
 	End Sub
 
 	Public Function TTAllow(ByVal BacklashLetters As String, ByVal GModule As Double, ByVal Q As Integer, ByVal PitchDia As Double, ByRef MinAllowance As Double, ByRef MaxAllowance As Double) As Integer
