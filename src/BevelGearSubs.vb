@@ -537,8 +537,8 @@ Module BevelGearSubs
         ' distances are 200, 60, then 100, so 640 is kept and 320 returned. A tie goes to the
         ' larger entry: 570 also returns 320. A dia below the first entry returns half the first
         ' entry; one beyond the last returns 500 or 228.6.
-        Dim metricradii() As Double
-        Dim imperialradii() As Double
+        Dim metricdiameters() As Double
+        Dim imperialdiameters() As Double
         Dim penultimate As Double
         Dim presentdiff As Double
         Dim diffdia As Double
@@ -546,36 +546,36 @@ Module BevelGearSubs
 
         If MetricCutter = True Then
             'Use metric tools
-            metricradii =
+            metricdiameters =
                 New Double(3) {500, 640, 800, 1000}
-            presentdiff = Math.Abs(dia - metricradii(0))
-            For index = 1 To metricradii.Length() - 1
-                diffdia = Math.Abs(dia - metricradii(index))
+            presentdiff = Math.Abs(dia - metricdiameters(0))
+            For index = 1 To metricdiameters.Length() - 1
+                diffdia = Math.Abs(dia - metricdiameters(index))
                 If diffdia > presentdiff Then
                     'Previous value was below target
-                    penultimate = metricradii(index - 1)
+                    penultimate = metricdiameters(index - 1)
                     Return penultimate / 2
                 End If
                 presentdiff = diffdia
             Next
-            Return metricradii(metricradii.Length() - 1) / 2
+            Return metricdiameters(metricdiameters.Length() - 1) / 2
         Else
             'Use Imperial tools
-            imperialradii =
+            imperialdiameters =
                 New Double(13) {2.5, 3.25, 3.5, 3.75, 4.375, 5, 6, 7.5, 9, 10.5, 12, 14, 16, 18}
             ' Imperial example: dia = 200 lies 9.5 from 7.5 inches (190.5) and 28.6 from 9 inches
             ' (228.6), so 95.25 is returned.
-            presentdiff = Math.Abs(dia - imperialradii(0) * 25.4)
-            For index = 1 To imperialradii.Length() - 1
-                diffdia = Math.Abs(dia - imperialradii(index) * 25.4)
+            presentdiff = Math.Abs(dia - imperialdiameters(0) * 25.4)
+            For index = 1 To imperialdiameters.Length() - 1
+                diffdia = Math.Abs(dia - imperialdiameters(index) * 25.4)
                 If diffdia > presentdiff Then
                     'Previous value was below target
-                    penultimate = imperialradii(index - 1) * 25.4
+                    penultimate = imperialdiameters(index - 1) * 25.4
                     Return penultimate / 2                           'Return Radius
                 End If
                 presentdiff = diffdia
             Next
-            Return imperialradii(imperialradii.Length() - 1) * 25.4 / 2
+            Return imperialdiameters(imperialdiameters.Length() - 1) * 25.4 / 2
         End If
     End Function
     'Input Shaft Angle in Degrees!
