@@ -1623,18 +1623,18 @@ Module BevelGearSubs
     ''' angle of 90 degrees and Ratio 3 give 18.43.
     ''' </summary>
     Public Function BevelGearAngle(ByVal ShaftAngle As Double, ByVal Ratio As Double) As Double
-        Dim Sigma As Double
+        Dim PitchAngle As Double
         If ShaftAngle > 90 Then
-            Sigma = Math.Atan(Math.Sin((180 - ShaftAngle) * (Math.PI / 180)) / (Ratio - Math.Cos((180 - ShaftAngle) * (Math.PI / 180))))
+            PitchAngle = Math.Atan(Math.Sin((180 - ShaftAngle) * (Math.PI / 180)) / (Ratio - Math.Cos((180 - ShaftAngle) * (Math.PI / 180))))
         Else
             If ShaftAngle = 90 Then
-                Sigma = Math.Atan(1 / Ratio)
+                PitchAngle = Math.Atan(1 / Ratio)
             Else
-                Sigma = Math.Atan(Math.Sin(ShaftAngle * (Math.PI / 180)) / (Ratio + Math.Cos(ShaftAngle * (Math.PI / 180))))
+                PitchAngle = Math.Atan(Math.Sin(ShaftAngle * (Math.PI / 180)) / (Ratio + Math.Cos(ShaftAngle * (Math.PI / 180))))
             End If
         End If
 
-        Sigma = Sigma * (180 / Math.PI)
-        Return Sigma
+        PitchAngle = PitchAngle * (180 / Math.PI)
+        Return PitchAngle
     End Function 'BevelGearAngle
 End Module
