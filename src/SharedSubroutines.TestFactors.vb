@@ -60,11 +60,11 @@ Partial Module SharedSubroutines
 
         ' The second column uses 145.038 psi per MPa, printed as a whole number. For example, 1000
         ' becomes 145038.
-        D = D + "-SigmaHP(Pinion)".PadRight(16) + strDelemeter + Format(P.SigmaHP(0), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaHP(0) * 145.038, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
-        D = D + "-SigmaHP(Gear)".PadRight(16) + strDelemeter + Format(P.SigmaHP(1), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaHP(1) * 145.038, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "-SigmaHP(Pinion)".PadRight(16) + strDelemeter + Format(P.SigmaHP(0), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaHP(0) * StressMultInch, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "-SigmaHP(Gear)".PadRight(16) + strDelemeter + Format(P.SigmaHP(1), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaHP(1) * StressMultInch, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
 
-        D = D + "SigmaFP(Pinion)".PadRight(16) + strDelemeter + Format(P.SigmaFP(0), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaFP(0) * 145.038, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
-        D = D + "SigmaFP(Gear)".PadRight(16) + strDelemeter + Format(P.SigmaFP(1), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaFP(1) * 145.038, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "SigmaFP(Pinion)".PadRight(16) + strDelemeter + Format(P.SigmaFP(0), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaFP(0) * StressMultInch, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
+        D = D + "SigmaFP(Gear)".PadRight(16) + strDelemeter + Format(P.SigmaFP(1), "0.").PadLeft(10) + strDelemeter + Format(P.SigmaFP(1) * StressMultInch, "0.").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
 
         D = D + "SigmaS(Pinion)".PadRight(16) + strDelemeter + Format(P.SigmaS(0), "0.0##").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)
         D = D + "SigmaS(Gear)".PadRight(16) + strDelemeter + Format(P.SigmaS(1), "0.0##").PadLeft(10) + strDelemeter & Chr(13) & Chr(10)

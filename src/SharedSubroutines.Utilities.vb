@@ -308,13 +308,13 @@ Partial Module SharedSubroutines
 
     t = t + "LACR".PadRight(16) + s + Format(P.LACR, "True/False").PadLeft(10) + s + vbCrLf
 
-    t = t + "+sigmaFP1".PadRight(16) + s + Format(P.sigmaFP1, "0.").PadLeft(10) & s & Format(P.sigmaFP1 * 145.038, "0.").PadLeft(10) + s + vbCrLf
-    t = t + "+sigmaFP2".PadRight(16) + s + Format(P.sigmaFP2, "0.#").PadLeft(10) & s & Format(P.sigmaFP2 * 145.038, "0.").PadLeft(10) + s + vbCrLf
-    t = t + "sigmaHP1".PadRight(16) + s + Format(P.sigmaHP1, "0.#").PadLeft(10) & s & Format(P.sigmaHP1 * 145.038, "0.").PadLeft(10) + s + vbCrLf
-    t = t + "sigmaHP2".PadRight(16) + s + Format(P.sigmaHP2, "0.#").PadLeft(10) & s & Format(P.sigmaHP2 * 145.038, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "+sigmaFP1".PadRight(16) + s + Format(P.sigmaFP1, "0.").PadLeft(10) & s & Format(P.sigmaFP1 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "+sigmaFP2".PadRight(16) + s + Format(P.sigmaFP2, "0.#").PadLeft(10) & s & Format(P.sigmaFP2 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "sigmaHP1".PadRight(16) + s + Format(P.sigmaHP1, "0.#").PadLeft(10) & s & Format(P.sigmaHP1 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "sigmaHP2".PadRight(16) + s + Format(P.sigmaHP2, "0.#").PadLeft(10) & s & Format(P.sigmaHP2 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
 
-    t = t + "+SigmaS1".PadRight(16) + s + Format(P.SigmaS1, "0.#").PadLeft(10) & s & Format(P.SigmaS1 * 145.038, "0.").PadLeft(10) + s + vbCrLf
-    t = t + "+SigmaS2".PadRight(16) + s + Format(P.SigmaS2, "0.#").PadLeft(10) & s & Format(P.SigmaS2 * 145.038, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "+SigmaS1".PadRight(16) + s + Format(P.SigmaS1, "0.#").PadLeft(10) & s & Format(P.SigmaS1 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
+    t = t + "+SigmaS2".PadRight(16) + s + Format(P.SigmaS2, "0.#").PadLeft(10) & s & Format(P.SigmaS2 * StressMultInch, "0.").PadLeft(10) + s + vbCrLf
 
     t = t + "SpiralAngle".PadRight(16) + s + Format(P.SpiralAngle, "0.0##").PadLeft(10) + s + vbCrLf
     t = t + "Standard".PadRight(16) + s + Format(P.Standard, "0").PadLeft(10) + s + vbCrLf
