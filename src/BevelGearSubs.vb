@@ -1336,7 +1336,7 @@ Module BevelGearSubs
                                         ByVal HoursLife As Double, ByVal PorG As Integer) As Double
         Dim etha As Double
         Dim d As Double
-        Dim Kb As Double
+        Dim BendPower As Double
         Dim b As Double
         Dim KH_Beta As Double
         Dim Ko As Double
@@ -1403,9 +1403,9 @@ Module BevelGearSubs
         mn = PGParms.mn_Module
         Ydelta = TestFactors.SF_Bending
         YK = TestFactors.YTheta
-        ' Kb is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
+        ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        Kb = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * Ydelta)
+        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * Ydelta)
 
         Result = Format(b, "0.000").PadLeft(8)
         Result += Format(yH, "0.000").PadLeft(8)
@@ -1424,18 +1424,18 @@ Module BevelGearSubs
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
-                "PAY-Bending fatigue power".PadRight(40) + Format(Kb, "0.0000").PadLeft(8)
+                "PAY-Bending fatigue power".PadRight(40) + Format(BendPower, "0.0000").PadLeft(8)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then PrintLine(GearDesignAnalysisDimensions.ProjectParameters.FileDebug, GearDesignAnalysisDimensions.ProjectParameters.Dstr)
 
         If HoursLife > 0 Then
-            Return Kb
+            Return BendPower
         Else
-            Return Kb
+            Return BendPower
         End If
 
     End Function
     Public Function PittFatigPowerBevel(ByVal PGParms As ProjectParameters.GearDesc, ByVal TestFactors As AGMAFactors, ByVal HoursLife As Double, ByVal PorG As Integer) As Double
-        Dim Kp As Double
+        Dim PittPower As Double
         Dim b As Double
         Dim d As Double
         Dim etha As Double
@@ -1490,9 +1490,9 @@ Module BevelGearSubs
             End If
         Next
 
-        ' Kp grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
+        ' PittPower grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
         ' power.
-        Kp = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
+        PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
                     (sigmaHlim * d * ZN * ZW / (ZL * ZX * Yth * YZ)) ^ 2
 
         MSG = Format(b, "0.000").PadLeft(8)
@@ -1510,7 +1510,7 @@ Module BevelGearSubs
         MSG += Format(ZX, "0.0").PadLeft(8)
         MSG += Format(Yth, "0.000").PadLeft(8)
         MSG += Format(YZ, "0.000").PadLeft(8)
-        Return Kp
+        Return PittPower
     End Function 'PittFatigPowerBevel
 
     ''' <summary>
