@@ -1351,7 +1351,7 @@ Module BevelGearSubs
         Dim omega As Double
         Dim YK As Double
         Dim YZ As Double
-        Dim Ydelta As Double
+        Dim SF_Bending As Double
         Dim Result As String
         Dim betam As Double
         Dim YnT As Double
@@ -1369,7 +1369,7 @@ Module BevelGearSubs
         KYI = TestFactors.Ky(PorG)
         YN = TestFactors.YTheta
         YZ = TestFactors.YZ
-        Ydelta = TestFactors.SF_Bending
+        SF_Bending = TestFactors.SF_Bending
         'Speed and fatigue life values for
         If PorG = 0 Then
             etha = omega
@@ -1401,11 +1401,11 @@ Module BevelGearSubs
         Ko = TestFactors.Ko
         d = PGParms.dw1
         mn = PGParms.mn_Module
-        Ydelta = TestFactors.SF_Bending
+        SF_Bending = TestFactors.SF_Bending
         YK = TestFactors.YTheta
         ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * Ydelta)
+        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
 
         Result = Format(b, "0.000").PadLeft(8)
         Result += Format(yH, "0.000").PadLeft(8)
@@ -1420,7 +1420,7 @@ Module BevelGearSubs
         Result += Format(YnT, "0.000").PadLeft(8)
         Result += Format(YK, "0.0").PadLeft(8)
         Result += Format(YZ, "0.0").PadLeft(8)
-        Result += Format(Ydelta, "0.0").PadLeft(8)
+        Result += Format(SF_Bending, "0.0").PadLeft(8)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
@@ -1449,7 +1449,7 @@ Module BevelGearSubs
         Dim ZW As Double
         Dim ZL As Double
         Dim MSG As String
-        Dim ZX As Double
+        Dim SF_Surface As Double
         Dim Yth As Double
         Dim YZ As Double
         Dim Z_I As Double
@@ -1464,7 +1464,7 @@ Module BevelGearSubs
         Kv = TestFactors.Kv
         Ks = TestFactors.Ks(PorG)
         Zxc = TestFactors.Zxc
-        ZX = TestFactors.SF_Surface
+        SF_Surface = TestFactors.SF_Surface
         Yth = TestFactors.YTheta
         YZ = TestFactors.YZ
         ZL = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
@@ -1493,7 +1493,7 @@ Module BevelGearSubs
         ' PittPower grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
         ' power.
         PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
-                    (sigmaHlim * d * ZN * ZW / (ZL * ZX * Yth * YZ)) ^ 2
+                    (sigmaHlim * d * ZN * ZW / (ZL * SF_Surface * Yth * YZ)) ^ 2
 
         MSG = Format(b, "0.000").PadLeft(8)
         MSG += Format(Z_I, "0.000").PadLeft(8)
@@ -1507,7 +1507,7 @@ Module BevelGearSubs
         MSG += Format(ZN, "0.000").PadLeft(8)
         MSG += Format(ZW, "0.0").PadLeft(8)
         MSG += Format(ZL, "0.0").PadLeft(8)
-        MSG += Format(ZX, "0.0").PadLeft(8)
+        MSG += Format(SF_Surface, "0.0").PadLeft(8)
         MSG += Format(Yth, "0.000").PadLeft(8)
         MSG += Format(YZ, "0.000").PadLeft(8)
         Return PittPower
