@@ -1342,8 +1342,6 @@ Module BevelGearSubs
         Dim Ko As Double
         Dim Kv As Double
         Dim Ks As Double
-        Dim KYI As Double
-        Dim YN As Double
         Dim sigmaFlim As Double
         Dim Ybeta As Double
         Dim yH As Double
@@ -1366,8 +1364,6 @@ Module BevelGearSubs
         Kv = TestFactors.Kv
         Ks = TestFactors.Ks(PorG)
 
-        KYI = TestFactors.Ky(PorG)
-        YN = TestFactors.YTheta
         YZ = TestFactors.YZ
         SF_Bending = TestFactors.SF_Bending
         'Speed and fatigue life values for
