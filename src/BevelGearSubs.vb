@@ -1210,14 +1210,14 @@ Module BevelGearSubs
     ''' gives 0.33 * 300 + 41.24 = 140.24. Any type string other than the four listed gets 90.
     ''' </summary>
     Public Function sigmaFlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1225,7 +1225,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 0.33 * HRcmin1 + 41.24
+                sigmaflimit = 0.33 * HBmin + 41.24
             Case "N"
                 sigmaflimit = 150.0
             Case "C"
@@ -1242,14 +1242,14 @@ Module BevelGearSubs
     ''' type gets 13000.
     ''' </summary>
     Public Function BevelSatFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1257,7 +1257,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 48.0 * HRcmin1 + 5980
+                sigmaflimit = 48.0 * HBmin + 5980
             Case "N"
                 sigmaflimit = 22000.0
             Case "C"
@@ -1274,14 +1274,14 @@ Module BevelGearSubs
     ''' 956.86; an unlisted type gets 900.
     ''' </summary>
     Public Function sigmaHlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1289,7 +1289,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 2.51 * HRcmin1 + 203.86
+                sigmaflimit = 2.51 * HBmin + 203.86
             Case "N"
                 sigmaflimit = 1000.0
             Case "C"
@@ -1305,14 +1305,14 @@ Module BevelGearSubs
     ''' Same selection as sigmaFlimFunction; an unlisted type gets 150000.
     ''' </summary>
     Public Function BevelSacFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1320,7 +1320,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 363.6 * HRcmin1 + 29560
+                sigmaflimit = 363.6 * HBmin + 29560
             Case "N"
                 sigmaflimit = 145000.0
             Case "C"
