@@ -1276,7 +1276,7 @@ Module BevelGearSubs
     Public Function sigmaHlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
         Dim HBmin As Integer
         Dim HardType As String
-        Dim sigmaflimit As Double
+        Dim sigmaHlimit As Double
         If PorG = 0 Then
             HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
@@ -1289,17 +1289,17 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 2.51 * HBmin + 203.86
+                sigmaHlimit = 2.51 * HBmin + 203.86
             Case "N"
-                sigmaflimit = 1000.0
+                sigmaHlimit = 1000.0
             Case "C"
-                sigmaflimit = 1550
+                sigmaHlimit = 1550
             Case "I"
-                sigmaflimit = 1310.0
+                sigmaHlimit = 1310.0
             Case Else
-                sigmaflimit = 900.0
+                sigmaHlimit = 900.0
         End Select
-        Return sigmaflimit
+        Return sigmaHlimit
     End Function
     ''' <summary>
     ''' Same selection as sigmaFlimFunction; an unlisted type gets 150000.
@@ -1307,7 +1307,7 @@ Module BevelGearSubs
     Public Function BevelSacFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
         Dim HBmin As Integer
         Dim HardType As String
-        Dim sigmaflimit As Double
+        Dim sigmaHlimit As Double
         If PorG = 0 Then
             HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
@@ -1320,17 +1320,17 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 363.6 * HBmin + 29560
+                sigmaHlimit = 363.6 * HBmin + 29560
             Case "N"
-                sigmaflimit = 145000.0
+                sigmaHlimit = 145000.0
             Case "C"
-                sigmaflimit = 225000
+                sigmaHlimit = 225000
             Case "I"
-                sigmaflimit = 190000.0
+                sigmaHlimit = 190000.0
             Case Else
-                sigmaflimit = 150000.0
+                sigmaHlimit = 150000.0
         End Select
-        Return sigmaflimit
+        Return sigmaHlimit
     End Function
     Public Function BendFatigPowerBevel(ByVal PGParms As ProjectParameters.GearDesc, ByVal TestFactors As AGMAFactors,
                                         ByVal HoursLife As Double, ByVal PorG As Integer) As Double
