@@ -127,7 +127,7 @@ Module CircularGearSubs
 								Optional ByRef tstr As String = "") As Double
 		Dim HB As Integer
 		Dim ProfileShift As Double
-		Dim BendStrengthNum As Integer
+		Dim MatlCode As Integer
 		Dim omega, dw, b As Double
 		Dim mt As Double
 		Dim KH As Double
@@ -163,14 +163,14 @@ Module CircularGearSubs
 		KB = TestFactors.KB
 		If (PorG = 0) Then
 			HB = PGParms.HB1
-			BendStrengthNum = PGParms.BHNCode1
+			MatlCode = PGParms.BHNCode1
 
 			SigmaS = PGParms.SigmaS1
 
 			omegaCalc = omega
 		Else
 			HB = PGParms.HB2
-			BendStrengthNum = PGParms.BHNCode2
+			MatlCode = PGParms.BHNCode2
 
 			SigmaS = PGParms.SigmaS2
 
@@ -178,7 +178,7 @@ Module CircularGearSubs
 		End If
 		Sigma_FP = TestFactors.SigmaFP(PorG)
 		YJ = TestFactors.YJ(PorG) ' Note you have to determine YJ prior.
-		YN = YNfactor(HoursLife, omegaCalc, HB, BendStrengthNum)
+		YN = YNfactor(HoursLife, omegaCalc, HB, MatlCode)
 		' save YN in array to avoid recalculations
 		Dim k As Integer
 		' Stores only when HoursLife exactly equals an entry of Hours; any other life leaves the
