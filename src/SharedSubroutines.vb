@@ -13,7 +13,7 @@ Partial Module SharedSubroutines
 		Dim Term As Double
 		Dim Count As Integer
 		Dim Small As Double
-		Dim InputValue As Double
+		Dim Angle As Double
 		Dim Ret As Double
 
 		' Zero or negative input throws rather than returning an angle.
@@ -22,28 +22,28 @@ Partial Module SharedSubroutines
 		End If
 
 		' Newton starts at 45 degrees; an input of 0.014904 returns about 0.34907 rad.
-		InputValue = Math.PI / 4
+		Angle = Math.PI / 4
 
 		Count = 0
 		Do
-			Small = Math.Tan(InputValue) - InputValue - Involute
+			Small = Math.Tan(Angle) - Angle - Involute
 			If Small = 0 Then
-				Ret = InputValue
+				Ret = Angle
 				GoTo fExitFunction
 			End If
 			' The derivative of tan(a) - a is sec²(a) - 1 = tan²(a). It is zero only at a = 0,
 			' where the loop throws instead of dividing.
-			Term = (1 / (Math.Cos(InputValue) ^ 2)) - 1
-			If Term = 0 Or InputValue > 1.5707963267948966 Then
+			Term = (1 / (Math.Cos(Angle) ^ 2)) - 1
+			If Term = 0 Or Angle > 1.5707963267948966 Then
 				Ret = Math.PI / 4
 				Throw New Exception("Inverse involute failed.  (Code > 90")
 			End If
 			Term = Small / Term
-			InputValue = InputValue - Term
+			Angle = Angle - Term
 			' Convergence is accepted only after more than 444 passes, so unless the residual hits
 			' exactly zero a call runs between 445 and 500 Newton steps.
 			If Math.Abs(Term) < 0.00000001 And Count > 444 Then
-				Ret = InputValue
+				Ret = Angle
 				GoTo fExitFunction
 			End If
 			Count = Count + 1
