@@ -81,15 +81,15 @@ Module AGMAFunctions
     Function OperatingCD(ByVal PGParms As ProjectParameters.GearDesc) As Double
         Dim CDstd As Double = PGParms.a_std
         Dim CDop As Double  'Operating Center distance
-        Dim WTSstuff, Psans As Double
+        Dim InvPsans, Psans As Double
         Dim Pn As Double = PGParms.alpha_N * (Math.PI / 180)    'Actual normal pressure angle
         Dim SumXns As Double = PGParms.ProfileShift1 + PGParms.ProfileShift2    'Actual sum nondimensional profile shifts
         Dim WTNT As Integer = PGParms.Z1 + PGParms.Z2   'Operating WheelTeeth for center distance 
         Dim Pst As Double = PGParms.alpha_Pt * (Math.PI / 180)  'Actual transverse pressure angle
         ' With a zero shift sum the involute is unchanged, so Psans = Pst and CDop = CDstd.
-        WTSstuff = 2 * Math.Tan(Pn) * SumXns / WTNT     'Operating pressure angle is function of tooth numbers and shifts
-        WTSstuff = Involute(Pst) + WTSstuff
-        Psans = InverseInvolute(WTSstuff)
+        InvPsans = 2 * Math.Tan(Pn) * SumXns / WTNT     'Operating pressure angle is function of tooth numbers and shifts
+        InvPsans = Involute(Pst) + InvPsans
+        Psans = InverseInvolute(InvPsans)
 
         CDop = CDstd * Math.Cos(Pst) / Math.Cos(Psans)  'operating center distance
 
