@@ -82,9 +82,9 @@ Partial Module SharedSubroutines
   Public Function Inst(path As String, DataName As String) As Boolean
     Dim Fm As New frmDisplayHelp
     path = path.Replace("\"c, IO.Path.DirectorySeparatorChar)
-    Dim DataFile As String = path & DataName & ".rtf"
-    If File.Exists(DataFile) Then
-      Fm.rtbHelp.LoadFile(DataFile, RichTextBoxStreamType.RichText)
+    Dim DataFileRtf As String = path & DataName & ".rtf"
+    If File.Exists(DataFileRtf) Then
+      Fm.rtbHelp.LoadFile(DataFileRtf, RichTextBoxStreamType.RichText)
       Fm.Show()
       Return True
     End If
