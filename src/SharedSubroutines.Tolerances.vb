@@ -187,7 +187,6 @@ Partial Module SharedSubroutines
 
         Dim u As Double
 
-        Dim FaceWidthMM As Double = FaceWidth 
         Dim HelixAngleDEG As Double = HelixAngleRad * 180 / PI
 
         Dim NrTeeth_Abs As Integer
