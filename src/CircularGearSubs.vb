@@ -126,7 +126,6 @@ Module CircularGearSubs
 								ByVal PorG As Integer, _
 								Optional ByRef tstr As String = "") As Double
 		Dim HB As Integer
-		Dim ProfileShift As Double
 		Dim MatlCode As Integer
 		Dim omega, dw, b As Double
 		Dim mt As Double
@@ -135,7 +134,6 @@ Module CircularGearSubs
 		Dim Kv As Double
 		Dim Ks As Double
 		Dim SF_Bending As Double
-		Dim SigmaSGear As Double
 		Dim SigmaS As Double
 		Dim YTheta, YZ As Double
 		Dim Sigma_FP As Double
@@ -145,7 +143,6 @@ Module CircularGearSubs
 		Dim omegaCalc As Double
 		Dim YN As Double
 
-		ProfileShift = PGParms.ProfileShift1 + PGParms.ProfileShift2
 		omega = PGParms.omega1
 		dw = PGParms.dw1
 		b = PGParms.b
