@@ -240,7 +240,7 @@ Module AGMAFunctions
         N2 = PGParms.Z2
         E1 = PGParms.ProfileShift1
         E2 = PGParms.ProfileShift2
-        If PGParms.MeshType = 1 Then MTExt = -1 Else MTExt = 1
+        If PGParms.MeshType = InternalGearMesh Then MTExt = -1 Else MTExt = 1
         ' For MeshType 1 the signs flip, so the shift and tooth sums become differences.
         aw = (2 * Math.Tan(alpha_n)) * (E1 + E2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
         PhiTOperating = InverseInvolute(aw)
@@ -301,7 +301,7 @@ Module AGMAFunctions
         Dim Allowance() As Double
         Dim F As Double = PGParms.b
         Dim C1, C2, C4, C5, C6, CosPhiR, Cpsi, dOp, deltaao As Double
-        Dim Internal As Boolean = PGParms.MeshType = 1
+        Dim Internal As Boolean = PGParms.MeshType = InternalGearMesh
         Dim MTSign, Lmin As Double
         Dim mF, mG As Double
         Dim mn As Double = PGParms.mn_Module
@@ -478,11 +478,11 @@ Module AGMAFunctions
             Cpsi = 1
         End If
         ' Other mesh types leave ZI as passed in.
-        If PGParms.MeshType = 1 Or PGParms.MeshType = 0 Then ZI = Math.Cos(phi_r) * Cpsi ^ 2 / ((1 / rho1 + MTSign * (1 / rho2)) * dOp * LoadShare)
+        If PGParms.MeshType = InternalGearMesh Or PGParms.MeshType = ExternalGearMesh Then ZI = Math.Cos(phi_r) * Cpsi ^ 2 / ((1 / rho1 + MTSign * (1 / rho2)) * dOp * LoadShare)
         ProjectParameters.DebugStringA &= ",ZI"
         ProjectParameters.DebugString = ProjectParameters.DebugString & "," & Format(ZI, "0.###")
         ' Internal meshes (MeshType 1) get no J-factor here, so YJ stays as passed in.
-        If PGParms.MeshType <> 1 Then
+        If PGParms.MeshType <> InternalGearMesh Then
             CylGear_YJ(PGParms, Testfactors, Allowance, C2, C4, C6, Cpsi, deltaao, mF, LoadShare, rhoao, phi_nr, psi, R1, Ro1, ZI, YJ, tstr)
         End If
     End Sub
