@@ -537,8 +537,8 @@ Module BevelGearSubs
         ' distances are 200, 60, then 100, so 640 is kept and 320 returned. A tie goes to the
         ' larger entry: 570 also returns 320. A dia below the first entry returns half the first
         ' entry; one beyond the last returns 500 or 228.6.
-        Dim metricradii() As Double
-        Dim imperialradii() As Double
+        Dim metricdiameters() As Double
+        Dim imperialdiameters() As Double
         Dim penultimate As Double
         Dim presentdiff As Double
         Dim diffdia As Double
@@ -546,36 +546,36 @@ Module BevelGearSubs
 
         If MetricCutter = True Then
             'Use metric tools
-            metricradii =
+            metricdiameters =
                 New Double(3) {500, 640, 800, 1000}
-            presentdiff = Math.Abs(dia - metricradii(0))
-            For index = 1 To metricradii.Length() - 1
-                diffdia = Math.Abs(dia - metricradii(index))
+            presentdiff = Math.Abs(dia - metricdiameters(0))
+            For index = 1 To metricdiameters.Length() - 1
+                diffdia = Math.Abs(dia - metricdiameters(index))
                 If diffdia > presentdiff Then
                     'Previous value was below target
-                    penultimate = metricradii(index - 1)
+                    penultimate = metricdiameters(index - 1)
                     Return penultimate / 2
                 End If
                 presentdiff = diffdia
             Next
-            Return metricradii(metricradii.Length() - 1) / 2
+            Return metricdiameters(metricdiameters.Length() - 1) / 2
         Else
             'Use Imperial tools
-            imperialradii =
+            imperialdiameters =
                 New Double(13) {2.5, 3.25, 3.5, 3.75, 4.375, 5, 6, 7.5, 9, 10.5, 12, 14, 16, 18}
             ' Imperial example: dia = 200 lies 9.5 from 7.5 inches (190.5) and 28.6 from 9 inches
             ' (228.6), so 95.25 is returned.
-            presentdiff = Math.Abs(dia - imperialradii(0) * 25.4)
-            For index = 1 To imperialradii.Length() - 1
-                diffdia = Math.Abs(dia - imperialradii(index) * 25.4)
+            presentdiff = Math.Abs(dia - imperialdiameters(0) * 25.4)
+            For index = 1 To imperialdiameters.Length() - 1
+                diffdia = Math.Abs(dia - imperialdiameters(index) * 25.4)
                 If diffdia > presentdiff Then
                     'Previous value was below target
-                    penultimate = imperialradii(index - 1) * 25.4
+                    penultimate = imperialdiameters(index - 1) * 25.4
                     Return penultimate / 2                           'Return Radius
                 End If
                 presentdiff = diffdia
             Next
-            Return imperialradii(imperialradii.Length() - 1) * 25.4 / 2
+            Return imperialdiameters(imperialdiameters.Length() - 1) * 25.4 / 2
         End If
     End Function
     'Input Shaft Angle in Degrees!
@@ -1210,14 +1210,14 @@ Module BevelGearSubs
     ''' gives 0.33 * 300 + 41.24 = 140.24. Any type string other than the four listed gets 90.
     ''' </summary>
     Public Function sigmaFlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1225,7 +1225,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 0.33 * HRcmin1 + 41.24
+                sigmaflimit = 0.33 * HBmin + 41.24
             Case "N"
                 sigmaflimit = 150.0
             Case "C"
@@ -1242,14 +1242,14 @@ Module BevelGearSubs
     ''' type gets 13000.
     ''' </summary>
     Public Function BevelSatFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
         Dim sigmaflimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1257,7 +1257,7 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 48.0 * HRcmin1 + 5980
+                sigmaflimit = 48.0 * HBmin + 5980
             Case "N"
                 sigmaflimit = 22000.0
             Case "C"
@@ -1274,14 +1274,14 @@ Module BevelGearSubs
     ''' 956.86; an unlisted type gets 900.
     ''' </summary>
     Public Function sigmaHlimFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
-        Dim sigmaflimit As Double
+        Dim sigmaHlimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1289,30 +1289,30 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 2.51 * HRcmin1 + 203.86
+                sigmaHlimit = 2.51 * HBmin + 203.86
             Case "N"
-                sigmaflimit = 1000.0
+                sigmaHlimit = 1000.0
             Case "C"
-                sigmaflimit = 1550
+                sigmaHlimit = 1550
             Case "I"
-                sigmaflimit = 1310.0
+                sigmaHlimit = 1310.0
             Case Else
-                sigmaflimit = 900.0
+                sigmaHlimit = 900.0
         End Select
-        Return sigmaflimit
+        Return sigmaHlimit
     End Function
     ''' <summary>
     ''' Same selection as sigmaFlimFunction; an unlisted type gets 150000.
     ''' </summary>
     Public Function BevelSacFunction(ByRef pgparms As ProjectParameters.GearDesc, ByVal PorG As Integer) As Double
-        Dim HRcmin1 As Integer
+        Dim HBmin As Integer
         Dim HardType As String
-        Dim sigmaflimit As Double
+        Dim sigmaHlimit As Double
         If PorG = 0 Then
-            HRcmin1 = pgparms.HB1
+            HBmin = pgparms.HB1
             HardType = pgparms.HTTypeP
         Else
-            HRcmin1 = pgparms.HB2
+            HBmin = pgparms.HB2
             HardType = pgparms.HTTypeG
             If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then _
                     GearDesignAnalysisDimensions.ProjectParameters.Dstr = "BendFatigPowerBevel-G".PadRight(20)
@@ -1320,30 +1320,28 @@ Module BevelGearSubs
 
         Select Case HardType
             Case "T"
-                sigmaflimit = 363.6 * HRcmin1 + 29560
+                sigmaHlimit = 363.6 * HBmin + 29560
             Case "N"
-                sigmaflimit = 145000.0
+                sigmaHlimit = 145000.0
             Case "C"
-                sigmaflimit = 225000
+                sigmaHlimit = 225000
             Case "I"
-                sigmaflimit = 190000.0
+                sigmaHlimit = 190000.0
             Case Else
-                sigmaflimit = 150000.0
+                sigmaHlimit = 150000.0
         End Select
-        Return sigmaflimit
+        Return sigmaHlimit
     End Function
     Public Function BendFatigPowerBevel(ByVal PGParms As ProjectParameters.GearDesc, ByVal TestFactors As AGMAFactors,
                                         ByVal HoursLife As Double, ByVal PorG As Integer) As Double
         Dim etha As Double
         Dim d As Double
-        Dim Kb As Double
+        Dim BendPower As Double
         Dim b As Double
         Dim KH_Beta As Double
         Dim Ko As Double
         Dim Kv As Double
         Dim Ks As Double
-        Dim KYI As Double
-        Dim YN As Double
         Dim sigmaFlim As Double
         Dim Ybeta As Double
         Dim yH As Double
@@ -1351,7 +1349,7 @@ Module BevelGearSubs
         Dim omega As Double
         Dim YK As Double
         Dim YZ As Double
-        Dim Ydelta As Double
+        Dim SF_Bending As Double
         Dim Result As String
         Dim betam As Double
         Dim YnT As Double
@@ -1366,10 +1364,8 @@ Module BevelGearSubs
         Kv = TestFactors.Kv
         Ks = TestFactors.Ks(PorG)
 
-        KYI = TestFactors.Ky(PorG)
-        YN = TestFactors.YTheta
         YZ = TestFactors.YZ
-        Ydelta = TestFactors.SF_Bending
+        SF_Bending = TestFactors.SF_Bending
         'Speed and fatigue life values for
         If PorG = 0 Then
             etha = omega
@@ -1401,11 +1397,11 @@ Module BevelGearSubs
         Ko = TestFactors.Ko
         d = PGParms.dw1
         mn = PGParms.mn_Module
-        Ydelta = TestFactors.SF_Bending
+        SF_Bending = TestFactors.SF_Bending
         YK = TestFactors.YTheta
-        ' Kb is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
+        ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        Kb = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * Ydelta)
+        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
 
         Result = Format(b, "0.000").PadLeft(8)
         Result += Format(yH, "0.000").PadLeft(8)
@@ -1420,22 +1416,22 @@ Module BevelGearSubs
         Result += Format(YnT, "0.000").PadLeft(8)
         Result += Format(YK, "0.0").PadLeft(8)
         Result += Format(YZ, "0.0").PadLeft(8)
-        Result += Format(Ydelta, "0.0").PadLeft(8)
+        Result += Format(SF_Bending, "0.0").PadLeft(8)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
-                "PAY-Bending fatigue power".PadRight(40) + Format(Kb, "0.0000").PadLeft(8)
+                "PAY-Bending fatigue power".PadRight(40) + Format(BendPower, "0.0000").PadLeft(8)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then PrintLine(GearDesignAnalysisDimensions.ProjectParameters.FileDebug, GearDesignAnalysisDimensions.ProjectParameters.Dstr)
 
         If HoursLife > 0 Then
-            Return Kb
+            Return BendPower
         Else
-            Return Kb
+            Return BendPower
         End If
 
     End Function
     Public Function PittFatigPowerBevel(ByVal PGParms As ProjectParameters.GearDesc, ByVal TestFactors As AGMAFactors, ByVal HoursLife As Double, ByVal PorG As Integer) As Double
-        Dim Kp As Double
+        Dim PittPower As Double
         Dim b As Double
         Dim d As Double
         Dim etha As Double
@@ -1449,7 +1445,7 @@ Module BevelGearSubs
         Dim ZW As Double
         Dim ZL As Double
         Dim MSG As String
-        Dim ZX As Double
+        Dim SF_Surface As Double
         Dim Yth As Double
         Dim YZ As Double
         Dim Z_I As Double
@@ -1464,7 +1460,7 @@ Module BevelGearSubs
         Kv = TestFactors.Kv
         Ks = TestFactors.Ks(PorG)
         Zxc = TestFactors.Zxc
-        ZX = TestFactors.SF_Surface
+        SF_Surface = TestFactors.SF_Surface
         Yth = TestFactors.YTheta
         YZ = TestFactors.YZ
         ZL = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
@@ -1490,10 +1486,10 @@ Module BevelGearSubs
             End If
         Next
 
-        ' Kp grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
+        ' PittPower grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
         ' power.
-        Kp = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
-                    (sigmaHlim * d * ZN * ZW / (ZL * ZX * Yth * YZ)) ^ 2
+        PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
+                    (sigmaHlim * d * ZN * ZW / (ZL * SF_Surface * Yth * YZ)) ^ 2
 
         MSG = Format(b, "0.000").PadLeft(8)
         MSG += Format(Z_I, "0.000").PadLeft(8)
@@ -1507,10 +1503,10 @@ Module BevelGearSubs
         MSG += Format(ZN, "0.000").PadLeft(8)
         MSG += Format(ZW, "0.0").PadLeft(8)
         MSG += Format(ZL, "0.0").PadLeft(8)
-        MSG += Format(ZX, "0.0").PadLeft(8)
+        MSG += Format(SF_Surface, "0.0").PadLeft(8)
         MSG += Format(Yth, "0.000").PadLeft(8)
         MSG += Format(YZ, "0.000").PadLeft(8)
-        Return Kp
+        Return PittPower
     End Function 'PittFatigPowerBevel
 
     ''' <summary>
@@ -1623,18 +1619,18 @@ Module BevelGearSubs
     ''' angle of 90 degrees and Ratio 3 give 18.43.
     ''' </summary>
     Public Function BevelGearAngle(ByVal ShaftAngle As Double, ByVal Ratio As Double) As Double
-        Dim Sigma As Double
+        Dim PitchAngle As Double
         If ShaftAngle > 90 Then
-            Sigma = Math.Atan(Math.Sin((180 - ShaftAngle) * (Math.PI / 180)) / (Ratio - Math.Cos((180 - ShaftAngle) * (Math.PI / 180))))
+            PitchAngle = Math.Atan(Math.Sin((180 - ShaftAngle) * (Math.PI / 180)) / (Ratio - Math.Cos((180 - ShaftAngle) * (Math.PI / 180))))
         Else
             If ShaftAngle = 90 Then
-                Sigma = Math.Atan(1 / Ratio)
+                PitchAngle = Math.Atan(1 / Ratio)
             Else
-                Sigma = Math.Atan(Math.Sin(ShaftAngle * (Math.PI / 180)) / (Ratio + Math.Cos(ShaftAngle * (Math.PI / 180))))
+                PitchAngle = Math.Atan(Math.Sin(ShaftAngle * (Math.PI / 180)) / (Ratio + Math.Cos(ShaftAngle * (Math.PI / 180))))
             End If
         End If
 
-        Sigma = Sigma * (180 / Math.PI)
-        Return Sigma
+        PitchAngle = PitchAngle * (180 / Math.PI)
+        Return PitchAngle
     End Function 'BevelGearAngle
 End Module

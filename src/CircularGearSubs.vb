@@ -126,8 +126,7 @@ Module CircularGearSubs
 								ByVal PorG As Integer, _
 								Optional ByRef tstr As String = "") As Double
 		Dim HB As Integer
-		Dim ProfileShift As Double
-		Dim BendStrengthNum As Integer
+		Dim MatlCode As Integer
 		Dim omega, dw, b As Double
 		Dim mt As Double
 		Dim KH As Double
@@ -135,7 +134,6 @@ Module CircularGearSubs
 		Dim Kv As Double
 		Dim Ks As Double
 		Dim SF_Bending As Double
-		Dim SigmaSGear As Double
 		Dim SigmaS As Double
 		Dim YTheta, YZ As Double
 		Dim Sigma_FP As Double
@@ -145,7 +143,6 @@ Module CircularGearSubs
 		Dim omegaCalc As Double
 		Dim YN As Double
 
-		ProfileShift = PGParms.ProfileShift1 + PGParms.ProfileShift2
 		omega = PGParms.omega1
 		dw = PGParms.dw1
 		b = PGParms.b
@@ -163,14 +160,14 @@ Module CircularGearSubs
 		KB = TestFactors.KB
 		If (PorG = 0) Then
 			HB = PGParms.HB1
-			BendStrengthNum = PGParms.BHNCode1
+			MatlCode = PGParms.BHNCode1
 
 			SigmaS = PGParms.SigmaS1
 
 			omegaCalc = omega
 		Else
 			HB = PGParms.HB2
-			BendStrengthNum = PGParms.BHNCode2
+			MatlCode = PGParms.BHNCode2
 
 			SigmaS = PGParms.SigmaS2
 
@@ -178,7 +175,7 @@ Module CircularGearSubs
 		End If
 		Sigma_FP = TestFactors.SigmaFP(PorG)
 		YJ = TestFactors.YJ(PorG) ' Note you have to determine YJ prior.
-		YN = YNfactor(HoursLife, omegaCalc, HB, BendStrengthNum)
+		YN = YNfactor(HoursLife, omegaCalc, HB, MatlCode)
 		' save YN in array to avoid recalculations
 		Dim k As Integer
 		' Stores only when HoursLife exactly equals an entry of Hours; any other life leaves the

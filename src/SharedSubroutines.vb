@@ -13,7 +13,7 @@ Partial Module SharedSubroutines
 		Dim Term As Double
 		Dim Count As Integer
 		Dim Small As Double
-		Dim InputValue As Double
+		Dim Angle As Double
 		Dim Ret As Double
 
 		' Zero or negative input throws rather than returning an angle.
@@ -22,28 +22,28 @@ Partial Module SharedSubroutines
 		End If
 
 		' Newton starts at 45 degrees; an input of 0.014904 returns about 0.34907 rad.
-		InputValue = Math.PI / 4
+		Angle = Math.PI / 4
 
 		Count = 0
 		Do
-			Small = Math.Tan(InputValue) - InputValue - Involute
+			Small = Math.Tan(Angle) - Angle - Involute
 			If Small = 0 Then
-				Ret = InputValue
+				Ret = Angle
 				GoTo fExitFunction
 			End If
 			' The derivative of tan(a) - a is sec²(a) - 1 = tan²(a). It is zero only at a = 0,
 			' where the loop throws instead of dividing.
-			Term = (1 / (Math.Cos(InputValue) ^ 2)) - 1
-			If Term = 0 Or InputValue > 1.5707963267948966 Then
+			Term = (1 / (Math.Cos(Angle) ^ 2)) - 1
+			If Term = 0 Or Angle > 1.5707963267948966 Then
 				Ret = Math.PI / 4
 				Throw New Exception("Inverse involute failed.  (Code > 90")
 			End If
 			Term = Small / Term
-			InputValue = InputValue - Term
+			Angle = Angle - Term
 			' Convergence is accepted only after more than 444 passes, so unless the residual hits
 			' exactly zero a call runs between 445 and 500 Newton steps.
 			If Math.Abs(Term) < 0.00000001 And Count > 444 Then
-				Ret = InputValue
+				Ret = Angle
 				GoTo fExitFunction
 			End If
 			Count = Count + 1
@@ -221,7 +221,7 @@ fExitFunction:
 	'AGMA
 	Public Sub BackLashAllowanceAGMA(ByVal MeshCode As Integer, ByVal DiameterPitch() As Double, ByVal gModule As Double, ByVal QualityMod() As Integer,
 	 ByVal BacklashSpecialMin As Double, ByVal BacklashSpecialMax As Double, ByVal BacklashLetters As String,
-	 ByRef Success As Integer, ByRef AllowanceMin() As Double, ByRef AllowanceMax() As Double)
+	 ByRef ErrorFlag As Integer, ByRef AllowanceMin() As Double, ByRef AllowanceMax() As Double)
 
 		' UCase makes the letter match case-insensitive.
 		Select Case UCase(BacklashLetters)
@@ -238,7 +238,7 @@ fExitFunction:
 				AllowanceMin(1) = -0.5 * BacklashSpecialMin
 				AllowanceMax(0) = -0.5 * BacklashSpecialMax
 				AllowanceMax(1) = -0.5 * BacklashSpecialMax
-				Success = 0
+				ErrorFlag = 0
 				Exit Sub
 			Case Else
 				' End terminates the whole application after the message, so an unknown letter
@@ -249,7 +249,7 @@ fExitFunction:
 		AllowanceMax(0) = 1.5 * AllowanceMin(0)
 		AllowanceMin(1) = AllowanceMin(0)
 		AllowanceMax(1) = AllowanceMax(0)
-		Success = 0
+		ErrorFlag = 0
 	End Sub
 
 	Public Function TTAllow(ByVal BacklashLetters As String, ByVal GModule As Double, ByVal Q As Integer, ByVal PitchDia As Double, ByRef MinAllowance As Double, ByRef MaxAllowance As Double) As Integer
@@ -453,31 +453,31 @@ fExitFunction:
 
 
 		'Local variables:
-		' fBudget As Double: Auxiliary value
-		' fBudget2 As Double: Auxiliary value
+		' AuxValue As Double: Auxiliary value
+		' AuxValue2 As Double: Auxiliary value
 
-		Dim fBudget2, fbudget As Double
+		Dim AuxValue2, AuxValue As Double
 
-		fBudget2 = Math.Abs(Nteeth(1))
+		AuxValue2 = Math.Abs(Nteeth(1))
 		ProfileShift(0) = 0
 		If Not DogClutch Then
-			fbudget = (1 - Nteeth(0) / fBudget2) * ModuleStub / GModule
-			If Nteeth(0) < 20 Or fBudget2 / Nteeth(0) > 6 Then
-				ProfileShift(0) = 0.5 * fbudget
-			ElseIf fBudget2 / Nteeth(0) <= 2 Then
-				ProfileShift(0) = 0.3 * fbudget
-			ElseIf fBudget2 / Nteeth(0) < 4 Then
-				ProfileShift(0) = 0.35 * fbudget
+			AuxValue = (1 - Nteeth(0) / AuxValue2) * ModuleStub / GModule
+			If Nteeth(0) < 20 Or AuxValue2 / Nteeth(0) > 6 Then
+				ProfileShift(0) = 0.5 * AuxValue
+			ElseIf AuxValue2 / Nteeth(0) <= 2 Then
+				ProfileShift(0) = 0.3 * AuxValue
+			ElseIf AuxValue2 / Nteeth(0) < 4 Then
+				ProfileShift(0) = 0.35 * AuxValue
 			Else
-				ProfileShift(0) = 0.4 * fbudget
+				ProfileShift(0) = 0.4 * AuxValue
 			End If
-			ProfileShift(0) = ProfileShift(0) + ProfileShiftSum * Nteeth(0) / fBudget2 / (1 + Nteeth(0) / fBudget2)
+			ProfileShift(0) = ProfileShift(0) + ProfileShiftSum * Nteeth(0) / AuxValue2 / (1 + Nteeth(0) / AuxValue2)
 		End If
 		If MeshCode <> 1 Then
 			If ProfileShiftSum = 0.0 And VirtualTeethSum < 60 Then
-				ProfileShift(0) = Math.Log10(fBudget2 / Nteeth(0))
-				If fBudget2 / Nteeth(0) > 1.5 Then
-					ProfileShift(0) = 0.07 + Math.Log10(fBudget2 / Nteeth(0)) / 1.7
+				ProfileShift(0) = Math.Log10(AuxValue2 / Nteeth(0))
+				If AuxValue2 / Nteeth(0) > 1.5 Then
+					ProfileShift(0) = 0.07 + Math.Log10(AuxValue2 / Nteeth(0)) / 1.7
 				End If
 			End If
 		End If
@@ -506,12 +506,12 @@ fExitFunction:
 		'Local Variables:
 		Dim Increment, FProgressive As Double
 		Dim ZWS As Integer
-		Dim WorkingRadiusAt(1) As Double 'base radius
+		Dim BaseRadius(1) As Double 'base radius
 		Dim FfDist, Dif1, Dif2 As Double
 		Dim teilr(1) As Double 'tip radius
 
-		WorkingRadiusAt(0) = DiameterBase(0) / 2
-		WorkingRadiusAt(1) = DiameterBase(1) / 2
+		BaseRadius(0) = DiameterBase(0) / 2
+		BaseRadius(1) = DiameterBase(1) / 2
 		' For an external pair this is the line-of-action length between the two base-circle
 		' tangent points.
 		FfDist = CenterDistance_Operating * Math.Sin(FIOperating)
@@ -527,7 +527,7 @@ fExitFunction:
 		teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
 		teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 
-		Dif1 = SliDif(FfDist, teilr(0), teilr(1), WorkingRadiusAt(0), WorkingRadiusAt(1), Ratio, ProfileShift(0))
+		Dif1 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 		' This is a secant search for SliDif = 0. The first step is 0.0004, and later steps come
 		' from the last two differences, capped at 0.01 in size.
 		Increment = 0.0004
@@ -538,7 +538,7 @@ fExitFunction:
 			ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
 			teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
 			teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
-			Dif2 = SliDif(FfDist, teilr(0), teilr(1), WorkingRadiusAt(0), WorkingRadiusAt(1), Ratio, ProfileShift(0))
+			Dif2 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 			' Bounds are tested before convergence, so a balance point below the minimum or above
 			' 1 is reported as no solution.
 			If ProfileShift(0) < ProfileShiftMin(0) Then

@@ -12,7 +12,7 @@ Partial Module SharedSubroutines
                         ByVal AllowanceMin As Double) As Double
 
         Dim K_ProfileShift, K_DiameterAddendum, K_RollAngle As Double
-        Dim K_Thickness_Top, K_Thickness_Pitch, Kf_HelixAngle As Double
+        Dim K_Thickness_Pitch, K_Thickness_Top, Kf_HelixAngle As Double
 
         K_ProfileShift = ProfileShift
 
@@ -29,16 +29,16 @@ Partial Module SharedSubroutines
 
             ' Transverse thickness at the pitch diameter for this shift, widened by twice the
             ' minimum allowance taken through the pressure angle.
-            K_Thickness_Top = ((PI / 2 + 2 * K_ProfileShift * Tan(FI)) * GModule + 2 * AllowanceMin / Cos(FI)) / Cos(HelixAngleRad)
+            K_Thickness_Pitch = ((PI / 2 + 2 * K_ProfileShift * Tan(FI)) * GModule + 2 * AllowanceMin / Cos(FI)) / Cos(HelixAngleRad)
 
             ' Carries that thickness out to the tip diameter along the involute, then multiplies
             ' by the cosine of the tip helix angle.
-            K_Thickness_Pitch = K_DiameterAddendum * (K_Thickness_Top / DiameterPitch + Involute(FI) - Involute(K_RollAngle)) * Cos(Kf_HelixAngle)
+            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_RollAngle)) * Cos(Kf_HelixAngle)
 
             ' Stops at the first shift whose tip thickness exceeds CrestMin, or at the -0.5 floor.
             ' If DiameterBase exceeds the tip diameter, Acos returns NaN and the thickness test is
             ' false, so the loop runs on to the floor.
-            If K_ProfileShift <= -0.5 Or K_Thickness_Pitch > CrestMin Then Exit Do
+            If K_ProfileShift <= -0.5 Or K_Thickness_Top > CrestMin Then Exit Do
 
             K_ProfileShift = K_ProfileShift - 0.001
 
@@ -65,7 +65,7 @@ Partial Module SharedSubroutines
         ' Tolerances and Measuring Methods for Unassembled Spur and Helical Gears (Inch or Metric version):
         ' Errors are expressed in inch (or metric) units and also in units of 0.001-inch (or micrometers)
 
-        Dim DiameterPitchMet, FaceWidthMet As Double
+        Dim DiameterPitchIn, FaceWidthIn As Double
 
         Dim Cfaexp, Cfa, Cf, Cpb As Double
         Dim Ctb, Ct, Cp As Double
@@ -73,10 +73,10 @@ Partial Module SharedSubroutines
 
         Dim Tolerance_LF As Double
 
-        DiameterPitchMet = DiameterPitch / 25.4
-        FaceWidthMet = FaceWidth / 25.4
+        DiameterPitchIn = DiameterPitch / 25.4
+        FaceWidthIn = FaceWidth / 25.4
 
-        DiameterPitchMet = Abs(DiameterPitchMet)
+        DiameterPitchIn = Abs(DiameterPitchIn)
 
         Dim DiametralPitch_Trans As Double
         DiametralPitch_Trans = DiametralPitch
@@ -84,7 +84,7 @@ Partial Module SharedSubroutines
         Dim DiameterPitch_Trans As Double
         ' The size term d*P/cos(helix) drives the banding below. Example: a 101.6 mm (4 in) spur
         ' gear at P = 6 gives 24, so Clf takes the 20-to-32 band.
-        DiameterPitch_Trans = DiameterPitchMet * DiametralPitch_Trans / Cos(HelixAngleRad)
+        DiameterPitch_Trans = DiameterPitchIn * DiametralPitch_Trans / Cos(HelixAngleRad)
 
         ' Each quality step scales a tolerance by 1.4 (1.42 for pitch). Quality 10 gives 1.4^-2,
         ' about 0.51 of the Quality 8 value.
@@ -103,7 +103,7 @@ Partial Module SharedSubroutines
 
             ' Quality 8 gives a polynomial of about 4.94 before the width factor. A negative face
             ' width makes the power NaN.
-            Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthMet ^ 0.72
+            Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthIn ^ 0.72
             Ctb = Ctb / 10000.0
             Tolerance_Index = (3 * Cpb)
 
@@ -117,10 +117,10 @@ Partial Module SharedSubroutines
 
             ' Faces of 1 in or less use the polynomial unscaled, so the width factor never drops
             ' below 1 here.
-            If FaceWidthMet <= 1 Then
+            If FaceWidthIn <= 1 Then
                 Ctb = -0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995
             Else
-                Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthMet ^ 0.72
+                Ctb = (-0.00244 * Quality ^ 3 + 0.13638 * Quality ^ 2 - 2.69177 * Quality + 18.995) * FaceWidthIn ^ 0.72
             End If
 
             Ctb = Ctb / 10000.0
@@ -187,7 +187,6 @@ Partial Module SharedSubroutines
 
         Dim u As Double
 
-        Dim FaceWidthMM As Double = FaceWidth 
         Dim HelixAngleDEG As Double = HelixAngleRad * 180 / PI
 
         Dim NrTeeth_Abs As Integer
