@@ -8,7 +8,7 @@ Partial Public NotInheritable Class frmHelpAbout
 
     End Sub
 
-    Private Sub AboutBox1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmHelpAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Set the title of the form.
         Dim applicationTitle As String
         ' Visual Basic treats Nothing as empty here, so a missing title also falls back to the
