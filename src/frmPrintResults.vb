@@ -14,7 +14,7 @@ Public Class frmPrintResults
     Dim StartPage As Integer
     Dim EndPage As Integer
 
-    Private Sub testprint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrintResults_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnCloseCutPaste.Visible = False
     End Sub
 
@@ -297,7 +297,7 @@ Public Class frmPrintResults
 
     End Sub
 
-    Private Sub btnCloseCutPaste_Click_1(sender As Object, e As EventArgs) Handles btnCloseCutPaste.Click
+    Private Sub btnCloseCutPaste_Click(sender As Object, e As EventArgs) Handles btnCloseCutPaste.Click
         rtbData.Visible = False
         btnCutPaste.Visible = True
         btnCloseCutPaste.Visible = False
