@@ -112,7 +112,7 @@ Public Class frmPrintResults
     ''' Runs once per page, resuming where the last call left off: FileToPrint and PageNr carry over
     ''' between calls, and PageNr = 0 means no file is open yet.
     ''' </summary>
-    Private Sub PrintSheet_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
+    Private Sub docToPrint_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
         Dim CurrentY As Single = 0
         Dim BottomMargin As Single
         Dim TopMargin As Single

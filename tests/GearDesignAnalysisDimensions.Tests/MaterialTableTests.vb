@@ -223,7 +223,7 @@ Public Class PrintResultsTests
                     G.Clear(Color.White)
                     Dim LineHeight As Single = New Font("Courier New", 10).GetHeight(G)
                     Args = New Printing.PrintPageEventArgs(G, New Rectangle(10, 10, 280, CInt(1.5 * LineHeight)), New Rectangle(0, 0, 300, 100), Nothing)
-                    GetType(frmPrintResults).GetMethod("PrintSheet_PrintPage", Flags).Invoke(Results, {Nothing, Args})
+                    GetType(frmPrintResults).GetMethod("docToPrint_PrintPage", Flags).Invoke(Results, {Nothing, Args})
                     Inked.Add(False)
                     For P As Integer = 0 To 300 * 100 - 1
                         If Sheet.GetPixel(P Mod 300, P \ 300).R < 128 Then Inked(Inked.Count - 1) = True : Exit For
