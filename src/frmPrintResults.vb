@@ -308,7 +308,6 @@ Public Class frmPrintResults
     End Sub
 
     Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
-        Dim LostFocus = rtbData.SelectedText
         rtbData.Copy()
     End Sub
 
