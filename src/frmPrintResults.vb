@@ -119,7 +119,7 @@ Public Class frmPrintResults
         Dim LeftMargin As Single
         Dim NewFont As Font
         Dim TempStr As String
-        Dim NewLine As Boolean
+        Dim PageInRange As Boolean
         Dim FontName As String
         Dim FontSize As Single
         Dim FontStyleNr As Single
@@ -147,10 +147,10 @@ Public Class frmPrintResults
 
             ' Pages before the start page are read past without drawing, so the first sheet is the
             ' start page.
-            NewLine = PageNr >= StartPage And PageNr <= EndPage
+            PageInRange = PageNr >= StartPage And PageNr <= EndPage
 
             'Find First Page to Print
-            While Not NewLine
+            While Not PageInRange
                 TempStr = FileToPrint.ReadLine
 
                 If TempStr Is Nothing Then
@@ -162,11 +162,11 @@ Public Class frmPrintResults
                     Exit Sub
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
                     PageNr += 1
-                    NewLine = PageNr >= StartPage And PageNr <= EndPage
+                    PageInRange = PageNr >= StartPage And PageNr <= EndPage
                 End If
             End While
 
-            If NewLine Then
+            If PageInRange Then
                 'Images path and images
                 ImagesFolder = comFolder & "Images\"
 
@@ -201,7 +201,7 @@ Public Class frmPrintResults
                     Exit While
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
                     PageNr += 1
-                    NewLine = PageNr >= StartPage And PageNr <= EndPage
+                    PageInRange = PageNr >= StartPage And PageNr <= EndPage
                     ' Once past the last wanted page, the file is closed and PageNr is reset so
                     ' the next pass reopens it.
                     If PageNr > EndPage Then
@@ -217,7 +217,7 @@ Public Class frmPrintResults
                     Call UnpackFont(TempStr, FontName, FontSize, FontStyleNr)
                     NewFont = New Font(FontName, FontSize, CType(FontStyleNr, FontStyle), GraphicsUnit.Point)
                 Else
-                    If NewLine Then
+                    If PageInRange Then
                         e.Graphics.DrawString(TempStr, NewFont, Brushes.Black, LeftMargin, CurrentY)
                     End If
                     CurrentY += NewFont.GetHeight(e.Graphics)
