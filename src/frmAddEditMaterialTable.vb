@@ -85,7 +85,7 @@ Public Class frmAddEditMaterialTable
         Dim Intgr As Integer
 
         If UnitsUsed = 0 Then
-            StressMult = 145.038
+            StressMult = StressMultInch
             Format1 = "###,##0"
             gbModulusOfElasticity.Text = "Modulus of Elasticity [lbf/in^2]"
 
@@ -94,7 +94,7 @@ Public Class frmAddEditMaterialTable
             gbSurfaceStrength.Text = "Surface Fatigue Strength [lbf/in^2]"
 
         Else
-            StressMult = 1.0
+            StressMult = StressMultMm
             Format1 = "###,##0"
 
             gbModulusOfElasticity.Text = "Modulus of Elasticity [N/mm^2]"
@@ -107,7 +107,7 @@ Public Class frmAddEditMaterialTable
             ' Material data holds N/mm^2, and 145.038 lbf/in^2 per N/mm^2 gives the English
             ' display. The modulus is rounded and then cut down to whole thousands: 206,000 N/mm^2
             ' gives 29,877,828, shown as 29,877,000.
-            Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * 145.038) \ 1000
+            Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * StressMultInch) \ 1000
             Intgr = Intgr * 1000
             txtModulusOfElasticity.Text = Format(Intgr, Format1)
         Else
@@ -154,14 +154,14 @@ Public Class frmAddEditMaterialTable
             txtBHNCore.Clear()
         Else
             If UnitsUsed = 0 Then
-                UStressMult = 145.038
+                UStressMult = StressMultInch
                 ' Here and in the printout, the English modulus is cut to whole ten-thousands, not
                 ' whole thousands as in SetUnits. So 206,000 N/mm^2 shows as 29,870,000.
-                Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * 145.038) \ 10000
+                Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * StressMultInch) \ 10000
                 Intgr = Intgr * 10000
                 txtModulusOfElasticity.Text = Format(Intgr, "#,##0.")
             Else
-                UStressMult = 1.0
+                UStressMult = StressMultMm
                 txtModulusOfElasticity.Text = Format(ProjectParameters.MaterialData(MatlIndex).Elastic _
                     , "#,##0.")
             End If
@@ -334,9 +334,9 @@ Public Class frmAddEditMaterialTable
 
 
         If UnitsUsed = 0 Then
-            ProjectParameters.StressMult = 145.038
+            ProjectParameters.StressMult = StressMultInch
         Else
-            ProjectParameters.StressMult = 1.0
+            ProjectParameters.StressMult = StressMultMm
         End If
 
 
@@ -372,7 +372,7 @@ Public Class frmAddEditMaterialTable
             Strg1 = "Modulus of Elasticity ".PadRight(iprim2)
 
             If UnitsUsed = 0 Then
-                Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * 145.038) \ 10000
+                Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * StressMultInch) \ 10000
                 Intgr = Intgr * 10000
                 STI = " [lbf/in^2]"
                 Strg1 = Strg1 & Format(Intgr, "#,##0") & STI
@@ -464,7 +464,7 @@ Public Class frmAddEditMaterialTable
             ' stored as typed.
             ProjectParameters.StressMult = 0.006894744825494008
         Else
-            ProjectParameters.StressMult = 1.0
+            ProjectParameters.StressMult = StressMultMm
         End If
 
         If Operation = Add Then
