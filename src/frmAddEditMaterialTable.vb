@@ -72,10 +72,10 @@ Public Class frmAddEditMaterialTable
 
         If lblUnitsUsed.Text = "English" Then
             lblUnitsUsed.Text = "Metric"
-            UnitsUsed = 1
+            UnitsUsed = UnitsMM
         Else
             lblUnitsUsed.Text = "English"
-            UnitsUsed = 0
+            UnitsUsed = UnitsIn
         End If
         ConvertUnits = True
         SetUnits()
@@ -84,7 +84,7 @@ Public Class frmAddEditMaterialTable
         Dim Format1 As String
         Dim Intgr As Integer
 
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             StressMult = StressMultInch
             Format1 = "###,##0"
             gbModulusOfElasticity.Text = "Modulus of Elasticity [lbf/in^2]"
@@ -103,7 +103,7 @@ Public Class frmAddEditMaterialTable
             gbBendingStrength.Text = "Bending Strength [N/mm^2]"
             gbSurfaceStrength.Text = "Surface Fatigue Strength [N/mm^2]"
         End If
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             ' Material data holds N/mm^2, and 145.038 lbf/in^2 per N/mm^2 gives the English
             ' display. The modulus is rounded and then cut down to whole thousands: 206,000 N/mm^2
             ' gives 29,877,828, shown as 29,877,000.
@@ -121,7 +121,7 @@ Public Class frmAddEditMaterialTable
     End Sub
     Private Sub SetBackgroundColors()
         Dim BColor As Color
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             BColor = ProjectParameters.BColorIn
         Else
             BColor = ProjectParameters.BColorMM
@@ -153,7 +153,7 @@ Public Class frmAddEditMaterialTable
             txtPoissonsRatio.Clear()
             txtBHNCore.Clear()
         Else
-            If UnitsUsed = 0 Then
+            If UnitsUsed = UnitsIn Then
                 UStressMult = StressMultInch
                 ' Here and in the printout, the English modulus is cut to whole ten-thousands, not
                 ' whole thousands as in SetUnits. So 206,000 N/mm^2 shows as 29,870,000.
@@ -333,7 +333,7 @@ Public Class frmAddEditMaterialTable
         Dim Intgr As Integer
 
 
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             ProjectParameters.StressMult = StressMultInch
         Else
             ProjectParameters.StressMult = StressMultMm
@@ -371,7 +371,7 @@ Public Class frmAddEditMaterialTable
 
             Strg1 = "Modulus of Elasticity ".PadRight(iprim2)
 
-            If UnitsUsed = 0 Then
+            If UnitsUsed = UnitsIn Then
                 Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * StressMultInch) \ 10000
                 Intgr = Intgr * 10000
                 STI = " [lbf/in^2]"
@@ -458,7 +458,7 @@ Public Class frmAddEditMaterialTable
             Ten = MaterialTable.GetLength(0) - 1
         End If
 
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             ' Stored stresses are in N/mm^2, so English input in lbf/in^2 is scaled by 1/145.038.
             ' For example, 29,000,000 lbf/in^2 becomes about 199,948 N/mm^2. Metric input is
             ' stored as typed.
