@@ -438,7 +438,7 @@ Public Class frmAddEditMaterialTable
     End Sub
 
     Private Sub btnSaveChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveChanges.Click
-        Dim Ten As Integer
+        Dim NrMaterials As Integer
         Dim Ten1 As Integer
         Dim i As Integer
         Dim j As Integer
@@ -449,13 +449,13 @@ Public Class frmAddEditMaterialTable
         Dim rKey As RegistryKey
         rKey = Registry.CurrentUser
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
-        Ten = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        NrMaterials = CInt(rKey.GetValue("NrMaterialsInFile", -1))
         rKey.Close()
         ' A missing registry value gives -1 and an empty table gives 0, and both fall back to the
         ' default table's row count. Row 0 of the table is never read as a material, hence the
         ' minus one.
-        If Ten <= 0 Then
-            Ten = MaterialTable.GetLength(0) - 1
+        If NrMaterials <= 0 Then
+            NrMaterials = MaterialTable.GetLength(0) - 1
         End If
 
         If UnitsUsed = UnitsIn Then
@@ -468,8 +468,8 @@ Public Class frmAddEditMaterialTable
         End If
 
         If Operation = Add Then
-            Ten = Ten + 1
-            Ten1 = Ten
+            NrMaterials = NrMaterials + 1
+            Ten1 = NrMaterials
             ' The new count is checked against capacity before anything is written to
             ' MaterialData.
             If Ten1 > ProjectParameters.MaxNoMaterials Then
@@ -537,7 +537,7 @@ Public Class frmAddEditMaterialTable
                 "Confirm Addition")
             If result = MsgBoxResult.Cancel Then Exit Sub
 
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Material added successfully", MsgBoxStyle.Information, "Addition Confirmed")
         ElseIf Operation = Edit Then
             ' The combo index is used directly as the MaterialData index.
@@ -609,7 +609,7 @@ Public Class frmAddEditMaterialTable
             If result = MsgBoxResult.Cancel Then ProjectParameters.MaterialData(i) = Stored : Exit Sub
 
             ' An edit leaves the material count unchanged.
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Edit stored successfully", MsgBoxStyle.Information, "Edit Confirmed")
 
 
@@ -628,14 +628,14 @@ Public Class frmAddEditMaterialTable
                 MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, "Delete Material")
             If result = MsgBoxResult.Cancel Then Exit Sub
 
-            ' Ten must be lowered before the shift loop, because both the loop's upper bound and
-            ' the count saved below use the new value.
-            Ten = Ten - 1
+            ' NrMaterials must be lowered before the shift loop, because both the loop's upper bound
+            ' and the count saved below use the new value.
+            NrMaterials = NrMaterials - 1
 
             ' Shifts every later row down one slot, overwriting row i. With 5 materials and i = 2,
-            ' Ten is now 4 and rows 3, 4 and 5 move to 2, 3 and 4. Slot 5 keeps its old contents
-            ' but lies past the stored count.
-            For j = i To Ten
+            ' NrMaterials is now 4 and rows 3, 4 and 5 move to 2, 3 and 4. Slot 5 keeps its old
+            ' contents but lies past the stored count.
+            For j = i To NrMaterials
                 ProjectParameters.MaterialData(j).Name = ProjectParameters.MaterialData(j + 1).Name
                 ProjectParameters.MaterialData(j).HeatTreat = ProjectParameters.MaterialData(j + 1).HeatTreat
                 ProjectParameters.MaterialData(j).Yield = ProjectParameters.MaterialData(j + 1).Yield
@@ -648,21 +648,21 @@ Public Class frmAddEditMaterialTable
                 ProjectParameters.MaterialData(j).HTType = ProjectParameters.MaterialData(j + 1).HTType
             Next j
 
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Delete successful", MsgBoxStyle.Information, "Delete Confirmed")
         End If
         ' Every branch ends here, so the registry count, NrOfMaterials and the combo list are all
-        ' rebuilt from Ten.
+        ' rebuilt from NrMaterials.
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
-        rKey.SetValue("NrMaterialsInFile", CInt(Ten))
+        rKey.SetValue("NrMaterialsInFile", CInt(NrMaterials))
         rKey.Close()
-        ProjectParameters.NrOfMaterials = Ten
+        ProjectParameters.NrOfMaterials = NrMaterials
         cmbMaterial.Items.Clear()
 
 
         Ht = "      Choose Material"
         cmbMaterial.Items.Add(Ht)
-        For j = 1 To Ten
+        For j = 1 To NrMaterials
             Ht = ProjectParameters.MaterialData(j).Name & " " & ProjectParameters.MaterialData(j).HeatTreat
             cmbMaterial.Items.Add(Ht)
         Next j
