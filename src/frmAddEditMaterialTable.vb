@@ -439,7 +439,6 @@ Public Class frmAddEditMaterialTable
 
     Private Sub btnSaveChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveChanges.Click
         Dim NrMaterials As Integer
-        Dim Ten1 As Integer
         Dim i As Integer
         Dim j As Integer
         Dim result As MsgBoxResult
@@ -469,10 +468,9 @@ Public Class frmAddEditMaterialTable
 
         If Operation = Add Then
             NrMaterials = NrMaterials + 1
-            Ten1 = NrMaterials
             ' The new count is checked against capacity before anything is written to
             ' MaterialData.
-            If Ten1 > ProjectParameters.MaxNoMaterials Then
+            If NrMaterials > ProjectParameters.MaxNoMaterials Then
                 result = SharedSubroutines.msgboxA("Number of materials limited to " _
                                                    & Format(ProjectParameters.MaxNoMaterials, ""), MsgBoxStyle.Critical, "Program Limit")
                 Exit Sub
@@ -481,23 +479,23 @@ Public Class frmAddEditMaterialTable
                 result = SharedSubroutines.msgboxA("Material to be added must be named", MsgBoxStyle.OkOnly, "Input check")
                 Exit Sub
             End If
-            ProjectParameters.MaterialData(Ten1).Name = txtMaterialName.Text
-            ProjectParameters.MaterialData(Ten1).HeatTreat = txtDescriptionOfHT.Text
-            ProjectParameters.MaterialData(Ten1).Elastic = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Name = txtMaterialName.Text
+            ProjectParameters.MaterialData(NrMaterials).HeatTreat = txtDescriptionOfHT.Text
+            ProjectParameters.MaterialData(NrMaterials).Elastic = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtModulusOfElasticity.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Yield = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Yield = ProjectParameters.StressMult _
                * SharedSubroutines.Value(txtYieldStrength.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Bend = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Bend = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtBendingFatigueStrength.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Contact = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Contact = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtSurfaceFatigueStrength.Text, "")
 
             ' Val ignores anything after the leading number, and CInt rounds a half to the nearest
             ' even integer, so 250.5 is stored as 250.
-            ProjectParameters.MaterialData(Ten1).CoreBHN = CInt(Val(txtBHNCore.Text))
+            ProjectParameters.MaterialData(NrMaterials).CoreBHN = CInt(Val(txtBHNCore.Text))
             ' BHNCode depends only on the heat-treatment choice, not on the core hardness typed
             ' in.
             If rbCarburize.Checked Then
@@ -507,9 +505,9 @@ Public Class frmAddEditMaterialTable
             Else
                 i = 0
             End If
-            ProjectParameters.MaterialData(Ten1).BHNCode = i
+            ProjectParameters.MaterialData(NrMaterials).BHNCode = i
 
-            ProjectParameters.MaterialData(Ten1).Poissons = SharedSubroutines.Value(txtPoissonsRatio.Text, "")
+            ProjectParameters.MaterialData(NrMaterials).Poissons = SharedSubroutines.Value(txtPoissonsRatio.Text, "")
             Ht = ""
             If rbThroughHarden.Checked Then
                 Ht = "T"
@@ -521,18 +519,18 @@ Public Class frmAddEditMaterialTable
                 Ht = "N"
             End If
 
-            ' These checks run after the values are written into slot Ten1. On exit the count is
-            ' not raised, so that slot stays outside the table.
-            If ProjectParameters.MaterialData(Ten1).Elastic <= 0.0 Or _
-            ProjectParameters.MaterialData(Ten1).Yield <= 0.0 Or _
-            ProjectParameters.MaterialData(Ten1).Bend <= 0.0 Or _
-                ProjectParameters.MaterialData(Ten1).Contact <= 0.0 Then
+            ' These checks run after the values are written into slot NrMaterials. On exit the
+            ' stored count is not raised, so that slot stays outside the table.
+            If ProjectParameters.MaterialData(NrMaterials).Elastic <= 0.0 Or _
+            ProjectParameters.MaterialData(NrMaterials).Yield <= 0.0 Or _
+            ProjectParameters.MaterialData(NrMaterials).Bend <= 0.0 Or _
+                ProjectParameters.MaterialData(NrMaterials).Contact <= 0.0 Then
                 result = SharedSubroutines.msgboxA("All material properties must be > 0", MsgBoxStyle.Critical, "Input check")
                 Exit Sub
             End If
 
             ' HTType is written only after the positive-value checks pass.
-            ProjectParameters.MaterialData(Ten1).HTType = Ht
+            ProjectParameters.MaterialData(NrMaterials).HTType = Ht
             result = SharedSubroutines.msgboxA("Confirm addition to Material Table", MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, _
                 "Confirm Addition")
             If result = MsgBoxResult.Cancel Then Exit Sub
