@@ -652,7 +652,7 @@ Public Class frmAddEditMaterialTable
         ' Every branch ends here, so the registry count, NrOfMaterials and the combo list are all
         ' rebuilt from NrMaterials.
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
-        rKey.SetValue("NrMaterialsInFile", CInt(NrMaterials))
+        rKey.SetValue("NrMaterialsInFile", NrMaterials)
         rKey.Close()
         ProjectParameters.NrOfMaterials = NrMaterials
         cmbMaterial.Items.Clear()
