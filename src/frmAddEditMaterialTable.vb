@@ -317,15 +317,15 @@ Public Class frmAddEditMaterialTable
     Private Sub btnPrintMaterial_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles btnPrintMaterial.Click
         Dim rKey As RegistryKey
-        Dim slmt As Integer
+        Dim NrMaterials As Integer
         Dim Slen As Integer
         rKey = Registry.CurrentUser
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         ' The printed count comes from the registry, not from the combo list. A missing value
         ' gives -1, so only the heading is printed.
-        slmt = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        NrMaterials = CInt(rKey.GetValue("NrMaterialsInFile", -1))
         rKey.Close()
-        ProjectParameters.NrOfMaterials = slmt
+        ProjectParameters.NrOfMaterials = NrMaterials
 
         Dim outfrl As Integer
         outfrl = FreeFile()
