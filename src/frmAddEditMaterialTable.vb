@@ -343,7 +343,7 @@ Public Class frmAddEditMaterialTable
         FileOpen(outfrl, ProjectParameters.TempPrintFile, OpenMode.Output, OpenAccess.Write)
         PrintLine(outfrl, "Version 2016-04-28".PadLeft(66))
         Dim iprime As Integer
-        Dim iprim2 As Integer
+        Dim LabelWidth As Integer
         Dim Strg1 As String
         Dim STI As String
         Dim TI As String
@@ -361,7 +361,7 @@ Public Class frmAddEditMaterialTable
         PrintLine(outfrl, Sty)
         For iprime = 1 To ProjectParameters.NrOfMaterials
             ' Label column width, so each value starts at column 26.
-            iprim2 = 25
+            LabelWidth = 25
 
             STI = ""
             Strg1 = ProjectParameters.MaterialData(iprime).Name
@@ -369,7 +369,7 @@ Public Class frmAddEditMaterialTable
             Strg1 = Strg1 & "  " & ProjectParameters.MaterialData(iprime).HeatTreat
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Modulus of Elasticity ".PadRight(iprim2)
+            Strg1 = "Modulus of Elasticity ".PadRight(LabelWidth)
 
             If UnitsUsed = UnitsIn Then
                 Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * StressMultInch) \ 10000
@@ -382,24 +382,24 @@ Public Class frmAddEditMaterialTable
             End If
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Yield Strength ".PadRight(iprim2)
+            Strg1 = "Yield Strength ".PadRight(LabelWidth)
             Strg1 = Strg1 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Yield), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Bending Fatigue Strength ".PadRight(iprim2) _
+            Strg1 = "Bending Fatigue Strength ".PadRight(LabelWidth) _
                 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Bend), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Pitting Fatigue Strength ".PadRight(iprim2)
+            Strg1 = "Pitting Fatigue Strength ".PadRight(LabelWidth)
             Strg1 = Strg1 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Contact), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
 
-            Strg1 = "Core Brinell Hardness ".PadRight(iprim2)
+            Strg1 = "Core Brinell Hardness ".PadRight(LabelWidth)
             Strg1 = Strg1 + Format(ProjectParameters.MaterialData(iprime).CoreBHN, "#,###.")
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Poisson's Ratio ".PadRight(iprim2)
+            Strg1 = "Poisson's Ratio ".PadRight(LabelWidth)
             Strg1 = Strg1 + Format(ProjectParameters.MaterialData(iprime).Poissons, "0.0##")
             PrintLine(outfrl, Strg1)
 
@@ -422,7 +422,7 @@ Public Class frmAddEditMaterialTable
             End Select
 
 
-            Strg1 = "Type of Hardening ".PadRight(iprim2) & TI
+            Strg1 = "Type of Hardening ".PadRight(LabelWidth) & TI
 
             PrintLine(outfrl, Strg1)
 
