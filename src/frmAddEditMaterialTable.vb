@@ -72,10 +72,10 @@ Public Class frmAddEditMaterialTable
 
         If lblUnitsUsed.Text = "English" Then
             lblUnitsUsed.Text = "Metric"
-            UnitsUsed = 1
+            UnitsUsed = UnitsMM
         Else
             lblUnitsUsed.Text = "English"
-            UnitsUsed = 0
+            UnitsUsed = UnitsIn
         End If
         ConvertUnits = True
         SetUnits()
@@ -84,8 +84,8 @@ Public Class frmAddEditMaterialTable
         Dim Format1 As String
         Dim Intgr As Integer
 
-        If UnitsUsed = 0 Then
-            StressMult = 145.038
+        If UnitsUsed = UnitsIn Then
+            StressMult = StressMultInch
             Format1 = "###,##0"
             gbModulusOfElasticity.Text = "Modulus of Elasticity [lbf/in^2]"
 
@@ -94,7 +94,7 @@ Public Class frmAddEditMaterialTable
             gbSurfaceStrength.Text = "Surface Fatigue Strength [lbf/in^2]"
 
         Else
-            StressMult = 1.0
+            StressMult = StressMultMm
             Format1 = "###,##0"
 
             gbModulusOfElasticity.Text = "Modulus of Elasticity [N/mm^2]"
@@ -103,11 +103,11 @@ Public Class frmAddEditMaterialTable
             gbBendingStrength.Text = "Bending Strength [N/mm^2]"
             gbSurfaceStrength.Text = "Surface Fatigue Strength [N/mm^2]"
         End If
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             ' Material data holds N/mm^2, and 145.038 lbf/in^2 per N/mm^2 gives the English
             ' display. The modulus is rounded and then cut down to whole thousands: 206,000 N/mm^2
             ' gives 29,877,828, shown as 29,877,000.
-            Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * 145.038) \ 1000
+            Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * StressMultInch) \ 1000
             Intgr = Intgr * 1000
             txtModulusOfElasticity.Text = Format(Intgr, Format1)
         Else
@@ -121,7 +121,7 @@ Public Class frmAddEditMaterialTable
     End Sub
     Private Sub SetBackgroundColors()
         Dim BColor As Color
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             BColor = ProjectParameters.BColorIn
         Else
             BColor = ProjectParameters.BColorMM
@@ -153,15 +153,15 @@ Public Class frmAddEditMaterialTable
             txtPoissonsRatio.Clear()
             txtBHNCore.Clear()
         Else
-            If UnitsUsed = 0 Then
-                UStressMult = 145.038
+            If UnitsUsed = UnitsIn Then
+                UStressMult = StressMultInch
                 ' Here and in the printout, the English modulus is cut to whole ten-thousands, not
                 ' whole thousands as in SetUnits. So 206,000 N/mm^2 shows as 29,870,000.
-                Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * 145.038) \ 10000
+                Intgr = CInt(ProjectParameters.MaterialData(MatlIndex).Elastic * StressMultInch) \ 10000
                 Intgr = Intgr * 10000
                 txtModulusOfElasticity.Text = Format(Intgr, "#,##0.")
             Else
-                UStressMult = 1.0
+                UStressMult = StressMultMm
                 txtModulusOfElasticity.Text = Format(ProjectParameters.MaterialData(MatlIndex).Elastic _
                     , "#,##0.")
             End If
@@ -317,15 +317,15 @@ Public Class frmAddEditMaterialTable
     Private Sub btnPrintMaterial_Click(ByVal sender As System.Object, _
     ByVal e As System.EventArgs) Handles btnPrintMaterial.Click
         Dim rKey As RegistryKey
-        Dim slmt As Integer
+        Dim NrMaterials As Integer
         Dim Slen As Integer
         rKey = Registry.CurrentUser
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         ' The printed count comes from the registry, not from the combo list. A missing value
         ' gives -1, so only the heading is printed.
-        slmt = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        NrMaterials = CInt(rKey.GetValue("NrMaterialsInFile", -1))
         rKey.Close()
-        ProjectParameters.NrOfMaterials = slmt
+        ProjectParameters.NrOfMaterials = NrMaterials
 
         Dim outfrl As Integer
         outfrl = FreeFile()
@@ -333,17 +333,17 @@ Public Class frmAddEditMaterialTable
         Dim Intgr As Integer
 
 
-        If UnitsUsed = 0 Then
-            ProjectParameters.StressMult = 145.038
+        If UnitsUsed = UnitsIn Then
+            ProjectParameters.StressMult = StressMultInch
         Else
-            ProjectParameters.StressMult = 1.0
+            ProjectParameters.StressMult = StressMultMm
         End If
 
 
         FileOpen(outfrl, ProjectParameters.TempPrintFile, OpenMode.Output, OpenAccess.Write)
         PrintLine(outfrl, "Version 2016-04-28".PadLeft(66))
         Dim iprime As Integer
-        Dim iprim2 As Integer
+        Dim LabelWidth As Integer
         Dim Strg1 As String
         Dim STI As String
         Dim TI As String
@@ -361,7 +361,7 @@ Public Class frmAddEditMaterialTable
         PrintLine(outfrl, Sty)
         For iprime = 1 To ProjectParameters.NrOfMaterials
             ' Label column width, so each value starts at column 26.
-            iprim2 = 25
+            LabelWidth = 25
 
             STI = ""
             Strg1 = ProjectParameters.MaterialData(iprime).Name
@@ -369,10 +369,10 @@ Public Class frmAddEditMaterialTable
             Strg1 = Strg1 & "  " & ProjectParameters.MaterialData(iprime).HeatTreat
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Modulus of Elasticity ".PadRight(iprim2)
+            Strg1 = "Modulus of Elasticity ".PadRight(LabelWidth)
 
-            If UnitsUsed = 0 Then
-                Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * 145.038) \ 10000
+            If UnitsUsed = UnitsIn Then
+                Intgr = CInt(ProjectParameters.MaterialData(iprime).Elastic * StressMultInch) \ 10000
                 Intgr = Intgr * 10000
                 STI = " [lbf/in^2]"
                 Strg1 = Strg1 & Format(Intgr, "#,##0") & STI
@@ -382,24 +382,24 @@ Public Class frmAddEditMaterialTable
             End If
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Yield Strength ".PadRight(iprim2)
+            Strg1 = "Yield Strength ".PadRight(LabelWidth)
             Strg1 = Strg1 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Yield), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Bending Fatigue Strength ".PadRight(iprim2) _
+            Strg1 = "Bending Fatigue Strength ".PadRight(LabelWidth) _
                 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Bend), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Pitting Fatigue Strength ".PadRight(iprim2)
+            Strg1 = "Pitting Fatigue Strength ".PadRight(LabelWidth)
             Strg1 = Strg1 & Format((ProjectParameters.StressMult * ProjectParameters.MaterialData(iprime).Contact), "#,###.") & STI
             PrintLine(outfrl, Strg1)
 
 
-            Strg1 = "Core Brinell Hardness ".PadRight(iprim2)
+            Strg1 = "Core Brinell Hardness ".PadRight(LabelWidth)
             Strg1 = Strg1 + Format(ProjectParameters.MaterialData(iprime).CoreBHN, "#,###.")
             PrintLine(outfrl, Strg1)
 
-            Strg1 = "Poisson's Ratio ".PadRight(iprim2)
+            Strg1 = "Poisson's Ratio ".PadRight(LabelWidth)
             Strg1 = Strg1 + Format(ProjectParameters.MaterialData(iprime).Poissons, "0.0##")
             PrintLine(outfrl, Strg1)
 
@@ -422,7 +422,7 @@ Public Class frmAddEditMaterialTable
             End Select
 
 
-            Strg1 = "Type of Hardening ".PadRight(iprim2) & TI
+            Strg1 = "Type of Hardening ".PadRight(LabelWidth) & TI
 
             PrintLine(outfrl, Strg1)
 
@@ -438,8 +438,7 @@ Public Class frmAddEditMaterialTable
     End Sub
 
     Private Sub btnSaveChanges_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveChanges.Click
-        Dim Ten As Integer
-        Dim Ten1 As Integer
+        Dim NrMaterials As Integer
         Dim i As Integer
         Dim j As Integer
         Dim result As MsgBoxResult
@@ -449,30 +448,29 @@ Public Class frmAddEditMaterialTable
         Dim rKey As RegistryKey
         rKey = Registry.CurrentUser
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
-        Ten = CInt(rKey.GetValue("NrMaterialsInFile", -1))
+        NrMaterials = CInt(rKey.GetValue("NrMaterialsInFile", -1))
         rKey.Close()
         ' A missing registry value gives -1 and an empty table gives 0, and both fall back to the
         ' default table's row count. Row 0 of the table is never read as a material, hence the
         ' minus one.
-        If Ten <= 0 Then
-            Ten = MaterialTable.GetLength(0) - 1
+        If NrMaterials <= 0 Then
+            NrMaterials = MaterialTable.GetLength(0) - 1
         End If
 
-        If UnitsUsed = 0 Then
+        If UnitsUsed = UnitsIn Then
             ' Stored stresses are in N/mm^2, so English input in lbf/in^2 is scaled by 1/145.038.
             ' For example, 29,000,000 lbf/in^2 becomes about 199,948 N/mm^2. Metric input is
             ' stored as typed.
             ProjectParameters.StressMult = 0.006894744825494008
         Else
-            ProjectParameters.StressMult = 1.0
+            ProjectParameters.StressMult = StressMultMm
         End If
 
         If Operation = Add Then
-            Ten = Ten + 1
-            Ten1 = Ten
+            NrMaterials = NrMaterials + 1
             ' The new count is checked against capacity before anything is written to
             ' MaterialData.
-            If Ten1 > ProjectParameters.MaxNoMaterials Then
+            If NrMaterials > ProjectParameters.MaxNoMaterials Then
                 result = SharedSubroutines.msgboxA("Number of materials limited to " _
                                                    & Format(ProjectParameters.MaxNoMaterials, ""), MsgBoxStyle.Critical, "Program Limit")
                 Exit Sub
@@ -481,23 +479,23 @@ Public Class frmAddEditMaterialTable
                 result = SharedSubroutines.msgboxA("Material to be added must be named", MsgBoxStyle.OkOnly, "Input check")
                 Exit Sub
             End If
-            ProjectParameters.MaterialData(Ten1).Name = txtMaterialName.Text
-            ProjectParameters.MaterialData(Ten1).HeatTreat = txtDescriptionOfHT.Text
-            ProjectParameters.MaterialData(Ten1).Elastic = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Name = txtMaterialName.Text
+            ProjectParameters.MaterialData(NrMaterials).HeatTreat = txtDescriptionOfHT.Text
+            ProjectParameters.MaterialData(NrMaterials).Elastic = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtModulusOfElasticity.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Yield = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Yield = ProjectParameters.StressMult _
                * SharedSubroutines.Value(txtYieldStrength.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Bend = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Bend = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtBendingFatigueStrength.Text, "")
 
-            ProjectParameters.MaterialData(Ten1).Contact = ProjectParameters.StressMult _
+            ProjectParameters.MaterialData(NrMaterials).Contact = ProjectParameters.StressMult _
                 * SharedSubroutines.Value(txtSurfaceFatigueStrength.Text, "")
 
             ' Val ignores anything after the leading number, and CInt rounds a half to the nearest
             ' even integer, so 250.5 is stored as 250.
-            ProjectParameters.MaterialData(Ten1).CoreBHN = CInt(Val(txtBHNCore.Text))
+            ProjectParameters.MaterialData(NrMaterials).CoreBHN = CInt(Val(txtBHNCore.Text))
             ' BHNCode depends only on the heat-treatment choice, not on the core hardness typed
             ' in.
             If rbCarburize.Checked Then
@@ -507,9 +505,9 @@ Public Class frmAddEditMaterialTable
             Else
                 i = 0
             End If
-            ProjectParameters.MaterialData(Ten1).BHNCode = i
+            ProjectParameters.MaterialData(NrMaterials).BHNCode = i
 
-            ProjectParameters.MaterialData(Ten1).Poissons = SharedSubroutines.Value(txtPoissonsRatio.Text, "")
+            ProjectParameters.MaterialData(NrMaterials).Poissons = SharedSubroutines.Value(txtPoissonsRatio.Text, "")
             Ht = ""
             If rbThroughHarden.Checked Then
                 Ht = "T"
@@ -521,23 +519,23 @@ Public Class frmAddEditMaterialTable
                 Ht = "N"
             End If
 
-            ' These checks run after the values are written into slot Ten1. On exit the count is
-            ' not raised, so that slot stays outside the table.
-            If ProjectParameters.MaterialData(Ten1).Elastic <= 0.0 Or _
-            ProjectParameters.MaterialData(Ten1).Yield <= 0.0 Or _
-            ProjectParameters.MaterialData(Ten1).Bend <= 0.0 Or _
-                ProjectParameters.MaterialData(Ten1).Contact <= 0.0 Then
+            ' These checks run after the values are written into slot NrMaterials. On exit the
+            ' stored count is not raised, so that slot stays outside the table.
+            If ProjectParameters.MaterialData(NrMaterials).Elastic <= 0.0 Or _
+            ProjectParameters.MaterialData(NrMaterials).Yield <= 0.0 Or _
+            ProjectParameters.MaterialData(NrMaterials).Bend <= 0.0 Or _
+                ProjectParameters.MaterialData(NrMaterials).Contact <= 0.0 Then
                 result = SharedSubroutines.msgboxA("All material properties must be > 0", MsgBoxStyle.Critical, "Input check")
                 Exit Sub
             End If
 
             ' HTType is written only after the positive-value checks pass.
-            ProjectParameters.MaterialData(Ten1).HTType = Ht
+            ProjectParameters.MaterialData(NrMaterials).HTType = Ht
             result = SharedSubroutines.msgboxA("Confirm addition to Material Table", MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, _
                 "Confirm Addition")
             If result = MsgBoxResult.Cancel Then Exit Sub
 
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Material added successfully", MsgBoxStyle.Information, "Addition Confirmed")
         ElseIf Operation = Edit Then
             ' The combo index is used directly as the MaterialData index.
@@ -609,7 +607,7 @@ Public Class frmAddEditMaterialTable
             If result = MsgBoxResult.Cancel Then ProjectParameters.MaterialData(i) = Stored : Exit Sub
 
             ' An edit leaves the material count unchanged.
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Edit stored successfully", MsgBoxStyle.Information, "Edit Confirmed")
 
 
@@ -628,14 +626,14 @@ Public Class frmAddEditMaterialTable
                 MsgBoxStyle.Exclamation + MsgBoxStyle.OkCancel, "Delete Material")
             If result = MsgBoxResult.Cancel Then Exit Sub
 
-            ' Ten must be lowered before the shift loop, because both the loop's upper bound and
-            ' the count saved below use the new value.
-            Ten = Ten - 1
+            ' NrMaterials must be lowered before the shift loop, because both the loop's upper bound
+            ' and the count saved below use the new value.
+            NrMaterials = NrMaterials - 1
 
             ' Shifts every later row down one slot, overwriting row i. With 5 materials and i = 2,
-            ' Ten is now 4 and rows 3, 4 and 5 move to 2, 3 and 4. Slot 5 keeps its old contents
-            ' but lies past the stored count.
-            For j = i To Ten
+            ' NrMaterials is now 4 and rows 3, 4 and 5 move to 2, 3 and 4. Slot 5 keeps its old
+            ' contents but lies past the stored count.
+            For j = i To NrMaterials
                 ProjectParameters.MaterialData(j).Name = ProjectParameters.MaterialData(j + 1).Name
                 ProjectParameters.MaterialData(j).HeatTreat = ProjectParameters.MaterialData(j + 1).HeatTreat
                 ProjectParameters.MaterialData(j).Yield = ProjectParameters.MaterialData(j + 1).Yield
@@ -648,21 +646,21 @@ Public Class frmAddEditMaterialTable
                 ProjectParameters.MaterialData(j).HTType = ProjectParameters.MaterialData(j + 1).HTType
             Next j
 
-            Call SharedSubroutines.SaveMaterialData(Ten)
+            Call SharedSubroutines.SaveMaterialData(NrMaterials)
             result = SharedSubroutines.msgboxA("Delete successful", MsgBoxStyle.Information, "Delete Confirmed")
         End If
         ' Every branch ends here, so the registry count, NrOfMaterials and the combo list are all
-        ' rebuilt from Ten.
+        ' rebuilt from NrMaterials.
         rKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
-        rKey.SetValue("NrMaterialsInFile", CInt(Ten))
+        rKey.SetValue("NrMaterialsInFile", NrMaterials)
         rKey.Close()
-        ProjectParameters.NrOfMaterials = Ten
+        ProjectParameters.NrOfMaterials = NrMaterials
         cmbMaterial.Items.Clear()
 
 
         Ht = "      Choose Material"
         cmbMaterial.Items.Add(Ht)
-        For j = 1 To Ten
+        For j = 1 To NrMaterials
             Ht = ProjectParameters.MaterialData(j).Name & " " & ProjectParameters.MaterialData(j).HeatTreat
             cmbMaterial.Items.Add(Ht)
         Next j

@@ -14,7 +14,7 @@ Public Class frmPrintResults
     Dim StartPage As Integer
     Dim EndPage As Integer
 
-    Private Sub testprint_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmPrintResults_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         btnCloseCutPaste.Visible = False
     End Sub
 
@@ -112,14 +112,14 @@ Public Class frmPrintResults
     ''' Runs once per page, resuming where the last call left off: FileToPrint and PageNr carry over
     ''' between calls, and PageNr = 0 means no file is open yet.
     ''' </summary>
-    Private Sub PrintSheet_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
+    Private Sub docToPrint_PrintPage(ByVal sender As Object, ByVal e As Printing.PrintPageEventArgs) Handles docToPrint.PrintPage
         Dim CurrentY As Single = 0
         Dim BottomMargin As Single
         Dim TopMargin As Single
         Dim LeftMargin As Single
         Dim NewFont As Font
         Dim TempStr As String
-        Dim NewLine As Boolean
+        Dim PageInRange As Boolean
         Dim FontName As String
         Dim FontSize As Single
         Dim FontStyleNr As Single
@@ -147,10 +147,10 @@ Public Class frmPrintResults
 
             ' Pages before the start page are read past without drawing, so the first sheet is the
             ' start page.
-            NewLine = PageNr >= StartPage And PageNr <= EndPage
+            PageInRange = PageNr >= StartPage And PageNr <= EndPage
 
             'Find First Page to Print
-            While Not NewLine
+            While Not PageInRange
                 TempStr = FileToPrint.ReadLine
 
                 If TempStr Is Nothing Then
@@ -162,11 +162,11 @@ Public Class frmPrintResults
                     Exit Sub
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
                     PageNr += 1
-                    NewLine = PageNr >= StartPage And PageNr <= EndPage
+                    PageInRange = PageNr >= StartPage And PageNr <= EndPage
                 End If
             End While
 
-            If NewLine Then
+            If PageInRange Then
                 'Images path and images
                 ImagesFolder = comFolder & "Images\"
 
@@ -201,7 +201,7 @@ Public Class frmPrintResults
                     Exit While
                 ElseIf TempStr.ToUpper.Trim = "<<NEW PAGE>>" Then
                     PageNr += 1
-                    NewLine = PageNr >= StartPage And PageNr <= EndPage
+                    PageInRange = PageNr >= StartPage And PageNr <= EndPage
                     ' Once past the last wanted page, the file is closed and PageNr is reset so
                     ' the next pass reopens it.
                     If PageNr > EndPage Then
@@ -217,7 +217,7 @@ Public Class frmPrintResults
                     Call UnpackFont(TempStr, FontName, FontSize, FontStyleNr)
                     NewFont = New Font(FontName, FontSize, CType(FontStyleNr, FontStyle), GraphicsUnit.Point)
                 Else
-                    If NewLine Then
+                    If PageInRange Then
                         e.Graphics.DrawString(TempStr, NewFont, Brushes.Black, LeftMargin, CurrentY)
                     End If
                     CurrentY += NewFont.GetHeight(e.Graphics)
@@ -297,7 +297,7 @@ Public Class frmPrintResults
 
     End Sub
 
-    Private Sub btnCloseCutPaste_Click_1(sender As Object, e As EventArgs) Handles btnCloseCutPaste.Click
+    Private Sub btnCloseCutPaste_Click(sender As Object, e As EventArgs) Handles btnCloseCutPaste.Click
         rtbData.Visible = False
         btnCutPaste.Visible = True
         btnCloseCutPaste.Visible = False
@@ -308,7 +308,6 @@ Public Class frmPrintResults
     End Sub
 
     Private Sub CopyToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles CopyToolStripMenuItem.Click
-        Dim LostFocus = rtbData.SelectedText
         rtbData.Copy()
     End Sub
 
