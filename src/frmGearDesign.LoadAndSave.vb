@@ -381,7 +381,7 @@ Partial Public Class frmGearDesign
         ' The position is clamped to 0..7. An unset index of -1 becomes 0, the finest grade.
         cmbQuality.SelectedIndex = Math.Max(0, Math.Min(tmpSelect, cmbQuality.Items.Count - 1))
     End Sub
-    Private Sub optSpur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbSpur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbSpur.CheckedChanged
         ' This is the only gear type handler that checks RestoreDesignScreen.
         If rbSpur.Checked And Not RestoreDesignScreen Then
@@ -401,7 +401,7 @@ Partial Public Class frmGearDesign
         End If
     End Sub
 
-    Private Sub optHelical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbHelical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbHelical.CheckedChanged
         If rbHelical.Checked Then
 
@@ -438,7 +438,7 @@ Partial Public Class frmGearDesign
         End If
     End Sub
 
-    Private Sub optSpiralBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbSpiralBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbSpiralBevel.CheckedChanged
         If rbSpiralBevel.Checked Then
             ProjectParameters.GearType = 4
