@@ -17,15 +17,15 @@ Partial Public Class frmGearDesign
         rbMetric.Checked = True
 
         Dim sValue As String
-        Dim MetricDefault As Integer
+        Dim NrMaterialsInFile As Integer
         ' Any failure from here to the end of ReadSavedData is caught and only shown when DTrace
         ' is set.
         Dim hDesign As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         ' NrMaterialsInFile is taken as the highest material index, not the count. With the
         ' default of -1 the loop below adds no materials.
-        MetricDefault = hDesign.GetValue("NrMaterialsInFile", -1)
+        NrMaterialsInFile = hDesign.GetValue("NrMaterialsInFile", -1)
         hDesign.Close()
-        ProjectParameters.NrOfMaterials = MetricDefault
+        ProjectParameters.NrOfMaterials = NrMaterialsInFile
         rbMetric.Checked = True
 
         sValue = ProjectParameters.DataFile & "Design"
