@@ -121,15 +121,15 @@ Partial Public Class frmGearDesign
             ' Replace changes every occurrence of "Input" in the path, not only the folder name.
             ' For example "C:\T\Input\a.txt" becomes "C:\T\Output\R 5 a.txt" when ReleaseVersion
             ' is "5".
-            Dim FileDataInput1 As String = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output")
-            FileDataInput1 = Replace(FileDataInput1, "Output\", "Output\R " & ProjectParameters.ReleaseVersion & " ")
+            Dim FileDataOutput As String = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output")
+            FileDataOutput = Replace(FileDataOutput, "Output\", "Output\R " & ProjectParameters.ReleaseVersion & " ")
             ' The inputs go first, written fresh. The printed results are then appended record by
             ' record, so the output can be re-read as an input file followed by results.
-            SaveData(FileDataInput1)
+            SaveData(FileDataOutput)
             Dim FileNrIn As Integer = FreeFile()
             FileOpen(FileNrIn, ProjectParameters.TempPrintFile, OpenMode.Input)
             Dim FileNrOut As Integer = FreeFile()
-            FileOpen(FileNrOut, FileDataInput1, OpenMode.Append)
+            FileOpen(FileNrOut, FileDataOutput, OpenMode.Append)
             Dim Record As String = Nothing
             While Not EOF(FileNrIn)
                 Input(FileNrIn, Record)
