@@ -16,7 +16,7 @@ Partial Public Class frmGearDesign
         gbxResults.Visible = False
         rbMetric.Checked = True
 
-        Dim sValue As String
+        Dim DesignFolder As String
         Dim NrMaterialsInFile As Integer
         ' Any failure from here to the end of ReadSavedData is caught and only shown when DTrace
         ' is set.
@@ -28,10 +28,10 @@ Partial Public Class frmGearDesign
         ProjectParameters.NrOfMaterials = NrMaterialsInFile
         rbMetric.Checked = True
 
-        sValue = ProjectParameters.DataFile & "Design"
+        DesignFolder = ProjectParameters.DataFile & "Design"
 
-        SaveFileDialog1.InitialDirectory = sValue
-        OpenFileDialog1.InitialDirectory = sValue
+        SaveFileDialog1.InitialDirectory = DesignFolder
+        OpenFileDialog1.InitialDirectory = DesignFolder
 
         With cboMaterial
             ' The loop runs 0 To NrOfMaterials inclusive, so a value of 5 adds six entries. The
@@ -50,8 +50,8 @@ Partial Public Class frmGearDesign
 
         ' If the Design folder is missing, the form stops here. The gear type setup and the reload
         ' of the last session are then skipped.
-        If My.Computer.FileSystem.DirectoryExists(sValue) Then
-            OpenFileDialog1.InitialDirectory = sValue
+        If My.Computer.FileSystem.DirectoryExists(DesignFolder) Then
+            OpenFileDialog1.InitialDirectory = DesignFolder
         Else
             Exit Sub
         End If
