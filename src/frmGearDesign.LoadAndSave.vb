@@ -204,7 +204,7 @@ Partial Public Class frmGearDesign
     ''' must change both routines in the same position.
     ''' </summary>
     Private Sub ReadSavedData(ByVal fileNr As Integer)
-        Dim LoadedFromFile As Boolean = False
+        Dim UnusedLoadOption As Boolean = False
         Dim FileDataInput As String = ""
         ' These defaults stay in effect if the file ends before their fields are reached.
         rbSpur.Checked = True
@@ -237,8 +237,8 @@ Partial Public Class frmGearDesign
             Input(fileNr, rbSFSpecial.Checked)
             ' These two reads keep the positions of fields that are no longer used, so the later
             ' fields still line up.
-            Input(fileNr, LoadedFromFile)	' rbGearLoadData
-            Input(fileNr, LoadedFromFile)	' rbComputedLoadData
+            Input(fileNr, UnusedLoadOption)	' rbGearLoadData
+            Input(fileNr, UnusedLoadOption)	' rbComputedLoadData
             Input(fileNr, gbxPower.Text)
             Input(fileNr, txtFaceWidth.Text)
             Input(fileNr, txtHelixAngleDeg.Text)
@@ -299,7 +299,7 @@ Partial Public Class frmGearDesign
     End Sub
 
     Private Sub SaveData(ByVal FileDataName As String)
-        Dim SaveToFile As Boolean = False
+        Dim UnusedLoadOption As Boolean = False
         Dim FileNr As Integer = FreeFile()
         ' Output mode replaces any existing file. WriteLine quotes strings and writes booleans in
         ' a form that Input reads back.
@@ -325,8 +325,8 @@ Partial Public Class frmGearDesign
         WriteLine(FileNr, rbSFStandard.Checked)
         WriteLine(FileNr, rbSFWindT.Checked)
         WriteLine(FileNr, rbSFSpecial.Checked)
-        WriteLine(FileNr, SaveToFile)   '   rbGearLoadData
-        WriteLine(FileNr, SaveToFile)   '   rbComputedLoadData
+        WriteLine(FileNr, UnusedLoadOption)   '   rbGearLoadData
+        WriteLine(FileNr, UnusedLoadOption)   '   rbComputedLoadData
         WriteLine(FileNr, gbxPower.Text)
         WriteLine(FileNr, txtFaceWidth.Text)
         WriteLine(FileNr, txtHelixAngleDeg.Text)
