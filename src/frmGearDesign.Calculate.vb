@@ -22,7 +22,7 @@ Partial Public Class frmGearDesign
         Dim RATIO As Double
         Dim DPS As Integer
         Dim MNPP, P, HelixAng, ZI, J, SpecialJ, CKS, KV As Double
-        Dim ID, NM, NC As Integer
+        Dim PadWidth, NM, NC As Integer
         Dim Rv8 As Double
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
@@ -454,11 +454,11 @@ Partial Public Class frmGearDesign
         PrintLine(FP, SA)
         SA = txtCalculationID.Text
         SA = "  "
-        ID = Len(SA)
+        PadWidth = Len(SA)
         ' Padding to (47 + length) \ 2 centres the text on a 47-column line. For example, a
         ' 13-character string pads to 30.
-        ID = (47 + ID) \ 2
-        SA = SA.PadLeft(ID)
+        PadWidth = (47 + PadWidth) \ 2
+        SA = SA.PadLeft(PadWidth)
         PrintLine(FP, SA)
         SA = "<<*Courier New,10," & 0L
         PrintLine(FP, SA)
