@@ -27,7 +27,7 @@ Partial Public Class frmGearDesign
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
         Dim SPM As Double
-        Dim A2 As Integer
+        Dim QualityNr As Integer
         Dim KM As Double
         Dim NQ As Integer
         Dim JTCount As Integer
@@ -363,12 +363,12 @@ Partial Public Class frmGearDesign
         If rbMetric.Checked = True Then
             ' The quality number is read from a fixed character position in the list text.
             ' English numbers are turned around as 17 - Q, so 11 becomes 6.
-            A2 = CInt(Val(Mid(cmbQuality.Text, 4)))
+            QualityNr = CInt(Val(Mid(cmbQuality.Text, 4)))
         Else
-            A2 = CInt(Val(Mid(cmbQuality.Text, 7)))
-            A2 = 17 - A2
+            QualityNr = CInt(Val(Mid(cmbQuality.Text, 7)))
+            QualityNr = 17 - QualityNr
         End If
-        PGParms.Quality = A2
+        PGParms.Quality = QualityNr
 
         SFin = Value(txtSf_Bending.Text)
         If SFin > 0 Then
@@ -918,11 +918,11 @@ Partial Public Class frmGearDesign
                         PGParms.Conical = False
                         PGParms.dw1 = D * 25.4
                         PGParms.omega1 = OS
-                        PGParms.Quality = A2
+                        PGParms.Quality = QualityNr
                         KV = AGMAFunctions.K_v(PGParms)
                         ' Km steps up with the quality number: 1.05 up to 7, 1.1 at 8, and
                         ' 1.15 above.
-                        Select Case A2
+                        Select Case QualityNr
                             Case Is <= 7
                                 KM = 1.05
                             Case 8
