@@ -23,7 +23,7 @@ Partial Public Class frmGearDesign
         Dim DPS As Integer
         Dim MNPP, P, HelixAng, ZI, J, SpecialJ, CKS, KV As Double
         Dim PadWidth, NM, NC As Integer
-        Dim Rv8 As Double
+        Dim RatioActual As Double
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
         Dim SPM As Double
@@ -961,10 +961,10 @@ Partial Public Class frmGearDesign
                 For NZ As Integer = 18 To 30
                     NTI(0) = NZ
                     NTI(1) = CInt(NTI(0) * RATIO)
-                    Rv8 = NTI(1) / NTI(0) 'calculated ratio
+                    RatioActual = NTI(1) / NTI(0) 'calculated ratio
                     ' Pinion pitch cone angle from the rounded ratio. The gear angle is the
                     ' shaft angle minus the pinion angle.
-                    S(0) = BevelGearSubs.BevelGearAngle(ShaftAng, Rv8)
+                    S(0) = BevelGearSubs.BevelGearAngle(ShaftAng, RatioActual)
                     S(1) = ShaftAng - S(0)
                     For R As Double = 1 To MR Step 0.05
                         P = R 'normal module
@@ -1006,7 +1006,7 @@ Partial Public Class frmGearDesign
                             Dim PBend As Double = BevelGearSubs.BendFatigPowerBevel(PGParms, AGMAFacts, HoursLife, 0)
                             If PBend > POWER Then
                                 SJ(JTCount) = NZ
-                                SS(JTCount) = Rv8
+                                SS(JTCount) = RatioActual
                                 SK(JTCount) = P
                                 SG(JTCount) = S(0)
                                 SD(JTCount) = ConeDist
@@ -1033,15 +1033,15 @@ Partial Public Class frmGearDesign
                     SJ(0) = 30
                     SK(0) = MR
                     NTI(1) = CInt(30 * RATIO)
-                    Rv8 = NTI(1) / NTI(0)
+                    RatioActual = NTI(1) / NTI(0)
                     ' Pinion cone angle from tan d1 = sin S / (R + cos S), with the form
                     ' changed above 90 deg. For example, 90 deg at ratio 3 gives 18.43 deg.
                     If ShaftAng > 90 Then
-                        S(0) = Math.Atan(Math.Sin((180 - ShaftAng) * DegToRad) / (Rv8 - Math.Cos((180 - ShaftAng) * DegToRad)))
+                        S(0) = Math.Atan(Math.Sin((180 - ShaftAng) * DegToRad) / (RatioActual - Math.Cos((180 - ShaftAng) * DegToRad)))
                     ElseIf ShaftAng = 90 Then
-                        S(0) = Math.Atan(1 / Rv8)
+                        S(0) = Math.Atan(1 / RatioActual)
                     Else
-                        S(0) = Math.Atan(Math.Sin(ShaftAng * DegToRad) / (Rv8 + Math.Cos(ShaftAng * DegToRad)))
+                        S(0) = Math.Atan(Math.Sin(ShaftAng * DegToRad) / (RatioActual + Math.Cos(ShaftAng * DegToRad)))
                     End If
                     S(0) *= RadToDeg
                     SG(0) = S(0)
@@ -1115,14 +1115,14 @@ Partial Public Class frmGearDesign
         If GearType = 1 Or GearType = 2 Then 'Spur, helical
             ' The pitch diameters are those of the final tooth counts in every sizing option.
             D = NTI(0) / N / Math.Cos(HelixAng * DegToRad)
-            Rv8 = NTI(1) / NTI(0)
+            RatioActual = NTI(1) / NTI(0)
             SA = ("Pinion Pitch Diameter ".PadRight(35) & Format(D, "0.000") & "-in").PadRight(55) &
                  Format(25.4 * D, "0.00").PadLeft(6) & "-mm"
             FileClose(FP)
             FileOpen(FP, TempPrintFile, OpenMode.Append)
             PrintLine(FP, SA)
-            SA = ("Gear Pitch Diameter ".PadRight(35) & Format(D * Rv8, "0.000") & "-in").PadRight(55) &
-                 Format(25.4 * D * Rv8, "0.00").PadLeft(6) & "-mm"
+            SA = ("Gear Pitch Diameter ".PadRight(35) & Format(D * RatioActual, "0.000") & "-in").PadRight(55) &
+                 Format(25.4 * D * RatioActual, "0.00").PadLeft(6) & "-mm"
             PrintLine(FP, SA)
             SA = ("Diametral Pitch/Module ".PadRight(35) & Format(N, "0.00#") & " Normal DP").PadRight(55) &
                  Format(P, "0.00#").PadLeft(6) & " Normal Module "
