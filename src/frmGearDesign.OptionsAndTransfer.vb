@@ -338,13 +338,13 @@ Partial Public Class frmGearDesign
         ' Converts kW to hp: 10 kW gives "13.41".
         Dim PowerConvValue As Double = 1.34102209
         Dim FmtThreeLDigits As String = "#,##0.0##"
-        Dim FmtThreeDigits As String = "0.0###"
+        Dim FmtFourDigits As String = "0.0###"
         txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtThreeLDigits)
 
         ' The text is rounded on every switch, so values drift slightly: 12 mm becomes 0.4724 in,
         ' which comes back as 11.999 mm.
-        txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtThreeDigits)
-        txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtThreeDigits)
+        txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtFourDigits)
+        txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtFourDigits)
 
         'Shows material strengths in the Design screen
         f = 145.038
@@ -378,9 +378,9 @@ Partial Public Class frmGearDesign
         ' example, 2 in gives "50.8" and 13.41 hp gives "10.0".
         Dim ConvValue As Double = 25.4
         Dim PowerConvValue As Double = 0.745699871357078
-        Dim FmtTwoDigits As String = "#,##0.0##"
+        Dim FmtThreeLDigits As String = "#,##0.0##"
         Dim FmtThreeDigits As String = "0.0##"
-        txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtTwoDigits)
+        txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtThreeLDigits)
         txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtThreeDigits)
         txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtThreeDigits)
 
