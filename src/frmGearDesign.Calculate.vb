@@ -229,15 +229,15 @@ Partial Public Class frmGearDesign
 
         If GearType = 1 Or GearType = 2 Then 'Spur, helical
             If rbMetric.Checked = True Then
-                SF = 1
+                SF = StressMultMm
             Else
-                SF = 145.038
+                SF = StressMultInch
             End If
         Else 'Bevel, spiral bevel
             If rbMetric.Checked = True Then
-                SF = 1
+                SF = StressMultMm
             Else
-                SF = 145.038
+                SF = StressMultInch
             End If
         End If
 
@@ -249,11 +249,11 @@ Partial Public Class frmGearDesign
         PGParms.BHNCode2 = PGParms.BHNCode1
         ' Material stresses are scaled by 145.038, which converts MPa to psi. The sizing
         ' formulas above work in psi.
-        BendStress = Val(MaterialData(NM).Bend) * 145.038
-        ContStress = Val(MaterialData(NM).Contact) * 145.038
-        PGParms.sigmaFP1 = MaterialData(NM).Bend * 145.038
+        BendStress = Val(MaterialData(NM).Bend) * StressMultInch
+        ContStress = Val(MaterialData(NM).Contact) * StressMultInch
+        PGParms.sigmaFP1 = MaterialData(NM).Bend * StressMultInch
         PGParms.sigmaFP2 = PGParms.sigmaFP1
-        PGParms.SigmaS1 = MaterialData(NM).Yield * 145.038
+        PGParms.SigmaS1 = MaterialData(NM).Yield * StressMultInch
         PGParms.SigmaS2 = PGParms.SigmaS1
 
         ' Zero or invalid life falls back to 5000 hours.
@@ -889,9 +889,9 @@ Partial Public Class frmGearDesign
                     ' cylindrical rating calls. They were multiplied by 145.038 above. This
                     ' division must run exactly once per click, because each extra pass
                     ' divides again.
-                    PGParms.sigmaFP1 = PGParms.sigmaFP1 / 145.038
+                    PGParms.sigmaFP1 = PGParms.sigmaFP1 / StressMultInch
                     PGParms.sigmaFP2 = PGParms.sigmaFP1
-                    PGParms.SigmaS1 = PGParms.SigmaS1 / 145.038
+                    PGParms.SigmaS1 = PGParms.SigmaS1 / StressMultInch
                     PGParms.SigmaS2 = PGParms.SigmaS1
                     PGParms.CutterTipRadius1 = 0.2 * PGParms.mn_Module
                     PGParms.CutterTipRadius2 = PGParms.CutterTipRadius1

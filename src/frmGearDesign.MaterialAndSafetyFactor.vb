@@ -18,9 +18,9 @@ Partial Public Class frmGearDesign
         If rbEnglish.Checked = True Then
             ' English units scale the stored strengths by this factor, so a stored 100 shows
             ' as about 14,504.
-            KC = 145.038
+            KC = StressMultInch
         Else
-            KC = 1
+            KC = StressMultMm
         End If
 
         ' Val turns non-numeric stored text into 0. Results are rounded to whole numbers with

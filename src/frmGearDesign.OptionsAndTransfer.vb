@@ -347,7 +347,7 @@ Partial Public Class frmGearDesign
         txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtFourDigits)
 
         'Shows material strengths in the Design screen
-        f = 145.038
+        f = StressMultInch
         ' f turns N/mm^2 into lbf/in^2, because the stored strengths are in N/mm^2 and the metric
         ' side uses f = 1. For example, 1000 gives "145,038".
         fieldText = "#,##0"
@@ -386,7 +386,7 @@ Partial Public Class frmGearDesign
 
         ' The strengths are refreshed from the material table rather than converted from the
         ' displayed text.
-        f = 1.0
+        f = StressMultMm
         fieldText = "#,##0"
         Index = cboMaterial.SelectedIndex
         If Index > 0 Then
