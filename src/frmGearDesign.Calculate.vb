@@ -213,7 +213,7 @@ Partial Public Class frmGearDesign
         End If
         If rbMetric.Checked = True Then
             ' Power is entered in metric units, convert to English
-            POWER = POWER * 1.34102209
+            POWER = POWER * PowerConst
         End If
 
         'Material properties
@@ -510,7 +510,7 @@ Partial Public Class frmGearDesign
         PrintLine(FP, "")
         SA = "Quality Designation".PadRight(35) & CStr(cmbQuality.SelectedItem)
         PrintLine(FP, SA)
-        SA = ("Power ".PadRight(35) & Format(POWER, "#,##0.0##") & "-HP").PadRight(55) & Format(POWER / 1.34102209, "#,##0.##") & "-kW"
+        SA = ("Power ".PadRight(35) & Format(POWER, "#,##0.0##") & "-HP").PadRight(55) & Format(POWER / PowerConst, "#,##0.##") & "-kW"
         PrintLine(FP, SA)
         SA = "RPM ".PadRight(35) & Format(OS, "0.##")
         PrintLine(FP, SA)
@@ -877,7 +877,7 @@ Partial Public Class frmGearDesign
                     PGParms.beta_mb = PGParms.beta * Math.Cos(PGParms.alpha_N * DegToRad)
                     PGParms.dw1 = D * 25.4
                     PGParms.mn_Module = P
-                    PGParms.P = POWER / 1.34102209
+                    PGParms.P = POWER / PowerConst
                     PGParms.Z1 = NTI(0)
                     PGParms.Z2 = CInt(NTI(0) * RATIO)
                     PGParms.nc = 10000
@@ -950,7 +950,7 @@ Partial Public Class frmGearDesign
                 ' POWER is in kW from here on, so the bevel pitting and bending powers are
                 ' compared against kW. The conversion happens only once because the bevel
                 ' block runs only on pass 0 and then leaves the loop.
-                POWER = POWER / 1.34102209
+                POWER = POWER / PowerConst
                 Dim Dia(1) As Double
                 Dim RR As Double = 1
                 Dim SR As Double = 1

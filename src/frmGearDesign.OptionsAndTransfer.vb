@@ -336,7 +336,7 @@ Partial Public Class frmGearDesign
         ' mm gives "2.0".
         Dim ConvValue As Double = 0.03937007874015748
         ' Converts kW to hp: 10 kW gives "13.41".
-        Dim PowerConvValue As Double = 1.34102209
+        Dim PowerConvValue As Double = PowerConst
         Dim FmtThreeLDigits As String = "#,##0.0##"
         Dim FmtFourDigits As String = "0.0###"
         txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtThreeLDigits)
