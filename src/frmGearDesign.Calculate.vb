@@ -84,28 +84,28 @@ Partial Public Class frmGearDesign
         SaveData(FileDataName)
 
         If rbSpur.Checked = True Then
-            GearType = 1 ' Spur
+            GearType = Spur
             Dstr = "Spur"
         ElseIf rbHelical.Checked = True Then
-            GearType = 2 ' Helical
+            GearType = Helical
             Dstr = "Helical"
         ElseIf rbBevel.Checked = True Then
-            GearType = 3 ' Bevel
+            GearType = Bevel
             Dstr = "Bevel"
         ElseIf rbSpiralBevel.Checked = True Then
-            GearType = 4 ' Spiral Bevel
+            GearType = SpiralBevel
             Dstr = "Spiral Bevel"
         End If
         If DBG Then PrintLine(FileDebug, Dstr)
 
-        If (GearType = 3) Or (GearType = 4) Then 'Bevel, spiral bevel
+        If (GearType = Bevel) Or (GearType = SpiralBevel) Then 'Bevel, spiral bevel
             AGMAFacts.Zxc = 1.5
         Else
             AGMAFacts.KHmc = 0.8 'Spur, helical
         End If
         AGMAFacts.YZ = 1 ' Mesh angle factor
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' When the center distance is calculated, only the standard module and standard DP
             ' systems apply, and Dspec stays False.
             If rbCalculateCD.Checked = True Then 'Calculate center distance
@@ -227,7 +227,7 @@ Partial Public Class frmGearDesign
         PGMaterial(0) = MaterialData(NM)
         PGMaterial(1) = PGMaterial(0)
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             If rbMetric.Checked = True Then
                 SF = StressMultMm
             Else
@@ -269,7 +269,7 @@ Partial Public Class frmGearDesign
                            Value(txtPressureAngleDeg.Text, "Pressure Angle Deg")
         PAPN = PGParms.alpha_N
         Select Case GearType
-            Case 1 ' Spur
+            Case Spur
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -284,7 +284,7 @@ Partial Public Class frmGearDesign
                 HelixAng = 0
                 ShaftAng = 0
                 SpiralAng = 0
-            Case 2 ' Helical
+            Case Helical
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -306,7 +306,7 @@ Partial Public Class frmGearDesign
                 End If
                 ShaftAng = 0
                 SpiralAng = 0
-            Case 4 ' Spiral Bevel
+            Case SpiralBevel
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -334,7 +334,7 @@ Partial Public Class frmGearDesign
                     txtShaftAngMin.Text = "0"
                 End If
                 HelixAng = 0
-            Case 3 ' Bevel
+            Case Bevel
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -392,7 +392,7 @@ Partial Public Class frmGearDesign
 
         ' Determine K, I, J factors
         Select Case GearType
-            Case 1 ' Spur
+            Case Spur
                 ' Polynomial fits in the pressure angle. At 20 deg they give J 0.273 and K
                 ' 5421 with this option, and J 0.460 and K 5206 otherwise.
                 If rbTip.Checked Then
@@ -404,19 +404,19 @@ Partial Public Class frmGearDesign
                     K = CInt(8057.71 - 190.73 * PAPN + 2.407 * (PAPN ^ 2))
                 End If
                 AGMAFacts.YJ(0) = J
-            Case 2 ' Helical
+            Case Helical
                 ' At 20 deg this gives J 0.580 and K 3892.
                 J = 0.627533 - 0.0250161 * PAPN + 0.0011328 * (PAPN ^ 2)
                 AGMAFacts.YJ(0) = J
                 K = CInt(5083.02 - 90.3244 * PAPN + 1.539216 * (PAPN ^ 2))
-            Case 3 ' Bevel
+            Case Bevel
                 ZI = BevelGearSubs.DesignEstIFactor(ShaftAng, SpiralAng, PAPN, RATIO)
                 AGMAFacts.Z_I = ZI
                 ' CInt rounds the bevel K to a whole number.
                 K = CInt(ZI * 56581)
                 J = BevelGearSubs.DesignEstYJpFactor(ShaftAng, SpiralAng, PAPN, RATIO)
                 AGMAFacts.YJ(0) = J
-            Case 4 ' Spiral Bevel
+            Case SpiralBevel
                 If PAPN < 16 Then
                     msgboxA("Pressure Angle for Spiral Bevel must be >= 16 degrees", MsgBoxStyle.Critical, "Input Check")
                     Exit Sub
@@ -466,13 +466,13 @@ Partial Public Class frmGearDesign
         PrintLine(FP, SA)
         SA = "Gear Type is "
         Select Case GearType
-            Case 1
+            Case Spur
                 SA = SA & "Spur"
-            Case 2
+            Case Helical
                 SA = SA & "Helical"
-            Case 3
+            Case Bevel
                 SA = SA & "Bevel"
-            Case 4
+            Case SpiralBevel
                 SA = SA & "Spiral Bevel"
         End Select
         PrintLine(FP, SA)
@@ -494,11 +494,11 @@ Partial Public Class frmGearDesign
         PrintLine(FP, "Pressure Angle is " & Format(PAPN, "#0.##") & "-deg")
 
         Select Case GearType
-            Case 2
+            Case Helical
                 PrintLine(FP, "Helix Angle is " & Format(HelixAng, "#0.##") & "-deg")
-            Case 3
+            Case Bevel
                 PrintLine(FP, "Shaft angle is " & Format(ShaftAng, "#0.##") & "-deg")
-            Case 4
+            Case SpiralBevel
                 PrintLine(FP, "Shaft angle is " & Format(ShaftAng, "#0.##") & "-deg")
                 PrintLine(FP, "Spiral angle is " & Format(SpiralAng, "#0.##") & "-deg")
         End Select
@@ -517,7 +517,7 @@ Partial Public Class frmGearDesign
         PrintLine(FP, "Life is " & Format(HoursLife, "###,##0") & "-Hours")
         SA = ""
         PrintLine(FP, SA)
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             If Dspec Then
                 SA = ("Center Distance Specified ".PadRight(35) & Format(AA, "0.000") & "-in").PadRight(55) & Format(25.4 * AA, "0.00") & "-mm"
             Else
@@ -583,7 +583,7 @@ Partial Public Class frmGearDesign
             Dstr = "FDSQ".PadRight(20) & Format(FDSQ, "0.000").PadLeft(8)
             If DBG Then PrintLine(FileDebug, Dstr)
 
-            If GearType = 1 Or GearType = 2 Then 'Spur, helical
+            If GearType = Spur Or GearType = Helical Then 'Spur, helical
                 Dim SRD(1) As Double ' Virtual number of teeth
                 Dim XMin(1) As Double
 
@@ -945,7 +945,7 @@ Partial Public Class frmGearDesign
             End If
 
             ' Calculations for beveled gears
-            If GearType = 3 Or GearType = 4 Then 'Bevel, spiral bevel
+            If GearType = Bevel Or GearType = SpiralBevel Then 'Bevel, spiral bevel
                 If LoopCounter = 1 Then Continue For
                 ' POWER is in kW from here on, so the bevel pitting and bending powers are
                 ' compared against kW. The conversion happens only once because the bevel
@@ -1112,7 +1112,7 @@ Partial Public Class frmGearDesign
             End If
         Next
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' The pitch diameters are those of the final tooth counts in every sizing option.
             D = NTI(0) / N / Math.Cos(HelixAng * DegToRad)
             RatioActual = NTI(1) / NTI(0)
@@ -1140,7 +1140,7 @@ Partial Public Class frmGearDesign
         SA = "Ratio - Actual".PadRight(35) & Format(NTI(1) / NTI(0), "0.000")
         PrintLine(FP, SA)
         SA = ""
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' Standard center distance is rebuilt from the final tooth counts, so any added
             ' tooth is included.
             CD = (NTI(0) + NTI(1)) / N / (2 * Math.Cos(HelixAng * DegToRad))
@@ -1185,7 +1185,7 @@ Partial Public Class frmGearDesign
         txtModule.Text = Format(25.4 / N, "0.000#")
         txtPinionTeeth.Text = Format(NTI(0), "0")
         txtGearTeeth.Text = Format(NTI(1), "0")
-        If GearType = 1 Or GearType = 2 Then 'Face width is in inches
+        If GearType = Spur Or GearType = Helical Then 'Face width is in inches
             txtFWCalcIn.Text = Format(FaceWidth, "0.00#")
             txtFWCalcmm.Text = Format(FaceWidth * 25.4, "0.000#")
         Else 'Face width is in mm

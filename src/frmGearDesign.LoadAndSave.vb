@@ -386,7 +386,7 @@ Partial Public Class frmGearDesign
         ' This is the only gear type handler that checks RestoreDesignScreen.
         If rbSpur.Checked And Not RestoreDesignScreen Then
 
-            ProjectParameters.GearType = 1	' Cylindrical gear
+            ProjectParameters.GearType = Spur	' Cylindrical gear
             gbxHelixAng.Visible = False
             gbxShaftAng.Visible = False
             gbCylindricalData.Visible = True
@@ -405,7 +405,7 @@ Partial Public Class frmGearDesign
         Handles rbHelical.CheckedChanged
         If rbHelical.Checked Then
 
-            ProjectParameters.GearType = 2	' Cylindrical gear
+            ProjectParameters.GearType = Helical	' Cylindrical gear
             gbxHelixAng.Visible = True
             gbxShaftAng.Visible = False
             gbCylindricalData.Visible = True
@@ -423,7 +423,7 @@ Partial Public Class frmGearDesign
     Private Sub rbBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbBevel.CheckedChanged
         If rbBevel.Checked Then
-            ProjectParameters.GearType = 3	' Bevel gear
+            ProjectParameters.GearType = Bevel	' Bevel gear
             gbxHelixAng.Visible = False
             gbxShaftAng.Visible = True
             gbLoading.Visible = False
@@ -441,7 +441,7 @@ Partial Public Class frmGearDesign
     Private Sub rbSpiralBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbSpiralBevel.CheckedChanged
         If rbSpiralBevel.Checked Then
-            ProjectParameters.GearType = 4
+            ProjectParameters.GearType = SpiralBevel
             gbxHelixAng.Visible = True
             gbxShaftAng.Visible = True
             gbxHelixAng.Text = "Spiral Angle"

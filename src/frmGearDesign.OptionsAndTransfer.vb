@@ -183,7 +183,7 @@ Partial Public Class frmGearDesign
         WriteLine(fn, rbMetric.Checked)
         ' For gear types 1 and 2 these lines hold the module or pitch choice, standard or special.
         ' Other types write the unit flags instead, which keeps the line count the same.
-        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
+        If ProjectParameters.GearType = Spur Or ProjectParameters.GearType = Helical Then
             WriteLine(fn, rbStandardModule.Checked Or rbSpecialModule.Checked)
             WriteLine(fn, rbStandardDP.Checked Or rbSpecialDP.Checked)
         Else
@@ -223,7 +223,7 @@ Partial Public Class frmGearDesign
 
         ' FaceWidth is held in inches for gear types 1 and 2 and in millimeters otherwise. For
         ' example, 2 in is written as "50.8" in metric, and 50.8 mm is written as "2.0" in inches.
-        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
+        If ProjectParameters.GearType = Spur Or ProjectParameters.GearType = Helical Then
             If rbEnglish.Checked Then
                 WriteLine(fn, Format(FaceWidth, "0.0###"))
             Else

@@ -21,7 +21,7 @@ Partial Public Class frmGearDesign
 
         'Rounds off DiametralPitch to nearest standard value
 
-        If GearType = 4 Then
+        If GearType = SpiralBevel Then
             ' Gear type 4 is only clamped to the range 2.5 to 10 and is not snapped to a standard
             ' step, so 7.3 stays 7.3.
             Dim Dp As Double
