@@ -6,13 +6,12 @@ Partial Public Class frmGearDesign
         Dim pos As Integer
         'Load sample data
         Dim intFile As Integer
-        Dim myString As String = path
 
         intFile = FreeFile()
         'Find file
         Try
             ' The path is joined directly to the file name, so it must end with a separator.
-            FileOpen(intFile, myString & DataName, OpenMode.Input, OpenAccess.Read)
+            FileOpen(intFile, path & DataName, OpenMode.Input, OpenAccess.Read)
 
         Catch ex As Exception
             SharedSubroutines.msgboxA(DataName & " not found", vbCritical, "Error", CType(0, MsgBoxResult))
@@ -49,9 +48,8 @@ Partial Public Class frmGearDesign
     ''' Clamps Testval to the range from Low to High; for example, 0, 5, 3 gives 3.
     ''' </summary>
     Public Function DPlimit(ByRef Low As Double, ByRef Testval As Double, ByRef High As Double) As Double
-        Dim test As Double = Testval
-        If test < Low Then Return (Low)
-        If test > High Then Return (High)
+        If Testval < Low Then Return (Low)
+        If Testval > High Then Return (High)
         Return (Testval)
     End Function
 
