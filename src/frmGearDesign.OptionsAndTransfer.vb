@@ -152,8 +152,7 @@ Partial Public Class frmGearDesign
         ' gear life is preselected there.
         My.Forms.frmGearEngineering.rbGearLife.Checked = True
 
-        Dim response As MsgBoxResult = _
-            MsgBox("To run analysis for data just transferred, " & vbNewLine &
+        MsgBox("To run analysis for data just transferred, " & vbNewLine &
                    "Click OK on this window and then click OK on next screen",
              MsgBoxStyle.OkOnly, "Transfer instructions")
         Me.Close()
@@ -434,7 +433,7 @@ Partial Public Class frmGearDesign
         ' carry no extension, unlike the sample names.
         Directory = comFolder & "Instructions\"
         FileName = "Instructions-Design"
-        Dim FileOK As Boolean = Inst(Directory, FileName)
+        Inst(Directory, FileName)
     End Sub
 
     '*************************************************************
@@ -444,7 +443,7 @@ Partial Public Class frmGearDesign
         Dim Directory, FileName As String
         Directory = comFolder & "Instructions\"
         FileName = "FAQ Design"
-        Dim FileOK As Boolean = Inst(Directory, FileName)
+        Inst(Directory, FileName)
     End Sub
 
     '*************************************************************
@@ -455,21 +454,21 @@ Partial Public Class frmGearDesign
         ' The three sample entries differ only in their file name.
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design01.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
     Private Sub Sample2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample2ToolStripMenuItem.Click
         Dim Directory, FileName As String
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design02.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
     Private Sub Sample3ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample3ToolStripMenuItem.Click
         Dim Directory, FileName As String
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design03.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
 End Class
