@@ -322,7 +322,7 @@ Partial Public Class frmGearDesign
     Private Sub SetToEnglish()
 
         Dim f As Double
-        Dim fieldText As String
+        Dim FmtStrength As String
         Dim Index As Integer
 
         gbxFaceWidth.Text = "Face Width [in]"
@@ -349,12 +349,12 @@ Partial Public Class frmGearDesign
         f = StressMultInch
         ' f turns N/mm^2 into lbf/in^2, because the stored strengths are in N/mm^2 and the metric
         ' side uses f = 1. For example, 1000 gives "145,038".
-        fieldText = "#,##0"
+        FmtStrength = "#,##0"
         Index = cboMaterial.SelectedIndex
         ' Index 0 and no selection (-1) leave the strength fields unchanged.
         If Index > 0 Then
-            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, fieldText)
-            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, fieldText)
+            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, FmtStrength)
+            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, FmtStrength)
         End If
 
         SetBackgroundColors()
@@ -366,7 +366,7 @@ Partial Public Class frmGearDesign
     '*************************************************************
     Private Sub SetToMetric()
         Dim f As Double
-        Dim fieldText As String
+        Dim FmtStrength As String
         Dim Index As Integer
 
         gbxFaceWidth.Text = "Face Width [mm]"
@@ -386,11 +386,11 @@ Partial Public Class frmGearDesign
         ' The strengths are refreshed from the material table rather than converted from the
         ' displayed text.
         f = StressMultMm
-        fieldText = "#,##0"
+        FmtStrength = "#,##0"
         Index = cboMaterial.SelectedIndex
         If Index > 0 Then
-            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, fieldText)
-            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, fieldText)
+            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, FmtStrength)
+            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, FmtStrength)
         End If
 
         SetBackgroundColors()
