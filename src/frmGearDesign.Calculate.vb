@@ -22,12 +22,12 @@ Partial Public Class frmGearDesign
         Dim RATIO As Double
         Dim DPS As Integer
         Dim MNPP, P, HelixAng, ZI, J, SpecialJ, CKS, KV As Double
-        Dim ID, NM, NC As Integer
-        Dim Rv8 As Double
+        Dim PadWidth, NM, NC As Integer
+        Dim RatioActual As Double
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
         Dim SPM As Double
-        Dim A2 As Integer
+        Dim QualityNr As Integer
         Dim KM As Double
         Dim NQ As Integer
         Dim JTCount As Integer
@@ -84,28 +84,28 @@ Partial Public Class frmGearDesign
         SaveData(FileDataName)
 
         If rbSpur.Checked = True Then
-            GearType = 1 ' Spur
+            GearType = Spur
             Dstr = "Spur"
         ElseIf rbHelical.Checked = True Then
-            GearType = 2 ' Helical
+            GearType = Helical
             Dstr = "Helical"
         ElseIf rbBevel.Checked = True Then
-            GearType = 3 ' Bevel
+            GearType = Bevel
             Dstr = "Bevel"
         ElseIf rbSpiralBevel.Checked = True Then
-            GearType = 4 ' Spiral Bevel
+            GearType = SpiralBevel
             Dstr = "Spiral Bevel"
         End If
         If DBG Then PrintLine(FileDebug, Dstr)
 
-        If (GearType = 3) Or (GearType = 4) Then 'Bevel, spiral bevel
+        If (GearType = Bevel) Or (GearType = SpiralBevel) Then 'Bevel, spiral bevel
             AGMAFacts.Zxc = 1.5
         Else
             AGMAFacts.KHmc = 0.8 'Spur, helical
         End If
         AGMAFacts.YZ = 1 ' Mesh angle factor
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' When the center distance is calculated, only the standard module and standard DP
             ' systems apply, and Dspec stays False.
             If rbCalculateCD.Checked = True Then 'Calculate center distance
@@ -213,7 +213,7 @@ Partial Public Class frmGearDesign
         End If
         If rbMetric.Checked = True Then
             ' Power is entered in metric units, convert to English
-            POWER = POWER * 1.34102209
+            POWER = POWER * PowerConst
         End If
 
         'Material properties
@@ -227,17 +227,17 @@ Partial Public Class frmGearDesign
         PGMaterial(0) = MaterialData(NM)
         PGMaterial(1) = PGMaterial(0)
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             If rbMetric.Checked = True Then
-                SF = 1
+                SF = StressMultMm
             Else
-                SF = 145.038
+                SF = StressMultInch
             End If
         Else 'Bevel, spiral bevel
             If rbMetric.Checked = True Then
-                SF = 1
+                SF = StressMultMm
             Else
-                SF = 145.038
+                SF = StressMultInch
             End If
         End If
 
@@ -249,11 +249,11 @@ Partial Public Class frmGearDesign
         PGParms.BHNCode2 = PGParms.BHNCode1
         ' Material stresses are scaled by 145.038, which converts MPa to psi. The sizing
         ' formulas above work in psi.
-        BendStress = Val(MaterialData(NM).Bend) * 145.038
-        ContStress = Val(MaterialData(NM).Contact) * 145.038
-        PGParms.sigmaFP1 = MaterialData(NM).Bend * 145.038
+        BendStress = Val(MaterialData(NM).Bend) * StressMultInch
+        ContStress = Val(MaterialData(NM).Contact) * StressMultInch
+        PGParms.sigmaFP1 = MaterialData(NM).Bend * StressMultInch
         PGParms.sigmaFP2 = PGParms.sigmaFP1
-        PGParms.SigmaS1 = MaterialData(NM).Yield * 145.038
+        PGParms.SigmaS1 = MaterialData(NM).Yield * StressMultInch
         PGParms.SigmaS2 = PGParms.SigmaS1
 
         ' Zero or invalid life falls back to 5000 hours.
@@ -269,7 +269,7 @@ Partial Public Class frmGearDesign
                            Value(txtPressureAngleDeg.Text, "Pressure Angle Deg")
         PAPN = PGParms.alpha_N
         Select Case GearType
-            Case 1 ' Spur
+            Case Spur
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -284,7 +284,7 @@ Partial Public Class frmGearDesign
                 HelixAng = 0
                 ShaftAng = 0
                 SpiralAng = 0
-            Case 2 ' Helical
+            Case Helical
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -306,7 +306,7 @@ Partial Public Class frmGearDesign
                 End If
                 ShaftAng = 0
                 SpiralAng = 0
-            Case 4 ' Spiral Bevel
+            Case SpiralBevel
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -334,7 +334,7 @@ Partial Public Class frmGearDesign
                     txtShaftAngMin.Text = "0"
                 End If
                 HelixAng = 0
-            Case 3 ' Bevel
+            Case Bevel
                 If PAPN <= 0 Then
                     PAPN = 20
                     txtPressureAngleDeg.Text = Format(PAPN, "0.###")
@@ -363,12 +363,12 @@ Partial Public Class frmGearDesign
         If rbMetric.Checked = True Then
             ' The quality number is read from a fixed character position in the list text.
             ' English numbers are turned around as 17 - Q, so 11 becomes 6.
-            A2 = CInt(Val(Mid(cmbQuality.Text, 4)))
+            QualityNr = CInt(Val(Mid(cmbQuality.Text, 4)))
         Else
-            A2 = CInt(Val(Mid(cmbQuality.Text, 7)))
-            A2 = 17 - A2
+            QualityNr = CInt(Val(Mid(cmbQuality.Text, 7)))
+            QualityNr = 17 - QualityNr
         End If
-        PGParms.Quality = A2
+        PGParms.Quality = QualityNr
 
         SFin = Value(txtSf_Bending.Text)
         If SFin > 0 Then
@@ -392,7 +392,7 @@ Partial Public Class frmGearDesign
 
         ' Determine K, I, J factors
         Select Case GearType
-            Case 1 ' Spur
+            Case Spur
                 ' Polynomial fits in the pressure angle. At 20 deg they give J 0.273 and K
                 ' 5421 with this option, and J 0.460 and K 5206 otherwise.
                 If rbTip.Checked Then
@@ -404,19 +404,19 @@ Partial Public Class frmGearDesign
                     K = CInt(8057.71 - 190.73 * PAPN + 2.407 * (PAPN ^ 2))
                 End If
                 AGMAFacts.YJ(0) = J
-            Case 2 ' Helical
+            Case Helical
                 ' At 20 deg this gives J 0.580 and K 3892.
                 J = 0.627533 - 0.0250161 * PAPN + 0.0011328 * (PAPN ^ 2)
                 AGMAFacts.YJ(0) = J
                 K = CInt(5083.02 - 90.3244 * PAPN + 1.539216 * (PAPN ^ 2))
-            Case 3 ' Bevel
+            Case Bevel
                 ZI = BevelGearSubs.DesignEstIFactor(ShaftAng, SpiralAng, PAPN, RATIO)
                 AGMAFacts.Z_I = ZI
                 ' CInt rounds the bevel K to a whole number.
                 K = CInt(ZI * 56581)
                 J = BevelGearSubs.DesignEstYJpFactor(ShaftAng, SpiralAng, PAPN, RATIO)
                 AGMAFacts.YJ(0) = J
-            Case 4 ' Spiral Bevel
+            Case SpiralBevel
                 If PAPN < 16 Then
                     msgboxA("Pressure Angle for Spiral Bevel must be >= 16 degrees", MsgBoxStyle.Critical, "Input Check")
                     Exit Sub
@@ -454,11 +454,11 @@ Partial Public Class frmGearDesign
         PrintLine(FP, SA)
         SA = txtCalculationID.Text
         SA = "  "
-        ID = Len(SA)
+        PadWidth = Len(SA)
         ' Padding to (47 + length) \ 2 centres the text on a 47-column line. For example, a
         ' 13-character string pads to 30.
-        ID = (47 + ID) \ 2
-        SA = SA.PadLeft(ID)
+        PadWidth = (47 + PadWidth) \ 2
+        SA = SA.PadLeft(PadWidth)
         PrintLine(FP, SA)
         SA = "<<*Courier New,10," & 0L
         PrintLine(FP, SA)
@@ -466,13 +466,13 @@ Partial Public Class frmGearDesign
         PrintLine(FP, SA)
         SA = "Gear Type is "
         Select Case GearType
-            Case 1
+            Case Spur
                 SA = SA & "Spur"
-            Case 2
+            Case Helical
                 SA = SA & "Helical"
-            Case 3
+            Case Bevel
                 SA = SA & "Bevel"
-            Case 4
+            Case SpiralBevel
                 SA = SA & "Spiral Bevel"
         End Select
         PrintLine(FP, SA)
@@ -494,11 +494,11 @@ Partial Public Class frmGearDesign
         PrintLine(FP, "Pressure Angle is " & Format(PAPN, "#0.##") & "-deg")
 
         Select Case GearType
-            Case 2
+            Case Helical
                 PrintLine(FP, "Helix Angle is " & Format(HelixAng, "#0.##") & "-deg")
-            Case 3
+            Case Bevel
                 PrintLine(FP, "Shaft angle is " & Format(ShaftAng, "#0.##") & "-deg")
-            Case 4
+            Case SpiralBevel
                 PrintLine(FP, "Shaft angle is " & Format(ShaftAng, "#0.##") & "-deg")
                 PrintLine(FP, "Spiral angle is " & Format(SpiralAng, "#0.##") & "-deg")
         End Select
@@ -510,14 +510,14 @@ Partial Public Class frmGearDesign
         PrintLine(FP, "")
         SA = "Quality Designation".PadRight(35) & CStr(cmbQuality.SelectedItem)
         PrintLine(FP, SA)
-        SA = ("Power ".PadRight(35) & Format(POWER, "#,##0.0##") & "-HP").PadRight(55) & Format(POWER / 1.34102209, "#,##0.##") & "-kW"
+        SA = ("Power ".PadRight(35) & Format(POWER, "#,##0.0##") & "-HP").PadRight(55) & Format(POWER / PowerConst, "#,##0.##") & "-kW"
         PrintLine(FP, SA)
         SA = "RPM ".PadRight(35) & Format(OS, "0.##")
         PrintLine(FP, SA)
         PrintLine(FP, "Life is " & Format(HoursLife, "###,##0") & "-Hours")
         SA = ""
         PrintLine(FP, SA)
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             If Dspec Then
                 SA = ("Center Distance Specified ".PadRight(35) & Format(AA, "0.000") & "-in").PadRight(55) & Format(25.4 * AA, "0.00") & "-mm"
             Else
@@ -583,7 +583,7 @@ Partial Public Class frmGearDesign
             Dstr = "FDSQ".PadRight(20) & Format(FDSQ, "0.000").PadLeft(8)
             If DBG Then PrintLine(FileDebug, Dstr)
 
-            If GearType = 1 Or GearType = 2 Then 'Spur, helical
+            If GearType = Spur Or GearType = Helical Then 'Spur, helical
                 Dim SRD(1) As Double ' Virtual number of teeth
                 Dim XMin(1) As Double
 
@@ -877,7 +877,7 @@ Partial Public Class frmGearDesign
                     PGParms.beta_mb = PGParms.beta * Math.Cos(PGParms.alpha_N * DegToRad)
                     PGParms.dw1 = D * 25.4
                     PGParms.mn_Module = P
-                    PGParms.P = POWER / 1.34102209
+                    PGParms.P = POWER / PowerConst
                     PGParms.Z1 = NTI(0)
                     PGParms.Z2 = CInt(NTI(0) * RATIO)
                     PGParms.nc = 10000
@@ -889,9 +889,9 @@ Partial Public Class frmGearDesign
                     ' cylindrical rating calls. They were multiplied by 145.038 above. This
                     ' division must run exactly once per click, because each extra pass
                     ' divides again.
-                    PGParms.sigmaFP1 = PGParms.sigmaFP1 / 145.038
+                    PGParms.sigmaFP1 = PGParms.sigmaFP1 / StressMultInch
                     PGParms.sigmaFP2 = PGParms.sigmaFP1
-                    PGParms.SigmaS1 = PGParms.SigmaS1 / 145.038
+                    PGParms.SigmaS1 = PGParms.SigmaS1 / StressMultInch
                     PGParms.SigmaS2 = PGParms.SigmaS1
                     PGParms.CutterTipRadius1 = 0.2 * PGParms.mn_Module
                     PGParms.CutterTipRadius2 = PGParms.CutterTipRadius1
@@ -918,11 +918,11 @@ Partial Public Class frmGearDesign
                         PGParms.Conical = False
                         PGParms.dw1 = D * 25.4
                         PGParms.omega1 = OS
-                        PGParms.Quality = A2
+                        PGParms.Quality = QualityNr
                         KV = AGMAFunctions.K_v(PGParms)
                         ' Km steps up with the quality number: 1.05 up to 7, 1.1 at 8, and
                         ' 1.15 above.
-                        Select Case A2
+                        Select Case QualityNr
                             Case Is <= 7
                                 KM = 1.05
                             Case 8
@@ -945,12 +945,12 @@ Partial Public Class frmGearDesign
             End If
 
             ' Calculations for beveled gears
-            If GearType = 3 Or GearType = 4 Then 'Bevel, spiral bevel
+            If GearType = Bevel Or GearType = SpiralBevel Then 'Bevel, spiral bevel
                 If LoopCounter = 1 Then Continue For
                 ' POWER is in kW from here on, so the bevel pitting and bending powers are
                 ' compared against kW. The conversion happens only once because the bevel
                 ' block runs only on pass 0 and then leaves the loop.
-                POWER = POWER / 1.34102209
+                POWER = POWER / PowerConst
                 Dim Dia(1) As Double
                 Dim RR As Double = 1
                 Dim SR As Double = 1
@@ -961,10 +961,10 @@ Partial Public Class frmGearDesign
                 For NZ As Integer = 18 To 30
                     NTI(0) = NZ
                     NTI(1) = CInt(NTI(0) * RATIO)
-                    Rv8 = NTI(1) / NTI(0) 'calculated ratio
+                    RatioActual = NTI(1) / NTI(0) 'calculated ratio
                     ' Pinion pitch cone angle from the rounded ratio. The gear angle is the
                     ' shaft angle minus the pinion angle.
-                    S(0) = BevelGearSubs.BevelGearAngle(ShaftAng, Rv8)
+                    S(0) = BevelGearSubs.BevelGearAngle(ShaftAng, RatioActual)
                     S(1) = ShaftAng - S(0)
                     For R As Double = 1 To MR Step 0.05
                         P = R 'normal module
@@ -1006,7 +1006,7 @@ Partial Public Class frmGearDesign
                             Dim PBend As Double = BevelGearSubs.BendFatigPowerBevel(PGParms, AGMAFacts, HoursLife, 0)
                             If PBend > POWER Then
                                 SJ(JTCount) = NZ
-                                SS(JTCount) = Rv8
+                                SS(JTCount) = RatioActual
                                 SK(JTCount) = P
                                 SG(JTCount) = S(0)
                                 SD(JTCount) = ConeDist
@@ -1033,15 +1033,15 @@ Partial Public Class frmGearDesign
                     SJ(0) = 30
                     SK(0) = MR
                     NTI(1) = CInt(30 * RATIO)
-                    Rv8 = NTI(1) / NTI(0)
+                    RatioActual = NTI(1) / NTI(0)
                     ' Pinion cone angle from tan d1 = sin S / (R + cos S), with the form
                     ' changed above 90 deg. For example, 90 deg at ratio 3 gives 18.43 deg.
                     If ShaftAng > 90 Then
-                        S(0) = Math.Atan(Math.Sin((180 - ShaftAng) * DegToRad) / (Rv8 - Math.Cos((180 - ShaftAng) * DegToRad)))
+                        S(0) = Math.Atan(Math.Sin((180 - ShaftAng) * DegToRad) / (RatioActual - Math.Cos((180 - ShaftAng) * DegToRad)))
                     ElseIf ShaftAng = 90 Then
-                        S(0) = Math.Atan(1 / Rv8)
+                        S(0) = Math.Atan(1 / RatioActual)
                     Else
-                        S(0) = Math.Atan(Math.Sin(ShaftAng * DegToRad) / (Rv8 + Math.Cos(ShaftAng * DegToRad)))
+                        S(0) = Math.Atan(Math.Sin(ShaftAng * DegToRad) / (RatioActual + Math.Cos(ShaftAng * DegToRad)))
                     End If
                     S(0) *= RadToDeg
                     SG(0) = S(0)
@@ -1112,17 +1112,17 @@ Partial Public Class frmGearDesign
             End If
         Next
 
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' The pitch diameters are those of the final tooth counts in every sizing option.
             D = NTI(0) / N / Math.Cos(HelixAng * DegToRad)
-            Rv8 = NTI(1) / NTI(0)
+            RatioActual = NTI(1) / NTI(0)
             SA = ("Pinion Pitch Diameter ".PadRight(35) & Format(D, "0.000") & "-in").PadRight(55) &
                  Format(25.4 * D, "0.00").PadLeft(6) & "-mm"
             FileClose(FP)
             FileOpen(FP, TempPrintFile, OpenMode.Append)
             PrintLine(FP, SA)
-            SA = ("Gear Pitch Diameter ".PadRight(35) & Format(D * Rv8, "0.000") & "-in").PadRight(55) &
-                 Format(25.4 * D * Rv8, "0.00").PadLeft(6) & "-mm"
+            SA = ("Gear Pitch Diameter ".PadRight(35) & Format(D * RatioActual, "0.000") & "-in").PadRight(55) &
+                 Format(25.4 * D * RatioActual, "0.00").PadLeft(6) & "-mm"
             PrintLine(FP, SA)
             SA = ("Diametral Pitch/Module ".PadRight(35) & Format(N, "0.00#") & " Normal DP").PadRight(55) &
                  Format(P, "0.00#").PadLeft(6) & " Normal Module "
@@ -1140,7 +1140,7 @@ Partial Public Class frmGearDesign
         SA = "Ratio - Actual".PadRight(35) & Format(NTI(1) / NTI(0), "0.000")
         PrintLine(FP, SA)
         SA = ""
-        If GearType = 1 Or GearType = 2 Then 'Spur, helical
+        If GearType = Spur Or GearType = Helical Then 'Spur, helical
             ' Standard center distance is rebuilt from the final tooth counts, so any added
             ' tooth is included.
             CD = (NTI(0) + NTI(1)) / N / (2 * Math.Cos(HelixAng * DegToRad))
@@ -1185,7 +1185,7 @@ Partial Public Class frmGearDesign
         txtModule.Text = Format(25.4 / N, "0.000#")
         txtPinionTeeth.Text = Format(NTI(0), "0")
         txtGearTeeth.Text = Format(NTI(1), "0")
-        If GearType = 1 Or GearType = 2 Then 'Face width is in inches
+        If GearType = Spur Or GearType = Helical Then 'Face width is in inches
             txtFWCalcIn.Text = Format(FaceWidth, "0.00#")
             txtFWCalcmm.Text = Format(FaceWidth * 25.4, "0.000#")
         Else 'Face width is in mm

@@ -152,8 +152,7 @@ Partial Public Class frmGearDesign
         ' gear life is preselected there.
         My.Forms.frmGearEngineering.rbGearLife.Checked = True
 
-        Dim response As MsgBoxResult = _
-            MsgBox("To run analysis for data just transferred, " & vbNewLine &
+        MsgBox("To run analysis for data just transferred, " & vbNewLine &
                    "Click OK on this window and then click OK on next screen",
              MsgBoxStyle.OkOnly, "Transfer instructions")
         Me.Close()
@@ -183,7 +182,7 @@ Partial Public Class frmGearDesign
         WriteLine(fn, rbMetric.Checked)
         ' For gear types 1 and 2 these lines hold the module or pitch choice, standard or special.
         ' Other types write the unit flags instead, which keeps the line count the same.
-        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
+        If ProjectParameters.GearType = Spur Or ProjectParameters.GearType = Helical Then
             WriteLine(fn, rbStandardModule.Checked Or rbSpecialModule.Checked)
             WriteLine(fn, rbStandardDP.Checked Or rbSpecialDP.Checked)
         Else
@@ -223,7 +222,7 @@ Partial Public Class frmGearDesign
 
         ' FaceWidth is held in inches for gear types 1 and 2 and in millimeters otherwise. For
         ' example, 2 in is written as "50.8" in metric, and 50.8 mm is written as "2.0" in inches.
-        If ProjectParameters.GearType = 1 Or ProjectParameters.GearType = 2 Then
+        If ProjectParameters.GearType = Spur Or ProjectParameters.GearType = Helical Then
             If rbEnglish.Checked Then
                 WriteLine(fn, Format(FaceWidth, "0.0###"))
             Else
@@ -323,7 +322,7 @@ Partial Public Class frmGearDesign
     Private Sub SetToEnglish()
 
         Dim f As Double
-        Dim fieldText As String
+        Dim FmtStrength As String
         Dim Index As Integer
 
         gbxFaceWidth.Text = "Face Width [in]"
@@ -336,26 +335,26 @@ Partial Public Class frmGearDesign
         ' mm gives "2.0".
         Dim ConvValue As Double = 0.03937007874015748
         ' Converts kW to hp: 10 kW gives "13.41".
-        Dim PowerConvValue As Double = 1.34102209
+        Dim PowerConvValue As Double = PowerConst
         Dim FmtThreeLDigits As String = "#,##0.0##"
-        Dim FmtThreeDigits As String = "0.0###"
+        Dim FmtFourDigits As String = "0.0###"
         txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtThreeLDigits)
 
         ' The text is rounded on every switch, so values drift slightly: 12 mm becomes 0.4724 in,
         ' which comes back as 11.999 mm.
-        txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtThreeDigits)
-        txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtThreeDigits)
+        txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtFourDigits)
+        txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtFourDigits)
 
         'Shows material strengths in the Design screen
-        f = 145.038
+        f = StressMultInch
         ' f turns N/mm^2 into lbf/in^2, because the stored strengths are in N/mm^2 and the metric
         ' side uses f = 1. For example, 1000 gives "145,038".
-        fieldText = "#,##0"
+        FmtStrength = "#,##0"
         Index = cboMaterial.SelectedIndex
         ' Index 0 and no selection (-1) leave the strength fields unchanged.
         If Index > 0 Then
-            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, fieldText)
-            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, fieldText)
+            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, FmtStrength)
+            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, FmtStrength)
         End If
 
         SetBackgroundColors()
@@ -367,7 +366,7 @@ Partial Public Class frmGearDesign
     '*************************************************************
     Private Sub SetToMetric()
         Dim f As Double
-        Dim fieldText As String
+        Dim FmtStrength As String
         Dim Index As Integer
 
         gbxFaceWidth.Text = "Face Width [mm]"
@@ -378,20 +377,20 @@ Partial Public Class frmGearDesign
         ' example, 2 in gives "50.8" and 13.41 hp gives "10.0".
         Dim ConvValue As Double = 25.4
         Dim PowerConvValue As Double = 0.745699871357078
-        Dim FmtTwoDigits As String = "#,##0.0##"
+        Dim FmtThreeLDigits As String = "#,##0.0##"
         Dim FmtThreeDigits As String = "0.0##"
-        txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtTwoDigits)
+        txtPower.Text = Format(PowerConvValue * Value(txtPower.Text), FmtThreeLDigits)
         txtFaceWidth.Text = Format(ConvValue * Value(txtFaceWidth.Text), FmtThreeDigits)
         txtCenterDistance.Text = Format(ConvValue * Value(txtCenterDistance.Text), FmtThreeDigits)
 
         ' The strengths are refreshed from the material table rather than converted from the
         ' displayed text.
-        f = 1.0
-        fieldText = "#,##0"
+        f = StressMultMm
+        FmtStrength = "#,##0"
         Index = cboMaterial.SelectedIndex
         If Index > 0 Then
-            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, fieldText)
-            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, fieldText)
+            txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Bend) * f, FmtStrength)
+            txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(Index).Contact) * f, FmtStrength)
         End If
 
         SetBackgroundColors()
@@ -434,7 +433,7 @@ Partial Public Class frmGearDesign
         ' carry no extension, unlike the sample names.
         Directory = comFolder & "Instructions\"
         FileName = "Instructions-Design"
-        Dim FileOK As Boolean = Inst(Directory, FileName)
+        Inst(Directory, FileName)
     End Sub
 
     '*************************************************************
@@ -444,7 +443,7 @@ Partial Public Class frmGearDesign
         Dim Directory, FileName As String
         Directory = comFolder & "Instructions\"
         FileName = "FAQ Design"
-        Dim FileOK As Boolean = Inst(Directory, FileName)
+        Inst(Directory, FileName)
     End Sub
 
     '*************************************************************
@@ -455,21 +454,21 @@ Partial Public Class frmGearDesign
         ' The three sample entries differ only in their file name.
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design01.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
     Private Sub Sample2ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample2ToolStripMenuItem.Click
         Dim Directory, FileName As String
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design02.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
     Private Sub Sample3ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Sample3ToolStripMenuItem.Click
         Dim Directory, FileName As String
         Directory = comFolder & "Sample Input\"
         FileName = "Sample-Design03.txt"
-        Dim IsSample As Boolean = Samples(Directory, FileName)
+        Samples(Directory, FileName)
     End Sub
 
 End Class

@@ -16,22 +16,22 @@ Partial Public Class frmGearDesign
         gbxResults.Visible = False
         rbMetric.Checked = True
 
-        Dim sValue As String
-        Dim MetricDefault As Integer
+        Dim DesignFolder As String
+        Dim NrMaterialsInFile As Integer
         ' Any failure from here to the end of ReadSavedData is caught and only shown when DTrace
         ' is set.
         Dim hDesign As RegistryKey = Registry.CurrentUser.OpenSubKey("SOFTWARE\EvneTo", True)
         ' NrMaterialsInFile is taken as the highest material index, not the count. With the
         ' default of -1 the loop below adds no materials.
-        MetricDefault = hDesign.GetValue("NrMaterialsInFile", -1)
+        NrMaterialsInFile = hDesign.GetValue("NrMaterialsInFile", -1)
         hDesign.Close()
-        ProjectParameters.NrOfMaterials = MetricDefault
+        ProjectParameters.NrOfMaterials = NrMaterialsInFile
         rbMetric.Checked = True
 
-        sValue = ProjectParameters.DataFile & "Design"
+        DesignFolder = ProjectParameters.DataFile & "Design"
 
-        SaveFileDialog1.InitialDirectory = sValue
-        OpenFileDialog1.InitialDirectory = sValue
+        SaveFileDialog1.InitialDirectory = DesignFolder
+        OpenFileDialog1.InitialDirectory = DesignFolder
 
         With cboMaterial
             ' The loop runs 0 To NrOfMaterials inclusive, so a value of 5 adds six entries. The
@@ -50,8 +50,8 @@ Partial Public Class frmGearDesign
 
         ' If the Design folder is missing, the form stops here. The gear type setup and the reload
         ' of the last session are then skipped.
-        If My.Computer.FileSystem.DirectoryExists(sValue) Then
-            OpenFileDialog1.InitialDirectory = sValue
+        If My.Computer.FileSystem.DirectoryExists(DesignFolder) Then
+            OpenFileDialog1.InitialDirectory = DesignFolder
         Else
             Exit Sub
         End If
@@ -121,15 +121,15 @@ Partial Public Class frmGearDesign
             ' Replace changes every occurrence of "Input" in the path, not only the folder name.
             ' For example "C:\T\Input\a.txt" becomes "C:\T\Output\R 5 a.txt" when ReleaseVersion
             ' is "5".
-            Dim FileDataInput1 As String = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output")
-            FileDataInput1 = Replace(FileDataInput1, "Output\", "Output\R " & ProjectParameters.ReleaseVersion & " ")
+            Dim FileDataOutput As String = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output")
+            FileDataOutput = Replace(FileDataOutput, "Output\", "Output\R " & ProjectParameters.ReleaseVersion & " ")
             ' The inputs go first, written fresh. The printed results are then appended record by
             ' record, so the output can be re-read as an input file followed by results.
-            SaveData(FileDataInput1)
+            SaveData(FileDataOutput)
             Dim FileNrIn As Integer = FreeFile()
             FileOpen(FileNrIn, ProjectParameters.TempPrintFile, OpenMode.Input)
             Dim FileNrOut As Integer = FreeFile()
-            FileOpen(FileNrOut, FileDataInput1, OpenMode.Append)
+            FileOpen(FileNrOut, FileDataOutput, OpenMode.Append)
             Dim Record As String = Nothing
             While Not EOF(FileNrIn)
                 Input(FileNrIn, Record)
@@ -204,7 +204,7 @@ Partial Public Class frmGearDesign
     ''' must change both routines in the same position.
     ''' </summary>
     Private Sub ReadSavedData(ByVal fileNr As Integer)
-        Dim LoadedFromFile As Boolean = False
+        Dim UnusedLoadOption As Boolean = False
         Dim FileDataInput As String = ""
         ' These defaults stay in effect if the file ends before their fields are reached.
         rbSpur.Checked = True
@@ -237,8 +237,8 @@ Partial Public Class frmGearDesign
             Input(fileNr, rbSFSpecial.Checked)
             ' These two reads keep the positions of fields that are no longer used, so the later
             ' fields still line up.
-            Input(fileNr, LoadedFromFile)	' rbGearLoadData
-            Input(fileNr, LoadedFromFile)	' rbComputedLoadData
+            Input(fileNr, UnusedLoadOption)	' rbGearLoadData
+            Input(fileNr, UnusedLoadOption)	' rbComputedLoadData
             Input(fileNr, gbxPower.Text)
             Input(fileNr, txtFaceWidth.Text)
             Input(fileNr, txtHelixAngleDeg.Text)
@@ -299,7 +299,7 @@ Partial Public Class frmGearDesign
     End Sub
 
     Private Sub SaveData(ByVal FileDataName As String)
-        Dim SaveToFile As Boolean = False
+        Dim UnusedLoadOption As Boolean = False
         Dim FileNr As Integer = FreeFile()
         ' Output mode replaces any existing file. WriteLine quotes strings and writes booleans in
         ' a form that Input reads back.
@@ -325,8 +325,8 @@ Partial Public Class frmGearDesign
         WriteLine(FileNr, rbSFStandard.Checked)
         WriteLine(FileNr, rbSFWindT.Checked)
         WriteLine(FileNr, rbSFSpecial.Checked)
-        WriteLine(FileNr, SaveToFile)   '   rbGearLoadData
-        WriteLine(FileNr, SaveToFile)   '   rbComputedLoadData
+        WriteLine(FileNr, UnusedLoadOption)   '   rbGearLoadData
+        WriteLine(FileNr, UnusedLoadOption)   '   rbComputedLoadData
         WriteLine(FileNr, gbxPower.Text)
         WriteLine(FileNr, txtFaceWidth.Text)
         WriteLine(FileNr, txtHelixAngleDeg.Text)
@@ -381,12 +381,12 @@ Partial Public Class frmGearDesign
         ' The position is clamped to 0..7. An unset index of -1 becomes 0, the finest grade.
         cmbQuality.SelectedIndex = Math.Max(0, Math.Min(tmpSelect, cmbQuality.Items.Count - 1))
     End Sub
-    Private Sub optSpur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbSpur_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbSpur.CheckedChanged
         ' This is the only gear type handler that checks RestoreDesignScreen.
         If rbSpur.Checked And Not RestoreDesignScreen Then
 
-            ProjectParameters.GearType = 1	' Cylindrical gear
+            ProjectParameters.GearType = Spur	' Cylindrical gear
             gbxHelixAng.Visible = False
             gbxShaftAng.Visible = False
             gbCylindricalData.Visible = True
@@ -401,11 +401,11 @@ Partial Public Class frmGearDesign
         End If
     End Sub
 
-    Private Sub optHelical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbHelical_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbHelical.CheckedChanged
         If rbHelical.Checked Then
 
-            ProjectParameters.GearType = 2	' Cylindrical gear
+            ProjectParameters.GearType = Helical	' Cylindrical gear
             gbxHelixAng.Visible = True
             gbxShaftAng.Visible = False
             gbCylindricalData.Visible = True
@@ -423,7 +423,7 @@ Partial Public Class frmGearDesign
     Private Sub rbBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbBevel.CheckedChanged
         If rbBevel.Checked Then
-            ProjectParameters.GearType = 3	' Bevel gear
+            ProjectParameters.GearType = Bevel	' Bevel gear
             gbxHelixAng.Visible = False
             gbxShaftAng.Visible = True
             gbLoading.Visible = False
@@ -438,10 +438,10 @@ Partial Public Class frmGearDesign
         End If
     End Sub
 
-    Private Sub optSpiralBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
+    Private Sub rbSpiralBevel_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
         Handles rbSpiralBevel.CheckedChanged
         If rbSpiralBevel.Checked Then
-            ProjectParameters.GearType = 4
+            ProjectParameters.GearType = SpiralBevel
             gbxHelixAng.Visible = True
             gbxShaftAng.Visible = True
             gbxHelixAng.Text = "Spiral Angle"
