@@ -21,7 +21,7 @@ Partial Public Class frmGearLife
         Dim Okay As Boolean = False
         Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, ToothNr() As Double
-        Dim StressU As String, SigmaT As Double, VOLTN As Integer
+        Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
         Dim Temp3 As String, Temp4 As String, Temp5 As String
         Dim FactorForce As Double, PvIU As Double, PgtVal As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
@@ -581,8 +581,8 @@ Partial Public Class frmGearLife
 
             ' Output mode starts the temporary report file empty. It is reopened for appending
             ' before the report text is written.
-            VOLTN = FreeFile()
-            FileOpen(VOLTN, TempPrintFile, OpenMode.Output, OpenAccess.Write)
+            PrintFileNr = FreeFile()
+            FileOpen(PrintFileNr, TempPrintFile, OpenMode.Output, OpenAccess.Write)
             Nr_pts = 4
 
 
@@ -688,27 +688,27 @@ Partial Public Class frmGearLife
             My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugString, True)
             DebugString = ""
             Nr_pts = 11
-            FileClose(VOLTN)
-            FileOpen(VOLTN, TempPrintFile, OpenMode.Append)
+            FileClose(PrintFileNr)
+            FileOpen(PrintFileNr, TempPrintFile, OpenMode.Append)
             Atext = "Page 1".PadLeft(75)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = " "
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = "Fabrikam Gear Analysis".PadRight(50) & "Version 2016-04-28"
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = "<<*Courier New,14," & 1L
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             ' The heading is centred in 47 columns by padding its length n to (47 + n)\2. For
             ' example, 2 characters pad to 24. Page 2 reuses the same VbtoA.
             Atext = txtCalculationId.Text : Atext = "  "
             VbtoA = Len(Atext) : VbtoA = (47 + VbtoA) \ 2
             Atext = Atext.PadLeft(VbtoA)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = "<<*Courier New,10," & 0L
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = "Calculation by: " & txtName.Text & "  " & CurrentDate
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             If rbInternal.Checked Then
                 Atext = "Internal "
             Else : Atext = "External "
@@ -728,7 +728,7 @@ Partial Public Class frmGearLife
                     Atext = Atext & ", Shaft Angle " & Format(PGParms.ShaftAngle, "0.000")
                     Atext = Atext & ", Spiral Angle " & Format(PGParms.SpiralAngle, "0.000")
             End Select
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
 
             If rbModule.Checked Then
@@ -743,26 +743,26 @@ Partial Public Class frmGearLife
                     Atext = Atext & "/" & Format(DPStub, "0")
                 End If
             End If
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             If GearType = 4 Then
                 If rbPinSpiralLH.Checked Then
                     Atext = "Pinion Spiral LH"
                 Else
                     Atext = "Pinion Spiral RH"
                 End If
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
                 If rbPinRotationCW.Checked Then
                     Atext = "Pinion Rotation CW"
                 Else
                     Atext = "Pinion Rotation CCW"
                 End If
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
 
 
             Atext = "Quality    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
             Atext = Atext & cmbQuality.Text.PadLeft(10)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             ' Results are kept in mm, N/mm², kW, N·m and N, and these factors convert them only
             ' for printing. The inch factors are mm→in 1/25.4, N/mm²→psi 145.038, √(N/mm²)→√psi
@@ -791,16 +791,16 @@ Partial Public Class frmGearLife
             Atext = "Face Width    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
             Atext = Atext & Format(PGParms.b * DimRad, "0.###").PadLeft(10) & metameterU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             If Bending = False Then
                 Atext = "Cone Distance    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.ConeDist * DimRad, "0.###").PadLeft(10) & metameterU
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
 
             Atext = "Pinion Teeth  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
             Atext = Atext & Format(PGParms.Z1, "0").PadLeft(10)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             If rbRack.Checked Then
                 Atext = "Gear Teeth    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & "Rack".PadLeft(10)
@@ -808,32 +808,32 @@ Partial Public Class frmGearLife
                 Atext = "Gear Teeth    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(Abs(PGParms.Z2), "0").PadLeft(10)
             End If
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = ("Normal Pressure angle    " & AngDMS(PGParms.alpha_N * (PI / 180)) & "  .  .  .  .  .  .  .  .  .  .  .  .  .  .").Substring(0, 45)
             Atext = Atext & Format((PGParms.alpha_N), "0.###").PadLeft(10) & " deg"
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             If Abs(PGParms.alpha_N - PGParms.alpha_Pt) > 0.01 Then
                 Atext = "Normal Pressure angle operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format((PGParms.alpha_Pt), "0.###").PadLeft(10) & " deg"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
             If GearType = 2 Then
                 Atext = "Transverse pressure angle    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format((PGParms.alpha_Pt), "0.###").PadLeft(10) & " deg"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
                 Atext = "Helix angle   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format((PGParms.beta), "0.###").PadLeft(10) & " deg"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.beta - PGParms.beta_r) > 0.01 Then
                     Atext = "Helix angle - Operating   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                     Atext = Atext & Format(PGParms.beta_r, "0.###").PadLeft(10) & " deg"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                 End If
             ElseIf GearType = 4 Then
                 Atext = "Spiral angle  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.SpiralAngle, "0.###").PadLeft(10) & " deg"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
 
             Select Case GearType
@@ -843,11 +843,11 @@ Partial Public Class frmGearLife
 
                     Atext = "Profile Shift - Pinion    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                     Atext = Atext & Format((PGParms.ProfileShift1), "0.###").PadLeft(10)
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "Profile Shift - Gear   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                     Atext = Atext & Format((PGParms.ProfileShift2), "0.###").PadLeft(10)
 
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                 Case 3
                     Atext = "Working Depth    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
@@ -855,20 +855,20 @@ Partial Public Class frmGearLife
                     ' example, m=4 gives 8 and 8.803 mm. Spiral bevel depths use 1.7m and 1.888m,
                     ' which gives 6.8 and 7.552 mm at m=4.
                     Atext = Atext & Format((2 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & metameterU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "Whole Depth   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
                     Atext = Atext & Format((2.188 * PGParms.mn_Module + 0.0508) * DimRad, "0.###").PadLeft(10) & metameterU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                 Case 4
                     Atext = "Working Depth    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
                     Atext = Atext & Format((1.7 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & metameterU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "Whole Depth   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
                     Atext = Atext & Format((1.888 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & metameterU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
             End Select
             ' Speeds of 10 rpm or more print as whole numbers, and lower speeds keep up to three
@@ -876,87 +876,87 @@ Partial Public Class frmGearLife
             If PGParms.omega1 >= 10 Then
                 Atext = "Pinion Speed  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.omega1, "0").PadLeft(10) & " RPM"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             Else
                 Atext = "Pinion Speed  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.omega1, "0.0##").PadLeft(10) & " RPM"
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
             If Bending Then
                 ' The reference pinion diameter is Z1·m/cos β. For example, 20 teeth at m=2 with a
                 ' 30° helix gives 46.19 mm. The operating value is added when it differs by more
                 ' than 0.001 mm.
                 Dum = PGParms.Z1 * PGParms.mn_Module / Cos(PGParms.beta * (PI / 180)) : Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(Dum * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format(Dum * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.dw1 - Dum) > 0.001 Then
                     Atext = "Pinion Pitch Diameter - Operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                    Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
                 End If
                 Atext = "Circular Pitch   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(PI * PGParms.mn_Module * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format(PI * PGParms.mn_Module * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
             Else
                 Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & metameterU
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
                 Atext = "Gear Pitch Diameter    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 ' The gear pitch diameter is the pinion value scaled by Z2/Z1.
                 Atext = Atext & Format(PGParms.dw1 * (Abs(PGParms.Z2) / Abs(PGParms.Z1)) * DimRad, "0.###").PadLeft(10) & metameterU
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
                 Atext = "Pinion Pitch Angle  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format((ToothNr(0) * (180 / PI)), "0.##").PadLeft(10) & " deg" : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format((ToothNr(0) * (180 / PI)), "0.##").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
                 Atext = "Gear Pitch Angle    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format((ToothNr(1) * (180 / PI)), "0.###").PadLeft(10) & " deg" : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format((ToothNr(1) * (180 / PI)), "0.###").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
             End If
 
             If Bending Then
                 Atext = "Center Distance - Standard   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(Abs(PGParms.a_std) * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                Atext = Atext & Format(Abs(PGParms.a_std) * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.a_std - PGParms.a) > 0.001 Then
                     Atext = "Center Distance - Operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                    Atext = Atext & Format(Abs(PGParms.a) * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Abs(PGParms.a) * DimRad, "0.###").PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
                 End If
             End If
 
             Atext = "Cutter tip radius - Pinion   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
             Atext = Atext & Format((PGParms.CutterTipRadius1 * DimRad), "0.00#").PadLeft(10) & metameterU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = "Cutter tip radius - Gear  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
             Atext = Atext & Format((PGParms.CutterTipRadius2 * DimRad), "0.00#").PadLeft(10) & metameterU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = "Reference Power  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
             Atext = Atext & Format((PGParms.P * Units), "0.00#").PadLeft(10) & unittxt
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = "Safety Factor Bending  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-            Atext = Atext & Format(Testfactors.SF_Bending, "0.0##").PadLeft(10) : PrintLine(VOLTN, Atext)
+            Atext = Atext & Format(Testfactors.SF_Bending, "0.0##").PadLeft(10) : PrintLine(PrintFileNr, Atext)
 
             Atext = "Safety Factor Pitting  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-            Atext = Atext & Format(Testfactors.SF_Surface, "0.0##").PadLeft(10) : PrintLine(VOLTN, Atext)
+            Atext = Atext & Format(Testfactors.SF_Surface, "0.0##").PadLeft(10) : PrintLine(PrintFileNr, Atext)
 
             Atext = "Reliability Factor  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-            Atext = Atext & Format(Testfactors.YZ, "0.0##").PadLeft(10) : PrintLine(VOLTN, Atext)
+            Atext = Atext & Format(Testfactors.YZ, "0.0##").PadLeft(10) : PrintLine(PrintFileNr, Atext)
 
-            PrintLine(VOLTN)
-            Atext = "Pinion material - " & Material(0).Name & " " & Material(0).HeatTreat : PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr)
+            Atext = "Pinion material - " & Material(0).Name & " " & Material(0).HeatTreat : PrintLine(PrintFileNr, Atext)
             Atext = ("     Yield Strength").PadRight(45) & Format(PGParms.SigmaS1 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     Bending strength").PadRight(45) & Format(PGParms.sigmaFP1 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     Surface strength").PadRight(45) & Format(PGParms.sigmaHP1 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     BHN").PadRight(45) & Format(PGParms.HB1, "0.").PadLeft(10)
-            PrintLine(VOLTN, Atext)
-            Atext = "Gear material - " & Material(1).Name & " " & Material(1).HeatTreat : PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
+            Atext = "Gear material - " & Material(1).Name & " " & Material(1).HeatTreat : PrintLine(PrintFileNr, Atext)
             Atext = ("     Yield Strength").PadRight(45) & Format(PGParms.SigmaS2 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     Bending strength").PadRight(45) & Format(PGParms.sigmaFP2 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     Surface strength").PadRight(45) & Format(PGParms.sigmaHP2 * FactorHertz, "0.").PadLeft(10) & HertzU
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ("     BHN").PadRight(45) & Format(PGParms.HB2, "0.").PadLeft(10)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = ""
             If GearType = 1 Then
                 Atext = "Load Type".PadRight(45)
@@ -968,14 +968,14 @@ Partial Public Class frmGearLife
                     Atext = Atext & "Tip".PadLeft(10)
 
                 End If
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
-            PrintLine(VOLTN)
+            PrintLine(PrintFileNr)
             ' On a radius error the report written so far is shown, and no capacities are computed
             ' or printed.
             If RadiusError(0) Or RadiusError(1) Then
                 optDM = msgboxa("Cutter radius too large - No solution", MsgBoxStyle.Critical, "Error", 0)
-                FileClose(VOLTN)
+                FileClose(PrintFileNr)
 
                 Dim Tfrmprt As New frmPrintResults
 
@@ -986,16 +986,16 @@ Partial Public Class frmGearLife
             If rbFailRate100.Checked Then Atext = "B-1 Load/Life values" _
                 Else If rbFailRate1000.Checked Then Atext = "B-0.1 Load/Life values - Very conservative" _
                     Else If rbFailRate10000.Checked Then Atext = "B-0.01 Load/Life values - Extremely conservative"
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = " ".PadRight(15) & ("Pinion Capacity " & unittxt).PadLeft(21).PadRight(25) & ("Gear Capacity " & unittxt).PadLeft(22)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = "Hours".PadLeft(7).PadRight(15) & "Surface".PadLeft(7).PadRight(14) & "Bending".PadLeft(7).PadRight(14) & "Surface".PadLeft(7).PadRight(14) & "Bending".PadLeft(7)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             Atext = "of Life".PadRight(7).PadLeft(8) & "Fatigue".PadRight(7).PadLeft(14) & "Fatigue".PadRight(7).PadLeft(14) & "Fatigue".PadRight(7).PadLeft(14) & "Fatigue".PadRight(7).PadLeft(14)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             ' One number format is chosen from the first row's pinion pitting value and used for
             ' every capacity cell.
             If Units * PvTorque(0, 0) >= 100 Then Temp4 = "#,##0" _
@@ -1014,18 +1014,18 @@ Partial Public Class frmGearLife
                     Else Atext = Atext & "*".PadLeft(13).PadRight(14)
                 Atext = Atext & Format(Units * GearBendPower(index, 1), Temp4).PadLeft(14)
 
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             Next
             If Bending Then
                 Atext = """Static""".PadLeft(7).PadRight(12) & " ".PadLeft(9).PadRight(15) & Format(Units * StaticBend(0), Temp4).PadLeft(8).PadRight(14) & " ".PadLeft(8).PadRight(13) & Format(Units * StaticBend(1), Temp4).PadLeft(9)
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
-            PrintLine(VOLTN)
+            PrintLine(PrintFileNr)
             Atext = "Hours".PadLeft(7).PadRight(14) & ("Torque " & BV).PadLeft(19).PadRight(25) & ("Tangential Force " & BD).PadLeft(24)
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             Atext = "of Life".PadLeft(8).PadRight(12) & "Pinion".PadLeft(9).PadRight(14) & "Gear".PadLeft(8).PadRight(13) & "Pinion".PadLeft(9).PadRight(14) & "Gear".PadLeft(8)
 
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
             ' Torque in N·m is power in kW times 9549.297 over speed in rpm, since 60000/(2π) =
             ' 9549.297. The smaller of pitting and bending capacity governs. For example, 10 kW at
             ' 1000 rpm gives 95.49 N·m, and Torque then converts that to the chosen output unit.
@@ -1054,13 +1054,13 @@ Partial Public Class frmGearLife
                     PvIU = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
                     Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, Temp5).PadLeft(9).PadRight(12) & Format(G2, Temp5).PadLeft(10).PadRight(15)
                     Atext = Atext & Format(PgtVal, Temp3).PadLeft(9).PadRight(15) & Format(PvIU, Temp3).PadLeft(9)
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                 Next
             Else
                 Atext = " " & vbCrLf & "".PadLeft(15) & "* This case not covered by AGMA/ISO standard" & vbCrLf & _
                     "".PadLeft(15) & "Increase pinion profile offset or" & vbCrLf & _
                     "".PadLeft(15) & "increase number of pinion teeth." & vbCrLf & " "
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
             If Bending Then
                 ' The static row uses the same torque and force conversions as the life rows,
@@ -1071,7 +1071,7 @@ Partial Public Class frmGearLife
                 PvIU = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
                 Atext = "Static".PadLeft(7).PadRight(12) & Format(G1, "#,##0").PadLeft(9).PadRight(12) & Format(G2, "#,##0").PadLeft(10).PadRight(15)
                 Atext = Atext & Format(PgtVal, "#,##0").PadLeft(9).PadRight(15) & Format(PvIU, "#,##0").PadLeft(9)
-                PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
             End If
 
             ' The footnote names whichever members were marked as idlers. With none marked, it
@@ -1087,37 +1087,37 @@ Partial Public Class frmGearLife
                 Atext = "70% of the Bending capacity should be used for idler gears and other " & vbCrLf & _
                     "gears where the teeth are completely reverse loaded on every cycle."
             End If
-            PrintLine(VOLTN, Atext)
+            PrintLine(PrintFileNr, Atext)
 
             ' The factor page is written only when chkFactors is checked. Its layout follows the
             ' standard for the gear type, cylindrical or bevel.
             If chkFactors.Checked Then
-                Atext = "<<NEW PAGE>>" : PrintLine(VOLTN, Atext)
-                Atext = "" : PrintLine(VOLTN, Atext) : PrintLine(VOLTN, Atext)
-                Atext = "Page 2".PadLeft(75) : PrintLine(VOLTN, Atext)
-                Atext = "" : PrintLine(VOLTN, Atext)
+                Atext = "<<NEW PAGE>>" : PrintLine(PrintFileNr, Atext)
+                Atext = "" : PrintLine(PrintFileNr, Atext) : PrintLine(PrintFileNr, Atext)
+                Atext = "Page 2".PadLeft(75) : PrintLine(PrintFileNr, Atext)
+                Atext = "" : PrintLine(PrintFileNr, Atext)
                 Atext = "Fabrikam Gear Analysis".PadRight(55) & "Version 2016-04-28"
-                PrintLine(VOLTN, Atext)
-                Atext = "<<*Courier New,14," & 1L : PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
+                Atext = "<<*Courier New,14," & 1L : PrintLine(PrintFileNr, Atext)
 
                 Atext = txtCalculationId.Text
                 Atext = "  " : Atext = Atext.PadLeft(VbtoA)
-                PrintLine(VOLTN, Atext)
-                Atext = "<<*Courier New,10," & 0L : PrintLine(VOLTN, Atext)
+                PrintLine(PrintFileNr, Atext)
+                Atext = "<<*Courier New,10," & 0L : PrintLine(PrintFileNr, Atext)
 
-                Atext = "Calculation by: " & txtName.Text & "  " & CurrentDate : PrintLine(VOLTN, Atext)
+                Atext = "Calculation by: " & txtName.Text & "  " & CurrentDate : PrintLine(PrintFileNr, Atext)
                 If Bending Then
-                    Atext = "ANSI/AGMA factors are from ANSI/AGMA 2101-D04 except where noted." : PrintLine(VOLTN, Atext)
+                    Atext = "ANSI/AGMA factors are from ANSI/AGMA 2101-D04 except where noted." : PrintLine(PrintFileNr, Atext)
                     If PGParms.MeshType = 1 Then Atext = "* ANSI/AGMA standards do not cover geometry factors (J-Factors)" & vbCrLf & _
                         "* for internal gears. These internal gear factors are based on " & vbCrLf & _
                         "* extrapolation of AGMA standards and the experience of Fabrikam Inc." _
-                        : PrintLine(VOLTN, Atext)
+                        : PrintLine(PrintFileNr, Atext)
 
                     Atext = ""
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "AGMA variable name precedes description and is followed by " & vbCrLf & "2101-D04 section number where variable is first used."
-                    PrintLine(VOLTN, Atext)
-                    PrintLine(VOLTN)
+                    PrintLine(PrintFileNr, Atext)
+                    PrintLine(PrintFileNr)
                     If rbInternal.Checked Then
                         Atext = "Internal "
                     Else : Atext = "External "
@@ -1131,109 +1131,109 @@ Partial Public Class frmGearLife
                     End Select
 
                     Atext = Atext & ", Pressure Angle " & Format((PGParms.alpha_N), "0.###")
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
                     ' The If after the colon belongs to the Else clause, so the stub pitch suffix
                     ' is added only for diametral pitch.
                     If rbModule.Checked Then Atext = "mn - Normal Module".PadRight(45) & Format(PGParms.mn_Module, "0.###").PadLeft(10) Else Atext = "Normal Diametral Pitch".PadRight(45) & Format((25.4 / PGParms.mn_Module), "0.###").PadLeft(10) : If DPStub <> DP Then Atext = Atext & "/" & Format(DPStub, "0.###")
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "Quality".PadRight(45) & cmbQuality.Text.PadLeft(10)
-                    PrintLine(VOLTN, Atext)
-                    Atext = "b  - Face Width".PadRight(45) & (Format(PGParms.b * DimRad, "0.###")).PadLeft(10) & metameterU : PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
+                    Atext = "b  - Face Width".PadRight(45) & (Format(PGParms.b * DimRad, "0.###")).PadLeft(10) & metameterU : PrintLine(PrintFileNr, Atext)
                     Atext = "z1 - Pinion Teeth".PadRight(45) & Format(PGParms.Z1, "0").PadLeft(10)
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     If rbRack.Checked Then
                         Atext = "z2 - Gear Teeth".PadRight(45) & "Rack".PadLeft(10)
                     Else
                         Atext = "z2 - Gear Teeth".PadRight(45) & Format(Abs(PGParms.Z2), "0").PadLeft(10)
                     End If
-                    PrintLine(VOLTN, Atext)
-                    PrintLine(VOLTN)
+                    PrintLine(PrintFileNr, Atext)
+                    PrintLine(PrintFileNr)
                     Atext = "CH - Helical factor".PadRight(47)
-                    Atext = Atext & Format(Testfactors.CH, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.CH, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "KB - Rim Thickness Factor 5.2.5".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KB, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KB, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Kf - Stress Correction Factor 5.72".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Kf(0), "0.###").PadLeft(7) & Format(Testfactors.Kf(1), "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Kf(0), "0.###").PadLeft(7) & Format(Testfactors.Kf(1), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "KH - Load Distribution Factor 15.1".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KH, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KH, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "  KHe - Mesh alignment correction Factor 15.3".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KHe, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KHe, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "  KHma - Mesh alignment Factor 15.3".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KHma, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KHma, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "  KHmc - Lead Correction Factor 15.3".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KHmc, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KHmc, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "  KHpf - Pinion proportion Factor 15.3".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KHpf, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KHpf, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "  KHpm - Pinion proportion modifier 15.3".PadRight(47)
-                    Atext = Atext & Format(Testfactors.KHpm, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.KHpm, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Ko - Overload Factor 9".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Ko, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Ko, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Ks - Size Factor 20".PadRight(47)
                     Atext = Atext & Format(Testfactors.Ks(0), "0.###").PadLeft(7) & Format(Testfactors.Ks(1), "0.###").PadLeft(7)
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "Ksf - Service Factor Bending fw".PadRight(47)
-                    Atext = Atext & (Format(Testfactors.Ksf, "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & (Format(Testfactors.Ksf, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Kv - Dynamic Factor 5.2.1".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Kv, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Kv, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Ky - Yield Strength Factor 16.5".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Ky(0), "0.###").PadLeft(7) & Format(Testfactors.Ky(1), "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Ky(0), "0.###").PadLeft(7) & Format(Testfactors.Ky(1), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "SF - Safety Factor Bending 11".PadRight(47)
-                    Atext = Atext & Format(Testfactors.SF_Bending, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.SF_Bending, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "SH - Safety Factor Pitting 11".PadRight(47)
-                    Atext = Atext & Format(Testfactors.SF_Surface, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.SF_Surface, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZI - Geometry Factor Pit 6.1".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "YJ - Geometry Factor - bending 6.2".PadRight(47)
-                    Atext = Atext & Format(Testfactors.YJ(0), "0.00").PadLeft(7) & Format(Testfactors.YJ(1), "0.00").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.YJ(0), "0.00").PadLeft(7) & Format(Testfactors.YJ(1), "0.00").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "YZ - Reliability Factor 18".PadRight(47)
-                    Atext = Atext & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Ytheta - Temperature Factor 19".PadRight(47)
-                    Atext = Atext & Format(Testfactors.YTheta, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.YTheta, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZE - Elastic Coefficient 12".PadRight(47)
-                    Atext = Atext & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
                     Atext = "ZR - Surface Condition Factor Pit 13".PadRight(47)
-                    Atext = Atext & Format(Testfactors.Zr(0), "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = Atext & Format(Testfactors.Zr(0), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZW - Hardness Ratio Factor 17".PadRight(47)
                     Atext = Atext & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7)
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "sigmaFP - Allowable Stress Nr. 5.2.2".PadRight(47)
                     Atext = Atext & Format(Testfactors.SigmaFP(0) * FactorHertz, "0.#").PadLeft(7) & Format(Testfactors.SigmaFP(1) * FactorHertz, "0.#").PadLeft(7) & HertzU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "sigmaHP - Allowable Stress Nr. 5.1.2".PadRight(47)
                     Atext = Atext & Format(Testfactors.SigmaHP(0) * FactorHertz, "0.#").PadLeft(7) & Format(Testfactors.SigmaHP(1) * FactorHertz, "0.#").PadLeft(7) & HertzU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "sigmaS - Yield Strength Nr. 16.4".PadRight(47)
                     Atext = Atext & Format(Testfactors.SigmaS(0) * FactorHertz, "0.#").PadLeft(7) & Format(Testfactors.SigmaS(1) * FactorHertz, "0.#").PadLeft(7) & HertzU
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
-                    PrintLine(VOLTN)
+                    PrintLine(PrintFileNr)
                     Atext = "YN - Stress Cycle Life Factor - bending 17"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     For index = 0 To Hours.GetUpperBound(0)
                         Atext = " ".PadRight(47) & (Format(Hours(index), "#,##0")).PadLeft(7)
                         Atext = Atext & (Format(Testfactors.Yn(0, index), "0.000")).PadLeft(8)
                         Atext = Atext & (Format(Testfactors.Yn(1, index), "0.000")).PadLeft(8)
-                        PrintLine(VOLTN, Atext)
+                        PrintLine(PrintFileNr, Atext)
                     Next
                     Atext = "ZN - Stress Cycle Life Factor - Pitting 17"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
                     For index = 0 To Hours.GetUpperBound(0)
                         Atext = " ".PadRight(47) & (Format(Hours(index), "#,##0")).PadLeft(7)
                         Atext = Atext & (Format(Testfactors.Zn(0, index), "0.000")).PadLeft(8)
                         Atext = Atext & (Format(Testfactors.Zn(1, index), "0.000")).PadLeft(8)
-                        PrintLine(VOLTN, Atext)
+                        PrintLine(PrintFileNr, Atext)
                     Next
                     Atext = "sigmaH - Contact Stress Nr. 5.1.1"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     For index = 0 To Hours.GetUpperBound(0)
                         Atext = " ".PadRight(47)
                         Atext = Atext & (Format(Hours(index), "#,##0")).PadLeft(7)
                         Atext = Atext & (Format(Testfactors.sigmaH(0, index) * FactorHertz, "0")).PadLeft(8)
                         Atext = Atext & (Format(Testfactors.sigmaH(1, index) * FactorHertz, "0")).PadLeft(8)
                         Atext = Atext & HertzU
-                        PrintLine(VOLTN, Atext)
+                        PrintLine(PrintFileNr, Atext)
                     Next
                     ' After the cylindrical factor page, the reliability and safety factor choices
                     ' are reset to B-1 and standard, with the special factor set to 1.0. The next
@@ -1243,12 +1243,12 @@ Partial Public Class frmGearLife
                     rbSFStandard.Checked = True : txtSafeSpecial_Bending.Text = "1.0"
                 Else
                     Atext = "ANSI/AGMA factors are from ANSI/AGMA 2003-B97 except where noted."
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = ""
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     Atext = "AGMA variable name precedes description and is followed by " & vbCrLf & "2003-B97 section number where variable is first used."
-                    PrintLine(VOLTN, Atext)
-                    PrintLine(VOLTN)
+                    PrintLine(PrintFileNr, Atext)
+                    PrintLine(PrintFileNr)
                     Select Case GearType
                         Case 3
                             Atext = "Bevel Gear"
@@ -1260,68 +1260,68 @@ Partial Public Class frmGearLife
                     End Select
 
                     Atext = Atext & ", Pressure Angle " & Format((PGParms.alpha_N), "0.###")
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
                     If rbModule.Checked = True Then
                         Atext = "Outer Transverse Module".PadRight(47) & (Format(PGParms.mn_Module, "0.###")).PadLeft(7)
                     Else
                         Atext = "Normal Diametral Pitch".PadRight(47) & (Format(25.4 / PGParms.mn_Module, "0.###")).PadLeft(7)
                     End If
-                    PrintLine(VOLTN, Atext)
-                    Atext = "de1 (d) - Pinion outer pitch diameter".PadRight(47) & (Format(PGParms.dw1 * DimRad, "0.###")).PadLeft(7) & metameterU : PrintLine(VOLTN, Atext)
-                    Atext = "KA (Ko) - Overload Factor 7".PadRight(47) & (Format(Testfactors.Ko, "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "KHbeta (Km) - Load distribution factor 12".PadRight(47) & (Format(Testfactors.KHBeta, "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "Ktheta (Kt) - Temperature factor 18".PadRight(47) & (Format(Testfactors.YTheta, "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "Kv - Dynamic Factor 10".PadRight(47) & Format(Testfactors.Kv, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
+                    Atext = "de1 (d) - Pinion outer pitch diameter".PadRight(47) & (Format(PGParms.dw1 * DimRad, "0.###")).PadLeft(7) & metameterU : PrintLine(PrintFileNr, Atext)
+                    Atext = "KA (Ko) - Overload Factor 7".PadRight(47) & (Format(Testfactors.Ko, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "KHbeta (Km) - Load distribution factor 12".PadRight(47) & (Format(Testfactors.KHBeta, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "Ktheta (Kt) - Temperature factor 18".PadRight(47) & (Format(Testfactors.YTheta, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "Kv - Dynamic Factor 10".PadRight(47) & Format(Testfactors.Kv, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     If rbMetric.Checked = True Then
                         Atext = "met - Metric outer transverse module".PadRight(47) & Format(PGParms.mn_Module, "0.###").PadLeft(7)
                     Else
                         Atext = "DP - Outer transverse Diametral Pitch".PadRight(47) & Format(25.4 / PGParms.mn_Module, "0.###").PadLeft(7)
                     End If
-                    PrintLine(VOLTN, Atext)
-                    Atext = "SF - Safety Factor Bending 8".PadRight(47) & Format(Testfactors.SF_Bending, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "SH - Contact Safety Factor 8".PadRight(47) & Format(Testfactors.SF_Surface, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = ("sigma Flim(Sat)-Allowable Bending Stress Nr. 21").PadRight(47) & Format((Testfactors.SigmaFP(0) * FactorHertz), "0.").PadLeft(7) & Format((Testfactors.SigmaFP(1) * FactorHertz), "0.").PadLeft(7) & HertzU : PrintLine(VOLTN, Atext)
-                    Atext = ("sigma Hlim(Sac)-Allowable Contact Stress Nr. 21").PadRight(47) & Format((Testfactors.SigmaHP(0) * FactorHertz), "0.").PadLeft(7) & Format((Testfactors.SigmaHP(1) * FactorHertz), "0.").PadLeft(7) & HertzU : PrintLine(VOLTN, Atext)
-                    Atext = "Ybeta (Kx) - Tooth lengthwise curvature factor 14".PadRight(47) & Format(Testfactors.Ybeta, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "YJ (J) - Geometry Factor - Bending 15".PadRight(47) & Format(Testfactors.YJ(0), "0.000").PadLeft(7) & Format(Testfactors.YJ(1), "0.000").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
+                    Atext = "SF - Safety Factor Bending 8".PadRight(47) & Format(Testfactors.SF_Bending, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "SH - Contact Safety Factor 8".PadRight(47) & Format(Testfactors.SF_Surface, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = ("sigma Flim(Sat)-Allowable Bending Stress Nr. 21").PadRight(47) & Format((Testfactors.SigmaFP(0) * FactorHertz), "0.").PadLeft(7) & Format((Testfactors.SigmaFP(1) * FactorHertz), "0.").PadLeft(7) & HertzU : PrintLine(PrintFileNr, Atext)
+                    Atext = ("sigma Hlim(Sac)-Allowable Contact Stress Nr. 21").PadRight(47) & Format((Testfactors.SigmaHP(0) * FactorHertz), "0.").PadLeft(7) & Format((Testfactors.SigmaHP(1) * FactorHertz), "0.").PadLeft(7) & HertzU : PrintLine(PrintFileNr, Atext)
+                    Atext = "Ybeta (Kx) - Tooth lengthwise curvature factor 14".PadRight(47) & Format(Testfactors.Ybeta, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "YJ (J) - Geometry Factor - Bending 15".PadRight(47) & Format(Testfactors.YJ(0), "0.000").PadLeft(7) & Format(Testfactors.YJ(1), "0.000").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     If GearType = 1 Or GearType = 2 Then
                         Atext = "YX (Ks) - Size Factor for bending 11".PadRight(47)
-                        Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
+                        Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     End If
-                    Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(VOLTN, Atext)
-                    Atext = "ZI (I) - Geometry Factor - Pitting 15".PadRight(47) & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "ZW (CH) - Hardness Ratio Factor 17".PadRight(47) & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZI (I) - Geometry Factor - Pitting 15".PadRight(47) & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZW (CH) - Hardness Ratio Factor 17".PadRight(47) & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     If GearType = 3 Or GearType = 4 Then
                         Atext = "Zx (Cs) - Size factor 11".PadRight(47)
-                        Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(VOLTN, Atext)
+                        Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     End If
-                    Atext = "Zxc (Cxc) - Crowning factor 13".PadRight(47) & Format(Testfactors.Zxc, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
-                    Atext = "ZZ (CR) - Reliability factor 19.".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(VOLTN, Atext)
+                    Atext = "Zxc (Cxc) - Crowning factor 13".PadRight(47) & Format(Testfactors.Zxc, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZZ (CR) - Reliability factor 19.".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "YNT (KL) - Stress Cycle Life Factor - bending 16"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
                     For index = 0 To Hours.GetUpperBound(0)
                         Atext = " ".PadRight(39) & (Format(Hours(index), "#,##0")).PadLeft(7)
                         Atext = Atext & (Format(Testfactors.Yn(0, index), "0.000")).PadLeft(8)
                         Atext = Atext & (Format(Testfactors.Yn(1, index), "0.000")).PadLeft(8)
-                        PrintLine(VOLTN, Atext)
+                        PrintLine(PrintFileNr, Atext)
                     Next
                     Atext = "ZNT (CL) - Stress Cycle Life Factor - Pitting 16"
-                    PrintLine(VOLTN, Atext)
+                    PrintLine(PrintFileNr, Atext)
 
                     For index = 0 To Hours.GetUpperBound(0)
                         Atext = " ".PadRight(39) & (Format(Hours(index), "#,##0")).PadLeft(7)
                         Atext = Atext & (Format(Testfactors.Zn(0, index), "0.000")).PadLeft(8)
                         Atext = Atext & (Format(Testfactors.Zn(1, index), "0.000")).PadLeft(8)
-                        PrintLine(VOLTN, Atext)
+                        PrintLine(PrintFileNr, Atext)
                     Next
                 End If
 
             End If
 
 
-            FileClose(VOLTN)
+            FileClose(PrintFileNr)
 
         Catch ex As Exception
             ' After this message, execution continues past the Try block, so the report dialog can
@@ -1329,7 +1329,7 @@ Partial Public Class frmGearLife
             msgboxa("Error in analysis calculation" & vbCrLf & ex.Message & vbCrLf & "point " & Format(Nr_pts, "0"), MsgBoxStyle.Critical, "Data Check", 0)
 
             FileClose(FileDebug)
-            FileClose(VOLTN)
+            FileClose(PrintFileNr)
             If Debugger.IsAttached Then Stop
         End Try
 
