@@ -10,7 +10,7 @@ Partial Public Class frmGearLife
     ''' and gear-type options. Then it either runs a regression case and closes, or quietly restores
     ''' the last input file.
     ''' </summary>
-    Private Sub frmGearAnalysis_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmGearLife_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblVersionAnalysis.Text = "Version 2016-04-28"
         Dim RegKey As RegistryKey
         Dim DataFile As String

@@ -190,7 +190,7 @@ Partial Public Class frmGearLife
         End If
     End Sub
 
-    Private Sub btmIETest_Click(sender As Object, e As EventArgs) Handles btmIntExtTest.Click
+    Private Sub btmIntExtTest_Click(sender As Object, e As EventArgs) Handles btmIntExtTest.Click
 
         Dim A As Integer, B1 As Double
         Dim FNAME As String
@@ -259,7 +259,7 @@ Partial Public Class frmGearLife
 
     End Sub
 
-    Private Sub btnIJTest_Click(sender As Object, e As EventArgs) Handles btnCylIJTest.Click
+    Private Sub btnCylIJTest_Click(sender As Object, e As EventArgs) Handles btnCylIJTest.Click
 
         ' SuppressPrint stays True for the whole batch and is reset only at the end.
         ProjectParameters.SuppressPrint = True
