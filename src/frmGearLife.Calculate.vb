@@ -20,7 +20,7 @@ Partial Public Class frmGearLife
         Dim Nr_pts As Integer = 0
         Dim Okay As Boolean = False
         Dim ThicknessFactorPress As Double
-        Dim AtoUnit As Double, RTempW As Double, ToothNr() As Double
+        Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
         Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
         Dim Temp3 As String, Temp4 As String, Temp5 As String
         Dim FactorForce As Double, PvIU As Double, PgtVal As Double, BD As String
@@ -32,7 +32,7 @@ Partial Public Class frmGearLife
         Dim BPvTorque As Double, Torque As Double, G2 As Double, G1 As Double
         Dim BV As String, Atext As String, BT As String, BW As Double
         Dim optDM As MsgBoxResult
-        Dim BevelFactor As Double, OptDum As Double, PitchRadiusi() As Double
+        Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
         Dim FWRaoPart1 As Double, FWRatioPartB As Double, BevelTCR() As Double
         Dim iSValue As Integer, index As Integer, Dum As Double
 
@@ -246,20 +246,20 @@ Partial Public Class frmGearLife
             Nr_pts = 2
 
 
-            ' Non-cylindrical pairs get pitch angles in radians. ToothNr(0) is the pinion angle
-            ' and ToothNr(1) is the gear angle, and the two add up to the shaft angle. Both are
+            ' Non-cylindrical pairs get pitch angles in radians. PitchAngle(0) is the pinion angle
+            ' and PitchAngle(1) is the gear angle, and the two add up to the shaft angle. Both are
             ' printed later in the report.
-            ReDim ToothNr(1)
+            ReDim PitchAngle(1)
             If Bending Then
             Else
-                BevelFactor = PGParms.ShaftAngle
-                OptDum = PGParms.Z2 / PGParms.Z1
+                ShaftAngle = PGParms.ShaftAngle
+                GearRatio = PGParms.Z2 / PGParms.Z1
                 ' The BevelGearAngle result is taken in degrees and converted here.
-                ToothNr(0) = BevelGearAngle(BevelFactor, OptDum) * (PI / 180)
-                ToothNr(1) = BevelFactor * (PI / 180) - ToothNr(0)
+                PitchAngle(0) = BevelGearAngle(ShaftAngle, GearRatio) * (PI / 180)
+                PitchAngle(1) = ShaftAngle * (PI / 180) - PitchAngle(0)
                 ' A gear pitch angle of 90 degrees or more ends the run with no report.
-                If ToothNr(1) >= PI / 2 Then
-                    optDM = msgboxa("Warning: Gear pitch angle " & Format(BevelFactor - ToothNr(0) * (180 / PI), "0.###") & "indicates an internal gear ", MsgBoxStyle.Information, "Warning", 0)
+                If PitchAngle(1) >= PI / 2 Then
+                    optDM = msgboxa("Warning: Gear pitch angle " & Format(ShaftAngle - PitchAngle(0) * (180 / PI), "0.###") & "indicates an internal gear ", MsgBoxStyle.Information, "Warning", 0)
 
                     Exit Sub
                 End If
@@ -274,9 +274,9 @@ Partial Public Class frmGearLife
                         ' replaces the entered one. The value 2·A·sin(γ2) divided by Z2 gives the
                         ' module. For example, A=100 mm and γ2=60° give 173.2; with 40 gear teeth
                         ' that is m=4.33.
-                        ReDim PitchRadiusi(1)
-                        PitchRadiusi(1) = PGParms.ConeDist * 2 * Math.Sin(ToothNr(1))
-                        PGParms.mn_Module = PitchRadiusi(1) / PGParms.Z2
+                        ReDim PitchDiameter(1)
+                        PitchDiameter(1) = PGParms.ConeDist * 2 * Math.Sin(PitchAngle(1))
+                        PGParms.mn_Module = PitchDiameter(1) / PGParms.Z2
                     End If
                 Else
                     PGParms.ConeDist = 0
@@ -288,7 +288,7 @@ Partial Public Class frmGearLife
                         End If
                         ' When no cone distance is given, it is derived from the module as
                         ' Z1·m/(2·sin γ1). Without rbModuleDP it stays 0.
-                        PGParms.ConeDist = PGParms.Z1 * PGParms.mn_Module / (2 * Math.Sin(ToothNr(0))) 'Eq. 23.1
+                        PGParms.ConeDist = PGParms.Z1 * PGParms.mn_Module / (2 * Math.Sin(PitchAngle(0))) 'Eq. 23.1
                     End If
                 End If
             End If
@@ -903,9 +903,9 @@ Partial Public Class frmGearLife
                 Atext = Atext & Format(PGParms.dw1 * (Abs(PGParms.Z2) / Abs(PGParms.Z1)) * DimRad, "0.###").PadLeft(10) & metameterU
                 PrintLine(PrintFileNr, Atext)
                 Atext = "Pinion Pitch Angle  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format((ToothNr(0) * (180 / PI)), "0.##").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
+                Atext = Atext & Format((PitchAngle(0) * (180 / PI)), "0.##").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
                 Atext = "Gear Pitch Angle    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format((ToothNr(1) * (180 / PI)), "0.###").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
+                Atext = Atext & Format((PitchAngle(1) * (180 / PI)), "0.###").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
             End If
 
             If Bending Then
