@@ -25,7 +25,7 @@ Partial Public Class frmGearLife
         Dim Temp3 As String, Temp4 As String, Temp5 As String
         Dim FactorForce As Double, PvIU As Double, PgtVal As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
-        Dim LengthUnit As String, DimRad As Double, VbtoA As Integer
+        Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PvTorque(,) As Double, unittxt As String, StaticBend() As Double
         Dim Pname As String, HertzU As String, FactorHertz As Double, Output As Boolean
@@ -700,10 +700,10 @@ Partial Public Class frmGearLife
             PrintLine(PrintFileNr, Atext)
 
             ' The heading is centred in 47 columns by padding its length n to (47 + n)\2. For
-            ' example, 2 characters pad to 24. Page 2 reuses the same VbtoA.
+            ' example, 2 characters pad to 24. Page 2 reuses the same HeadingPad.
             Atext = txtCalculationId.Text : Atext = "  "
-            VbtoA = Len(Atext) : VbtoA = (47 + VbtoA) \ 2
-            Atext = Atext.PadLeft(VbtoA)
+            HeadingPad = Len(Atext) : HeadingPad = (47 + HeadingPad) \ 2
+            Atext = Atext.PadLeft(HeadingPad)
             PrintLine(PrintFileNr, Atext)
             Atext = "<<*Courier New,10," & 0L
             PrintLine(PrintFileNr, Atext)
@@ -1101,7 +1101,7 @@ Partial Public Class frmGearLife
                 Atext = "<<*Courier New,14," & 1L : PrintLine(PrintFileNr, Atext)
 
                 Atext = txtCalculationId.Text
-                Atext = "  " : Atext = Atext.PadLeft(VbtoA)
+                Atext = "  " : Atext = Atext.PadLeft(HeadingPad)
                 PrintLine(PrintFileNr, Atext)
                 Atext = "<<*Courier New,10," & 0L : PrintLine(PrintFileNr, Atext)
 
