@@ -33,7 +33,7 @@ Partial Public Class frmGearLife
         Dim BV As String, Atext As String, BT As String, BW As Double
         Dim optDM As MsgBoxResult
         Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
-        Dim FWRaoPart1 As Double, FWRatioPartB As Double, BevelTCR() As Double
+        Dim FWLimitCone As Double, FWLimitModule As Double, BevelTCR() As Double
         Dim iSValue As Integer, index As Integer, Dum As Double
 
         ' With DBG on, the debug log is opened for appending and stamped with the start date.
@@ -319,12 +319,12 @@ Partial Public Class frmGearLife
                 ' A non-positive entry takes that smaller value. Warnings appear only beyond 5%
                 ' over either limit. For example, A=100 and m=4 give limits of 30 and 40, so 30 is
                 ' the default and 31.5 is the first width that warns.
-                FWRaoPart1 = 0.3 * PGParms.ConeDist
-                FWRatioPartB = 10 * PGParms.mn_Module
-                If PGParms.b <= 0 Then PGParms.b = Min(FWRaoPart1, FWRatioPartB)
+                FWLimitCone = 0.3 * PGParms.ConeDist
+                FWLimitModule = 10 * PGParms.mn_Module
+                If PGParms.b <= 0 Then PGParms.b = Min(FWLimitCone, FWLimitModule)
                 Coptemp = ""
-                If PGParms.b > 1.05 * FWRaoPart1 Then Coptemp = "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 30% of cone distance " & vbCrLf & "Largest value allowed is " & Format(FWRaoPart1 / AtoUnit, "0.000") & "mm" & vbCrLf
-                If PGParms.b > 1.05 * FWRatioPartB Then Coptemp = Coptemp & "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 10 times module " & vbCrLf & "Largest value allowed is " & Format(FWRatioPartB / AtoUnit, "0.000") & "mm" & vbCrLf
+                If PGParms.b > 1.05 * FWLimitCone Then Coptemp = "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 30% of cone distance " & vbCrLf & "Largest value allowed is " & Format(FWLimitCone / AtoUnit, "0.000") & "mm" & vbCrLf
+                If PGParms.b > 1.05 * FWLimitModule Then Coptemp = Coptemp & "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 10 times module " & vbCrLf & "Largest value allowed is " & Format(FWLimitModule / AtoUnit, "0.000") & "mm" & vbCrLf
                 If Coptemp.Length > 0 Then
                     optDM = msgboxa(Coptemp & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
