@@ -23,7 +23,7 @@ Partial Public Class frmGearLife
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
         Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
         Dim Temp3 As String, Temp4 As String, Temp5 As String
-        Dim FactorForce As Double, PvIU As Double, PgtVal As Double, BD As String
+        Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
@@ -1047,13 +1047,13 @@ Partial Public Class frmGearLife
                     ' example, 1000 rpm with 20/60 teeth gives 333.3 rpm, so the gear carries
                     ' three times the pinion torque for the same power.
                     G2 = Min(PvTorque(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                    PgtVal = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
+                    ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
                     ' The gear pitch diameter is dw1/Ratio. Because both torque and diameter scale
                     ' by the tooth ratio, the gear force equals the pinion force whenever the two
                     ' capacities are equal.
-                    PvIU = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                    ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
                     Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, Temp5).PadLeft(9).PadRight(12) & Format(G2, Temp5).PadLeft(10).PadRight(15)
-                    Atext = Atext & Format(PgtVal, Temp3).PadLeft(9).PadRight(15) & Format(PvIU, Temp3).PadLeft(9)
+                    Atext = Atext & Format(ForcePinion, Temp3).PadLeft(9).PadRight(15) & Format(ForceGear, Temp3).PadLeft(9)
                     PrintLine(PrintFileNr, Atext)
                 Next
             Else
@@ -1067,10 +1067,10 @@ Partial Public Class frmGearLife
                 ' without the pitting limit.
                 G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * Torque
                 G2 = StaticBend(1) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                PgtVal = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
-                PvIU = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
+                ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
                 Atext = "Static".PadLeft(7).PadRight(12) & Format(G1, "#,##0").PadLeft(9).PadRight(12) & Format(G2, "#,##0").PadLeft(10).PadRight(15)
-                Atext = Atext & Format(PgtVal, "#,##0").PadLeft(9).PadRight(15) & Format(PvIU, "#,##0").PadLeft(9)
+                Atext = Atext & Format(ForcePinion, "#,##0").PadLeft(9).PadRight(15) & Format(ForceGear, "#,##0").PadLeft(9)
                 PrintLine(PrintFileNr, Atext)
             End If
 
