@@ -24,7 +24,7 @@ Partial Public Class frmGearLife
         ' Each switch rounds values to the shown decimals. A 1.25 mm cutter tip radius becomes
         ' 0.0492 in and returns as 1.250 mm, but 1.2345 mm returns as 1.234.
         Dim Cf_in As Double = 1 / 25.4
-        Dim Cf_lbf = 1.34102209
+        Dim Cf_hp = 1.34102209
         Dim FormatF, FormatI As String
 
         FormatI = "#,##0.0##" : FormatF = "0.0###"
@@ -34,7 +34,7 @@ Partial Public Class frmGearLife
         txtCutterTipRadGear.Text = Format(Value(txtCutterTipRadGear.Text, "") * Cf_in, "0.####")
         txtToothThinning.Text = Format(Value(txtToothThinning.Text, "") * Cf_in, "0.####")
         ' Multiplying by 1.34102209 turns kW into hp: 10 kW shows as 13.41.
-        txtPower.Text = Format(Value(txtPower.Text, "") * Cf_lbf, "0.###")
+        txtPower.Text = Format(Value(txtPower.Text, "") * Cf_hp, "0.###")
 
         ConvertMaterialPropertiesPinion()
         ConvertMaterialPropertiesGear()
