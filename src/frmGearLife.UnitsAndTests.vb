@@ -265,7 +265,7 @@ Partial Public Class frmGearLife
         ProjectParameters.SuppressPrint = True
 
         Dim SZ, J, A As Integer, F As Boolean, HA_Temp, PA, PA2, Tk As Double
-        Dim U(), ZoneFactorNumber() As Double, ZoneFactorDenom(), LeverageNumber(), Pinz() As Integer
+        Dim U(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
 
         rbModule.Checked = True : txtModule.Text = "1" : rbExternal.Checked = True : txtSpeed.Text = "1000" : txtPower.Text = "0.01"
         cmbMaterialPinion.SelectedIndex = 1 : cmbMaterialGear.SelectedIndex = 1 : rbExternal.Checked = True
@@ -275,23 +275,23 @@ Partial Public Class frmGearLife
         PGParms.mn_Module = Val(txtModule.Text) : mn = PGParms.mn_Module
         F = True
         txtToothThinning.Text = Format(0.048 * mn, "0.####")
-        ZoneFactorNumber = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
+        PressureAngleSteps = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20,
         25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25}
 
-        ZoneFactorDenom = New Integer() {35, 24, 21, 35, 24, 21, 35, 24, 17, 35, 24, 17, 35, 21, 17,
+        MinPinionTeeth = New Integer() {35, 24, 21, 35, 24, 21, 35, 24, 17, 35, 24, 17, 35, 21, 17,
         24, 21, 14, 24, 17, 12, 21, 17, 14, 21, 14, 14, 21, 14, 12, 17, 14, 12, 17, 12, 12,
         14, 12, 12, 14, 12, 12, 14, 12, 21, 14, 12, 21, 14, 12, 21, 14, 12, 17, 12, 12,
         17, 12, 12, 14, 12, 12, 12}
 
         ' U (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
-        ' pressure angle, or A falls out of step with ZoneFactorNumber and ZoneFactorDenom. U
+        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. U
         ' starts with two zeros, so the spur case runs twice, each time with its own
-        ' ZoneFactorDenom minimum.
+        ' MinPinionTeeth minimum.
         U = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
 
-        LeverageNumber = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
+        PinionTeeth = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Pinz = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Dim ProfileShift() As Double = New Double() {0.0, 0.25, 0.5}
 
@@ -302,14 +302,14 @@ Partial Public Class frmGearLife
                "Gt".PadLeft(4) + "ZI".PadLeft(8) + "YJ".PadLeft(8) + "YJ".PadLeft(8)
         PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
-        SZ = ZoneFactorDenom.GetUpperBound(0) : J = ZoneFactorNumber.GetUpperBound(0)
+        SZ = MinPinionTeeth.GetUpperBound(0) : J = PressureAngleSteps.GetUpperBound(0)
         A = 0 : ProjectParameters.Dstr = "Page " + Format(20.0 + A / 2.0, "0") : PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
         ' Each pass of this loop advances A by 21 (7 helix angles times 3 profile shifts), so only
         ' the first three passes run, starting at A = 0, 21 and 42. The guard below skips the
-        ' rest, which is why ZoneFactorNumber repeats each pressure angle 21 times.
-        For K As Integer = 0 To ZoneFactorNumber.GetUpperBound(0)
-            If A <= ZoneFactorDenom.GetUpperBound(0) Then
-                PA = ZoneFactorNumber(A)
+        ' rest, which is why PressureAngleSteps repeats each pressure angle 21 times.
+        For K As Integer = 0 To PressureAngleSteps.GetUpperBound(0)
+            If A <= MinPinionTeeth.GetUpperBound(0) Then
+                PA = PressureAngleSteps(A)
                 txtPressureAngleDeg.Text = Format(PA, "0.0") : PA2 = PA
                 ' Cutter tip radius by pressure angle, with module 5: 14.5 deg gives 0.785, 20 deg
                 ' gives 1.25, 25 deg gives 1.35.
@@ -340,16 +340,16 @@ Partial Public Class frmGearLife
                         ' The gear shift is the negative of the pinion shift, so their sum stays
                         ' zero.
                         txtProfileShiftGear.Text = Format(-ProfileShift(P), "0.0#")
-                        For Z As Integer = 0 To LeverageNumber.GetUpperBound(0)
-                            txtNrOfTeethPinion.Text = Format(LeverageNumber(Z), "0")
-                            If A <= ZoneFactorDenom.GetUpperBound(0) Then
+                        For Z As Integer = 0 To PinionTeeth.GetUpperBound(0)
+                            txtNrOfTeethPinion.Text = Format(PinionTeeth(Z), "0")
+                            If A <= MinPinionTeeth.GetUpperBound(0) Then
                                 For G As Integer = 0 To Pinz.GetUpperBound(0)
                                     txtNrOfTeethGear.Text = Format(Pinz(G), "0")
-                                    ' ZoneFactorDenom(A) is the smallest pinion tooth count for
-                                    ' this pressure angle, helix and shift block. LeverageNumber
+                                    ' MinPinionTeeth(A) is the smallest pinion tooth count for
+                                    ' this pressure angle, helix and shift block. PinionTeeth
                                     ' and Pinz hold the same counts, so the second test keeps only
                                     ' pairs whose gear has at least as many teeth as the pinion.
-                                    If LeverageNumber(Z) >= ZoneFactorDenom(A) And LeverageNumber(G) >= Pinz(Z) Then
+                                    If PinionTeeth(Z) >= MinPinionTeeth(A) And PinionTeeth(G) >= Pinz(Z) Then
                                         Call btnCalculate_Click(Nothing, Nothing)
                                         ProjectParameters.Dstr = Format(PGParms.alpha_N, "0.0").PadLeft(4).PadRight(5) +
                                            Format(PGParms.beta, "0.##").PadLeft(4).PadRight(5) +
