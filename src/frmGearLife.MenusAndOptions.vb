@@ -40,7 +40,7 @@ Partial Public Class frmGearLife
             PGParms.ShaftAngle = Val(txtShaftAngDeg.Text)
             ' The shaft angle is kept in radians here, and converted back to degrees with 180/pi
             ' for printing.
-            Shaftangle = Val(txtShaftAngDeg.Text) * 0.017453292519943295
+            Shaftangle = Val(txtShaftAngDeg.Text) * DegToRad
 
             ' A start line and the shaft angle are written once per shaft angle, before its inner
             ' loops.
@@ -48,7 +48,7 @@ Partial Public Class frmGearLife
 
             PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
-            ProjectParameters.Dstr = "Shaft Angle " & Format(Shaftangle * 57.29577951308232, "0.##")
+            ProjectParameters.Dstr = "Shaft Angle " & Format(Shaftangle * RadToDeg, "0.##")
 
             PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
@@ -106,9 +106,9 @@ Partial Public Class frmGearLife
                             ' BevelGearAngle's result is multiplied by pi/180, so it is treated as
                             ' degrees. The second angle is the shaft angle minus the first, so the
                             ' two always add up to the shaft angle.
-                            Gammas(0) = BevelGearSubs.BevelGearAngle(PGParms.ShaftAngle, Ratio) * 0.017453292519943295
+                            Gammas(0) = BevelGearSubs.BevelGearAngle(PGParms.ShaftAngle, Ratio) * DegToRad
 
-                            Gammas(1) = PGParms.ShaftAngle * 0.017453292519943295 - Gammas(0)
+                            Gammas(1) = PGParms.ShaftAngle * DegToRad - Gammas(0)
 
                             ' Rows are written only when the gear has at least as many teeth as
                             ' the pinion and the second pitch angle is below 1.5706217938696971
@@ -135,7 +135,7 @@ Partial Public Class frmGearLife
 
                                 txtFaceWidth.Text = Format(Fw, "0.###")
 
-                                If Shaftangle * 57.29577951308232 = 120 And PGParms.Z1 = 15 And PGParms.Z2 = 30 Then
+                                If Shaftangle * RadToDeg = 120 And PGParms.Z1 = 15 And PGParms.Z2 = 30 Then
                                     Shaftangle = Shaftangle
                                 End If
 
@@ -157,8 +157,8 @@ Partial Public Class frmGearLife
                                                     Format(Testfactors.YJ(0), "0.000").PadLeft(6).PadRight(9) &
                                                         Format(Testfactors.YJ(1), "0.000").PadLeft(5).PadRight(9) &
                                                             Format(PGParms.ShaftAngle, "0.#").PadLeft(5).PadRight(9) &
-                                                                Format(Gammas(0) * 57.29577951308232, "0.#").PadLeft(5).PadRight(9) &
-                                                                    Format(Gammas(1) * 57.29577951308232, "0.#").PadLeft(5).PadRight(9) &
+                                                                Format(Gammas(0) * RadToDeg, "0.#").PadLeft(5).PadRight(9) &
+                                                                    Format(Gammas(1) * RadToDeg, "0.#").PadLeft(5).PadRight(9) &
                                                                             Format(PGParms.ConeDist, "0.#").PadLeft(5).PadRight(9) &
                                                                                 Format(Fw, "0.#").PadLeft(5).PadRight(9)
 
