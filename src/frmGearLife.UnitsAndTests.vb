@@ -24,7 +24,7 @@ Partial Public Class frmGearLife
         ' Each switch rounds values to the shown decimals. A 1.25 mm cutter tip radius becomes
         ' 0.0492 in and returns as 1.250 mm, but 1.2345 mm returns as 1.234.
         Dim Cf_in As Double = 1 / 25.4
-        Dim Cf_hp = 1.34102209
+        Dim Cf_hp = PowerConst
         Dim FormatF, FormatI As String
 
         FormatI = "#,##0.0##" : FormatF = "0.0###"
@@ -53,7 +53,7 @@ Partial Public Class frmGearLife
         lblElasticModulusG.Text = "Modulus of Elasticity [N/mm^2]"
 
         Dim Cf_mm As Double = 25.4
-        Dim Cf_kW = 1 / 1.34102209
+        Dim Cf_kW = 1 / PowerConst
         Dim FormatF, FormatI As String
 
         FormatI = "#,##0.0##" : FormatF = "0.0##"
@@ -63,7 +63,7 @@ Partial Public Class frmGearLife
         txtCutterTipRadGear.Text = Format(Value(txtCutterTipRadGear.Text, "") * Cf_mm, "0.000")
         txtToothThinning.Text = Format(Value(txtToothThinning.Text, "") * Cf_mm, "0.000")
         ' Dividing by the same factor reverses the hp conversion: 13.41 hp comes back as 10.
-        txtPower.Text = Format(Value(txtPower.Text, "") / 1.34102209, "0.###")
+        txtPower.Text = Format(Value(txtPower.Text, "") / PowerConst, "0.###")
 
         ConvertMaterialPropertiesPinion()
         ConvertMaterialPropertiesGear()
@@ -85,7 +85,7 @@ Partial Public Class frmGearLife
         ' With dw1 in mm and omega1 in rpm, this is pi * d[in] * rpm / 12 in ft/min. A zero Vp
         ' with nonzero power makes Temp infinite, and the cap at 16 below then turns that into n =
         ' 16.
-        Wt = PGParms.P * 1.34102209 : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
+        Wt = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
         Jpinch = Zp
         Dim C2s, Cp As Double
 
