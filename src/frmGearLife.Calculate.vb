@@ -773,7 +773,7 @@ Partial Public Class frmGearLife
                 FactorForce = 1 : Torque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
             Else
                 DimRad = 0.03937007874015748 : LengthUnit = " in"
-                FactorHertz = 145.038 : HertzU = " Lbf/in^2"
+                FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
                 SigmaT = 12.043 : StressU = "(Lbf/in^2)^0.5"
 
                 Units = 1.341022 : unittxt = " HP"

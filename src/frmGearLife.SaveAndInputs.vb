@@ -285,7 +285,7 @@ Partial Public Class frmGearLife
                 ' There are 145.038 psi per MPa. Yield, bending and contact strengths are scaled
                 ' by this factor; hardness and Poisson's ratio carry no stress unit and are never
                 ' scaled.
-                Factor = 145.038
+                Factor = StressMultInch
                 ' Converts the modulus from MPa to psi in two steps. ElasIn is an Integer, so the
                 ' first product is rounded to a whole number and the shown value is a multiple of
                 ' 100,000 psi. For example, 206,000 × 0.00145038 = 298.78, which is stored as 299
@@ -335,7 +335,7 @@ Partial Public Class frmGearLife
             txtPoissonsGear.Text = ""
         Else
             If rbEnglish.Checked Then
-                Factor = 145.038
+                Factor = StressMultInch
                 ' This is the same two-step conversion as for the pinion. The Integer rounds the
                 ' modulus to the nearest 100,000 psi before it is scaled up.
                 ElasIn = ProjectParameters.MaterialData(Index).Elastic * 0.00145038
