@@ -169,10 +169,10 @@ Partial Public Class frmGearLife
             ' The minimum pinion tooth count is 8 for cylindrical gears and 12 for bevel gears.
             ' Fewer teeth only warn.
             Select Case GearType
-                Case 1 : Lowerlimit = 8 'SpurGear
-                Case 2 : Lowerlimit = 8 'HelicalGear
-                Case 3 : Lowerlimit = 12 'BevelGear
-                Case 4 : Lowerlimit = 12 'SpiralBevelGear
+                Case 1 : Lowerlimit = MinPinionTeethCyl 'SpurGear
+                Case 2 : Lowerlimit = MinPinionTeethCyl 'HelicalGear
+                Case 3 : Lowerlimit = MinPinionTeethBevel 'BevelGear
+                Case 4 : Lowerlimit = MinPinionTeethSBev 'SpiralBevelGear
             End Select
 
             PGParms.Z1 = Value(txtNrOfTeethPinion.Text, "Pinion teeth")
