@@ -626,9 +626,9 @@ Partial Public Class frmGearLife
             ' The torque unit matters only for English output: 1 selects in·lbf and 2 selects
             ' ft·lbf.
             If InLbfToolStripMenuItem.Checked Then
-                TorqueUnitUsed = 1
+                TorqueUnitUsed = InLbf
             Else
-                TorqueUnitUsed = 2
+                TorqueUnitUsed = FtLbf
             End If
             ' Each result array is indexed by life row 0 to 4 and member, where 0 is the pinion
             ' and 1 is the gear. Capacities are powers in kW.
@@ -778,7 +778,7 @@ Partial Public Class frmGearLife
 
                 Units = 1.341022 : unittxt = " HP"
                 FactorForce = 0.224809
-                If TorqueUnitUsed = 1 Then
+                If TorqueUnitUsed = InLbf Then
                     Torque = 8.850746 : BV = "[In Lbf]"
                 Else
                     Torque = 0.7375621666666666 : BV = "[Ft Lbf]"
