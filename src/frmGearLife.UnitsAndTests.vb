@@ -161,15 +161,15 @@ Partial Public Class frmGearLife
     End Sub
     Private Sub txtModule_TextChanged(sender As Object, e As EventArgs) Handles txtModule.TextChanged
         Dim S As String
-        Dim Value_Renamed As Double
+        Dim ModuleValue As Double
         ' The mirrored write into txtDP only comes back to txtModule when rbDP is checked, so with
         ' rbModule checked the two handlers cannot feed each other. Example: module 2 gives DP
         ' 25.4 / 2 = 12.7.
         If rbModule.Checked Then
             S = ""
-            Value_Renamed = Value(txtModule.Text, S)
-            If Value_Renamed > 0.0# Then
-                txtDP.Text = Format(25.4 / Value_Renamed, "0.####")
+            ModuleValue = Value(txtModule.Text, S)
+            If ModuleValue > 0.0# Then
+                txtDP.Text = Format(25.4 / ModuleValue, "0.####")
             Else
                 txtDP.Text = ""
             End If
@@ -177,13 +177,13 @@ Partial Public Class frmGearLife
     End Sub
     Private Sub txtDP_TextChanged(sender As Object, e As EventArgs) Handles txtDP.TextChanged
         Dim S As String
-        Dim Value_Renamed As Double
+        Dim DPValue As Double
         ' Same guard as the module handler, in reverse: DP 12.7 gives module 2.
         If rbDP.Checked Then
             S = ""
-            Value_Renamed = Value(txtDP.Text, S)
-            If Value_Renamed > 0.0# Then
-                txtModule.Text = Format(25.4 / Value_Renamed, "0.####")
+            DPValue = Value(txtDP.Text, S)
+            If DPValue > 0.0# Then
+                txtModule.Text = Format(25.4 / DPValue, "0.####")
             Else
                 txtModule.Text = ""
             End If
