@@ -145,7 +145,6 @@ Partial Public Class frmGearLife
             ReadSavedData(fileinputnumber, ReversionFileDataInput)
             FileClose(fileinputnumber)
 
-            Dim NoSender As Object = Nothing
             X = Nothing ' most code ignore EventArgs
             ' The calculation id is set before calculating, so the report carries the regression
             ' run id.
