@@ -22,7 +22,7 @@ Partial Public Class frmGearLife
         Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
         Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
-        Dim Temp3 As String, Temp4 As String, Temp5 As String
+        Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
         Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
@@ -998,26 +998,26 @@ Partial Public Class frmGearLife
             PrintLine(PrintFileNr, Atext)
             ' One number format is chosen from the first row's pinion pitting value and used for
             ' every capacity cell.
-            If Units * PvTorque(0, 0) >= 100 Then Temp4 = "#,##0" _
-                Else If Units * PvTorque(0, 0) >= 10 Then Temp4 = "0.0" _
-                    Else If Units * PvTorque(0, 0) >= 1 Then Temp4 = "0.00" _
-                        Else If Units * PvTorque(0, 0) >= 0.1 Then Temp4 = "0.000" Else Temp4 = "0.0000"
+            If Units * PvTorque(0, 0) >= 100 Then CapacityFormat = "#,##0" _
+                Else If Units * PvTorque(0, 0) >= 10 Then CapacityFormat = "0.0" _
+                    Else If Units * PvTorque(0, 0) >= 1 Then CapacityFormat = "0.00" _
+                        Else If Units * PvTorque(0, 0) >= 0.1 Then CapacityFormat = "0.000" Else CapacityFormat = "0.0000"
 
             For index = 0 To 4
                 Atext = Format(Hours(index), "#,##0").PadLeft(7)
                 ' A non-positive pitting capacity prints as "*".
-                If PvTorque(index, 0) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 0), Temp4).PadLeft(14) _
+                If PvTorque(index, 0) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 0), CapacityFormat).PadLeft(14) _
                     Else Atext = Atext & "*".PadLeft(13).PadRight(14)
 
-                Atext = Atext & Format(Units * GearBendPower(index, 0), Temp4).PadLeft(14)
-                If PvTorque(index, 1) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 1), Temp4).PadLeft(14) _
+                Atext = Atext & Format(Units * GearBendPower(index, 0), CapacityFormat).PadLeft(14)
+                If PvTorque(index, 1) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 1), CapacityFormat).PadLeft(14) _
                     Else Atext = Atext & "*".PadLeft(13).PadRight(14)
-                Atext = Atext & Format(Units * GearBendPower(index, 1), Temp4).PadLeft(14)
+                Atext = Atext & Format(Units * GearBendPower(index, 1), CapacityFormat).PadLeft(14)
 
                 PrintLine(PrintFileNr, Atext)
             Next
             If Bending Then
-                Atext = """Static""".PadLeft(7).PadRight(12) & " ".PadLeft(9).PadRight(15) & Format(Units * StaticBend(0), Temp4).PadLeft(8).PadRight(14) & " ".PadLeft(8).PadRight(13) & Format(Units * StaticBend(1), Temp4).PadLeft(9)
+                Atext = """Static""".PadLeft(7).PadRight(12) & " ".PadLeft(9).PadRight(15) & Format(Units * StaticBend(0), CapacityFormat).PadLeft(8).PadRight(14) & " ".PadLeft(8).PadRight(13) & Format(Units * StaticBend(1), CapacityFormat).PadLeft(9)
                 PrintLine(PrintFileNr, Atext)
             End If
             PrintLine(PrintFileNr)
@@ -1030,13 +1030,13 @@ Partial Public Class frmGearLife
             ' 9549.297. The smaller of pitting and bending capacity governs. For example, 10 kW at
             ' 1000 rpm gives 95.49 N·m, and Torque then converts that to the chosen output unit.
             BPvTorque = Min(PvTorque(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * Torque
-            If BPvTorque >= 100 Then Temp5 = "#,##0" Else If BPvTorque >= 10 Then Temp5 = "0.0" Else If BPvTorque >= 1 Then Temp5 = "0.00" Else If BPvTorque >= 0.1 Then Temp5 = "0.000" Else Temp5 = "0.0000"
+            If BPvTorque >= 100 Then TorqueFormat = "#,##0" Else If BPvTorque >= 10 Then TorqueFormat = "0.0" Else If BPvTorque >= 1 Then TorqueFormat = "0.00" Else If BPvTorque >= 0.1 Then TorqueFormat = "0.000" Else TorqueFormat = "0.0000"
             ' Tangential force is torque over the pitch radius in metres, with dw1 in mm, so 2000
             ' turns the diameter into a radius in metres. Dividing by Torque undoes the torque
             ' unit before FactorForce is applied. For example, 95.49 N·m on a 40 mm diameter gives
             ' 95.49/0.02 = 4774.6 N.
             BPvTorque = BPvTorque / (PGParms.dw1 / 2000) * FactorForce / Torque
-            If BPvTorque >= 100 Then Temp3 = "#,##0" Else If BPvTorque > 10 Then Temp3 = "0.0" Else If BPvTorque >= 1 Then Temp3 = "0.00" Else If BPvTorque >= 0.1 Then Temp3 = "0.000" Else Temp3 = "0.0000"
+            If BPvTorque >= 100 Then ForceFormat = "#,##0" Else If BPvTorque > 10 Then ForceFormat = "0.0" Else If BPvTorque >= 1 Then ForceFormat = "0.00" Else If BPvTorque >= 0.1 Then ForceFormat = "0.000" Else ForceFormat = "0.0000"
             ' The table is printed only when the governing force for the longest life is positive.
             ' Otherwise the note below explains the "*" entries in the capacity table.
             If BPvTorque > 0 Then
@@ -1052,8 +1052,8 @@ Partial Public Class frmGearLife
                     ' by the tooth ratio, the gear force equals the pinion force whenever the two
                     ' capacities are equal.
                     ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
-                    Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, Temp5).PadLeft(9).PadRight(12) & Format(G2, Temp5).PadLeft(10).PadRight(15)
-                    Atext = Atext & Format(ForcePinion, Temp3).PadLeft(9).PadRight(15) & Format(ForceGear, Temp3).PadLeft(9)
+                    Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, TorqueFormat).PadLeft(9).PadRight(12) & Format(G2, TorqueFormat).PadLeft(10).PadRight(15)
+                    Atext = Atext & Format(ForcePinion, ForceFormat).PadLeft(9).PadRight(15) & Format(ForceGear, ForceFormat).PadLeft(9)
                     PrintLine(PrintFileNr, Atext)
                 Next
             Else
