@@ -7,7 +7,7 @@ Partial Public Class frmGearLife
         Dim VersionText As String = "InputDataForGearAnalysis " + ProjectParameters.ReleaseVersion
         Dim I As Integer
 
-        Dim ChkEndMill As Boolean = False
+        Dim Placeholder As Boolean = False
         Dim ciFileHand As Integer
         ciFileHand = FreeFile()
         ' OpenMode.Output creates the file or overwrites it, so nothing from an earlier save is
@@ -41,9 +41,9 @@ Partial Public Class frmGearLife
         WriteLine(ciFileHand, rbModuleDP.Checked)
         WriteLine(ciFileHand, rbConeDist.Checked)
         WriteLine(ciFileHand, chkStdTipRad.Checked)
-        ' ChkEndMill is always False. This write and the two after txtPower only hold their record
+        ' Placeholder is always False. This write and the two after txtPower only hold their record
         ' positions.
-        WriteLine(ciFileHand, ChkEndMill)
+        WriteLine(ciFileHand, Placeholder)
 
         ' The index is saved, not the text, so reordering a material list changes what a saved
         ' file restores. If nothing is chosen, -1 is saved.
@@ -74,8 +74,8 @@ Partial Public Class frmGearLife
         WriteLine(ciFileHand, txtPressureAngleDeg.Text)
 
         WriteLine(ciFileHand, txtPower.Text)
-        WriteLine(ciFileHand, ChkEndMill)
-        WriteLine(ciFileHand, ChkEndMill)
+        WriteLine(ciFileHand, Placeholder)
+        WriteLine(ciFileHand, Placeholder)
         WriteLine(ciFileHand, txtServiceFactorBend.Text)
 
 
