@@ -14,7 +14,7 @@ Partial Public Class frmGearLife
         PGParms = New ProjectParameters.GearDesc
         Testfactors = New AGMAFactors
         Dim Qv As Integer, Bending As Boolean
-        Dim Coptemp As String = ""
+        Dim FWWarning As String = ""
         Dim HoursEntered As Double, L As Integer
         Dim Material(1) As ProjectParameters.GearMaterial
         Dim Nr_pts As Integer = 0
@@ -322,11 +322,11 @@ Partial Public Class frmGearLife
                 FWLimitCone = 0.3 * PGParms.ConeDist
                 FWLimitModule = 10 * PGParms.mn_Module
                 If PGParms.b <= 0 Then PGParms.b = Min(FWLimitCone, FWLimitModule)
-                Coptemp = ""
-                If PGParms.b > 1.05 * FWLimitCone Then Coptemp = "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 30% of cone distance " & vbCrLf & "Largest value allowed is " & Format(FWLimitCone / AtoUnit, "0.000") & "mm" & vbCrLf
-                If PGParms.b > 1.05 * FWLimitModule Then Coptemp = Coptemp & "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 10 times module " & vbCrLf & "Largest value allowed is " & Format(FWLimitModule / AtoUnit, "0.000") & "mm" & vbCrLf
-                If Coptemp.Length > 0 Then
-                    optDM = msgboxa(Coptemp & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
+                FWWarning = ""
+                If PGParms.b > 1.05 * FWLimitCone Then FWWarning = "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 30% of cone distance " & vbCrLf & "Largest value allowed is " & Format(FWLimitCone / AtoUnit, "0.000") & "mm" & vbCrLf
+                If PGParms.b > 1.05 * FWLimitModule Then FWWarning = FWWarning & "Face width " & Format(PGParms.b / AtoUnit, "0.000") & "mm exceeds 10 times module " & vbCrLf & "Largest value allowed is " & Format(FWLimitModule / AtoUnit, "0.000") & "mm" & vbCrLf
+                If FWWarning.Length > 0 Then
+                    optDM = msgboxa(FWWarning & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
                     Okay = True
                 End If
