@@ -262,11 +262,11 @@ Partial Public Class frmGearLife
             GoTo exitHere
         End If
 
-        Dim Spath = ""
-        Input(fic, Spath)
+        Dim FirstField = ""
+        Input(fic, FirstField)
         ' The first field must contain "InputDataForGearAnalysis", compared without regard to
         ' case. Otherwise the file is rejected.
-        Dim Ipos = InStr(Spath, "InputDataForGearAnalysis", CompareMethod.Text)
+        Dim Ipos = InStr(FirstField, "InputDataForGearAnalysis", CompareMethod.Text)
         If Ipos <= 0 Then
             SharedSubroutines.msgboxA("SampeFile has been corrupted" & vbCrLf &
             "It cannot be opened",
