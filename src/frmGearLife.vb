@@ -88,6 +88,6 @@ Partial Public Class frmGearLife
     ''' a label built from them before they are set shows no unit text and raises no error.
     ''' </summary>
     Private TorqueUnit As String
-    Private TorqueUnitLable As String
+    Private TorqueUnitLabel As String
 
 End Class
