@@ -34,7 +34,7 @@ Partial Public Class frmGearLife
         Dim optDM As MsgBoxResult
         Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
         Dim FWLimitCone As Double, FWLimitModule As Double, BevelTCR() As Double
-        Dim iSValue As Integer, index As Integer, Dum As Double
+        Dim iSValue As Integer, index As Integer, RefPitchDia As Double
 
         ' With DBG on, the debug log is opened for appending and stamped with the start date.
         If DBG Then FileDebug = FreeFile()
@@ -886,9 +886,9 @@ Partial Public Class frmGearLife
                 ' The reference pinion diameter is Z1·m/cos β. For example, 20 teeth at m=2 with a
                 ' 30° helix gives 46.19 mm. The operating value is added when it differs by more
                 ' than 0.001 mm.
-                Dum = PGParms.Z1 * PGParms.mn_Module / Cos(PGParms.beta * (PI / 180)) : Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(Dum * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
-                If Abs(PGParms.dw1 - Dum) > 0.001 Then
+                RefPitchDia = PGParms.Z1 * PGParms.mn_Module / Cos(PGParms.beta * (PI / 180)) : Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
+                Atext = Atext & Format(RefPitchDia * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                If Abs(PGParms.dw1 - RefPitchDia) > 0.001 Then
                     Atext = "Pinion Pitch Diameter - Operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                     Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 End If
