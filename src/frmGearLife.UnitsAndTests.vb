@@ -24,7 +24,7 @@ Partial Public Class frmGearLife
         ' Each switch rounds values to the shown decimals. A 1.25 mm cutter tip radius becomes
         ' 0.0492 in and returns as 1.250 mm, but 1.2345 mm returns as 1.234.
         Dim Cf_in As Double = 1 / 25.4
-        Dim Cf_lbf = 1.34102209
+        Dim Cf_hp = PowerConst
         Dim FormatF, FormatI As String
 
         FormatI = "#,##0.0##" : FormatF = "0.0###"
@@ -34,7 +34,7 @@ Partial Public Class frmGearLife
         txtCutterTipRadGear.Text = Format(Value(txtCutterTipRadGear.Text, "") * Cf_in, "0.####")
         txtToothThinning.Text = Format(Value(txtToothThinning.Text, "") * Cf_in, "0.####")
         ' Multiplying by 1.34102209 turns kW into hp: 10 kW shows as 13.41.
-        txtPower.Text = Format(Value(txtPower.Text, "") * Cf_lbf, "0.###")
+        txtPower.Text = Format(Value(txtPower.Text, "") * Cf_hp, "0.###")
 
         ConvertMaterialPropertiesPinion()
         ConvertMaterialPropertiesGear()
@@ -53,7 +53,7 @@ Partial Public Class frmGearLife
         lblElasticModulusG.Text = "Modulus of Elasticity [N/mm^2]"
 
         Dim Cf_mm As Double = 25.4
-        Dim Cf_kW = 1 / 1.34102209
+        Dim Cf_kW = 1 / PowerConst
         Dim FormatF, FormatI As String
 
         FormatI = "#,##0.0##" : FormatF = "0.0##"
@@ -63,7 +63,7 @@ Partial Public Class frmGearLife
         txtCutterTipRadGear.Text = Format(Value(txtCutterTipRadGear.Text, "") * Cf_mm, "0.000")
         txtToothThinning.Text = Format(Value(txtToothThinning.Text, "") * Cf_mm, "0.000")
         ' Dividing by the same factor reverses the hp conversion: 13.41 hp comes back as 10.
-        txtPower.Text = Format(Value(txtPower.Text, "") / 1.34102209, "0.###")
+        txtPower.Text = Format(Value(txtPower.Text, "") / PowerConst, "0.###")
 
         ConvertMaterialPropertiesPinion()
         ConvertMaterialPropertiesGear()
@@ -85,7 +85,7 @@ Partial Public Class frmGearLife
         ' With dw1 in mm and omega1 in rpm, this is pi * d[in] * rpm / 12 in ft/min. A zero Vp
         ' with nonzero power makes Temp infinite, and the cap at 16 below then turns that into n =
         ' 16.
-        Wt = PGParms.P * 1.34102209 : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
+        Wt = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
         Jpinch = Zp
         Dim C2s, Cp As Double
 
@@ -161,15 +161,15 @@ Partial Public Class frmGearLife
     End Sub
     Private Sub txtModule_TextChanged(sender As Object, e As EventArgs) Handles txtModule.TextChanged
         Dim S As String
-        Dim Value_Renamed As Double
+        Dim ModuleValue As Double
         ' The mirrored write into txtDP only comes back to txtModule when rbDP is checked, so with
         ' rbModule checked the two handlers cannot feed each other. Example: module 2 gives DP
         ' 25.4 / 2 = 12.7.
         If rbModule.Checked Then
             S = ""
-            Value_Renamed = Value(txtModule.Text, S)
-            If Value_Renamed > 0.0# Then
-                txtDP.Text = Format(25.4 / Value_Renamed, "0.####")
+            ModuleValue = Value(txtModule.Text, S)
+            If ModuleValue > 0.0# Then
+                txtDP.Text = Format(25.4 / ModuleValue, "0.####")
             Else
                 txtDP.Text = ""
             End If
@@ -177,20 +177,20 @@ Partial Public Class frmGearLife
     End Sub
     Private Sub txtDP_TextChanged(sender As Object, e As EventArgs) Handles txtDP.TextChanged
         Dim S As String
-        Dim Value_Renamed As Double
+        Dim DPValue As Double
         ' Same guard as the module handler, in reverse: DP 12.7 gives module 2.
         If rbDP.Checked Then
             S = ""
-            Value_Renamed = Value(txtDP.Text, S)
-            If Value_Renamed > 0.0# Then
-                txtModule.Text = Format(25.4 / Value_Renamed, "0.####")
+            DPValue = Value(txtDP.Text, S)
+            If DPValue > 0.0# Then
+                txtModule.Text = Format(25.4 / DPValue, "0.####")
             Else
                 txtModule.Text = ""
             End If
         End If
     End Sub
 
-    Private Sub btmIETest_Click(sender As Object, e As EventArgs) Handles btmIntExtTest.Click
+    Private Sub btmIntExtTest_Click(sender As Object, e As EventArgs) Handles btmIntExtTest.Click
 
         Dim A As Integer, B1 As Double
         Dim FNAME As String
@@ -259,13 +259,13 @@ Partial Public Class frmGearLife
 
     End Sub
 
-    Private Sub btnIJTest_Click(sender As Object, e As EventArgs) Handles btnCylIJTest.Click
+    Private Sub btnCylIJTest_Click(sender As Object, e As EventArgs) Handles btnCylIJTest.Click
 
         ' SuppressPrint stays True for the whole batch and is reset only at the end.
         ProjectParameters.SuppressPrint = True
 
         Dim SZ, J, A As Integer, F As Boolean, HA_Temp, PA, PA2, Tk As Double
-        Dim U(), ZoneFactorNumber() As Double, ZoneFactorDenom(), LeverageNumber(), Pinz() As Integer
+        Dim U(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
 
         rbModule.Checked = True : txtModule.Text = "1" : rbExternal.Checked = True : txtSpeed.Text = "1000" : txtPower.Text = "0.01"
         cmbMaterialPinion.SelectedIndex = 1 : cmbMaterialGear.SelectedIndex = 1 : rbExternal.Checked = True
@@ -275,23 +275,23 @@ Partial Public Class frmGearLife
         PGParms.mn_Module = Val(txtModule.Text) : mn = PGParms.mn_Module
         F = True
         txtToothThinning.Text = Format(0.048 * mn, "0.####")
-        ZoneFactorNumber = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
+        PressureAngleSteps = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20, 20,
         25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25, 25}
 
-        ZoneFactorDenom = New Integer() {35, 24, 21, 35, 24, 21, 35, 24, 17, 35, 24, 17, 35, 21, 17,
+        MinPinionTeeth = New Integer() {35, 24, 21, 35, 24, 21, 35, 24, 17, 35, 24, 17, 35, 21, 17,
         24, 21, 14, 24, 17, 12, 21, 17, 14, 21, 14, 14, 21, 14, 12, 17, 14, 12, 17, 12, 12,
         14, 12, 12, 14, 12, 12, 14, 12, 21, 14, 12, 21, 14, 12, 21, 14, 12, 17, 12, 12,
         17, 12, 12, 14, 12, 12, 12}
 
         ' U (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
-        ' pressure angle, or A falls out of step with ZoneFactorNumber and ZoneFactorDenom. U
+        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. U
         ' starts with two zeros, so the spur case runs twice, each time with its own
-        ' ZoneFactorDenom minimum.
+        ' MinPinionTeeth minimum.
         U = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
 
-        LeverageNumber = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
+        PinionTeeth = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Pinz = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Dim ProfileShift() As Double = New Double() {0.0, 0.25, 0.5}
 
@@ -302,14 +302,14 @@ Partial Public Class frmGearLife
                "Gt".PadLeft(4) + "ZI".PadLeft(8) + "YJ".PadLeft(8) + "YJ".PadLeft(8)
         PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
-        SZ = ZoneFactorDenom.GetUpperBound(0) : J = ZoneFactorNumber.GetUpperBound(0)
+        SZ = MinPinionTeeth.GetUpperBound(0) : J = PressureAngleSteps.GetUpperBound(0)
         A = 0 : ProjectParameters.Dstr = "Page " + Format(20.0 + A / 2.0, "0") : PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
         ' Each pass of this loop advances A by 21 (7 helix angles times 3 profile shifts), so only
         ' the first three passes run, starting at A = 0, 21 and 42. The guard below skips the
-        ' rest, which is why ZoneFactorNumber repeats each pressure angle 21 times.
-        For K As Integer = 0 To ZoneFactorNumber.GetUpperBound(0)
-            If A <= ZoneFactorDenom.GetUpperBound(0) Then
-                PA = ZoneFactorNumber(A)
+        ' rest, which is why PressureAngleSteps repeats each pressure angle 21 times.
+        For K As Integer = 0 To PressureAngleSteps.GetUpperBound(0)
+            If A <= MinPinionTeeth.GetUpperBound(0) Then
+                PA = PressureAngleSteps(A)
                 txtPressureAngleDeg.Text = Format(PA, "0.0") : PA2 = PA
                 ' Cutter tip radius by pressure angle, with module 5: 14.5 deg gives 0.785, 20 deg
                 ' gives 1.25, 25 deg gives 1.35.
@@ -340,16 +340,16 @@ Partial Public Class frmGearLife
                         ' The gear shift is the negative of the pinion shift, so their sum stays
                         ' zero.
                         txtProfileShiftGear.Text = Format(-ProfileShift(P), "0.0#")
-                        For Z As Integer = 0 To LeverageNumber.GetUpperBound(0)
-                            txtNrOfTeethPinion.Text = Format(LeverageNumber(Z), "0")
-                            If A <= ZoneFactorDenom.GetUpperBound(0) Then
+                        For Z As Integer = 0 To PinionTeeth.GetUpperBound(0)
+                            txtNrOfTeethPinion.Text = Format(PinionTeeth(Z), "0")
+                            If A <= MinPinionTeeth.GetUpperBound(0) Then
                                 For G As Integer = 0 To Pinz.GetUpperBound(0)
                                     txtNrOfTeethGear.Text = Format(Pinz(G), "0")
-                                    ' ZoneFactorDenom(A) is the smallest pinion tooth count for
-                                    ' this pressure angle, helix and shift block. LeverageNumber
+                                    ' MinPinionTeeth(A) is the smallest pinion tooth count for
+                                    ' this pressure angle, helix and shift block. PinionTeeth
                                     ' and Pinz hold the same counts, so the second test keeps only
                                     ' pairs whose gear has at least as many teeth as the pinion.
-                                    If LeverageNumber(Z) >= ZoneFactorDenom(A) And LeverageNumber(G) >= Pinz(Z) Then
+                                    If PinionTeeth(Z) >= MinPinionTeeth(A) And PinionTeeth(G) >= Pinz(Z) Then
                                         Call btnCalculate_Click(Nothing, Nothing)
                                         ProjectParameters.Dstr = Format(PGParms.alpha_N, "0.0").PadLeft(4).PadRight(5) +
                                            Format(PGParms.beta, "0.##").PadLeft(4).PadRight(5) +
