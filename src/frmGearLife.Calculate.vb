@@ -13,12 +13,12 @@ Partial Public Class frmGearLife
         ' carries over from a previous run. Hours and the other shared values are not reset here.
         PGParms = New ProjectParameters.GearDesc
         Testfactors = New AGMAFactors
-        Dim Qv As Integer, Bending As Boolean
+        Dim Qv As Integer, Cylindrical As Boolean
         Dim FWWarning As String = ""
         Dim HoursEntered As Double, L As Integer
         Dim Material(1) As ProjectParameters.GearMaterial
         Dim Nr_pts As Integer = 0
-        Dim Okay As Boolean = False
+        Dim InputError As Boolean = False
         Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
         Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
@@ -27,7 +27,7 @@ Partial Public Class frmGearLife
         Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
-        Dim GearBendPower(,) As Double, PvTorque(,) As Double, unittxt As String, StaticBend() As Double
+        Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
         Dim Pname As String, HertzU As String, FactorHertz As Double, Output As Boolean
         Dim BPvTorque As Double, Torque As Double, G2 As Double, G1 As Double
         Dim BV As String, Atext As String, BT As String, BW As Double
@@ -88,7 +88,7 @@ Partial Public Class frmGearLife
             If Material0 < 1 Then
                 optDM = msgboxa("No pinion material selected." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             Else
                 Material(0) = MaterialData(Material0)
             End If
@@ -97,7 +97,7 @@ Partial Public Class frmGearLife
             If Material1 < 1 Then
                 optDM = msgboxa("No gear material selected." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             Else
                 Material(1) = MaterialData(Material1)
             End If
@@ -117,48 +117,48 @@ Partial Public Class frmGearLife
             If PGParms.alpha_N <= 0 Then
                 optDM = msgboxa("Pressure angle must be greater than zero." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             End If
             ' beta is cleared first so spur and bevel pairs are always computed with no helix.
             PGParms.beta = 0
-            ' GearType is 1 for spur, 2 for helical, 3 for bevel and 4 for spiral bevel. Bending
+            ' GearType is 1 for spur, 2 for helical, 3 for bevel and 4 for spiral bevel. Cylindrical
             ' is true only for the cylindrical types 1 and 2, and it selects the cylindrical
             ' branch everywhere below.
             If rbSpur.Checked Then
                 GearType = 1
-                Bending = True
+                Cylindrical = True
             ElseIf rbHelical.Checked Then
                 GearType = 2
-                Bending = True
+                Cylindrical = True
                 PGParms.beta = (Value(txtHelixAngleSec.Text, "Helix Angle Sec") / 60 + Value(txtHelixAngleMin.Text, "Helix Angle Min")) / 60 + Value(txtHelixAngleDeg.Text, "Helix Angle Deg")
                 If PGParms.beta <= 0 Then
                     optDM = msgboxa("Helical selected but no helix angle entered" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
             ElseIf rbBevel.Checked Then
                 GearType = 3
-                Bending = False
+                Cylindrical = False
                 PGParms.ShaftAngle = (Value(txtShaftAngSec.Text, "Shaft Angle Sec") / 60 + Value(txtShaftAngMin.Text, "Shaft Angle Min")) / 60 + Value(txtShaftAngDeg.Text, "Shaft Angle Deg")
                 If PGParms.ShaftAngle <= 0 Then
                     optDM = msgboxa("Bevel selected but no shaft angle entered" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
             ElseIf rbSpiralBevel.Checked Then
                 GearType = 4
-                Bending = False
+                Cylindrical = False
                 PGParms.ShaftAngle = (Value(txtShaftAngSec.Text, "Shaft Angle Sec") / 60 + Value(txtShaftAngMin.Text, "Shaft Angle Min")) / 60 + Value(txtShaftAngDeg.Text, "Shaft Angle Deg")
                 If PGParms.ShaftAngle <= 0 Then
                     optDM = msgboxa("Spiral Bevel selected but no shaft angle entered" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
                 PGParms.SpiralAngle = (Value(txtSpiralAngleSec.Text, "Spiral Angle Sec") / 60 + Value(txtSpiralAngleMin.Text, "Spiral Angle Min")) / 60 + Value(txtSpiralAngleDeg.Text, "Spiral Angle Deg")
                 If PGParms.SpiralAngle < 0 Then
                     optDM = msgboxa("Negative value entered for spiral angle" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
             Else
                 optDM = msgboxa("No mesh type selected", MsgBoxStyle.Critical, "Input check", 0)
@@ -179,7 +179,7 @@ Partial Public Class frmGearLife
             If PGParms.Z1 < Lowerlimit Then
                 optDM = msgboxa("Less than " & Format(Lowerlimit, "0") & " teeth on pinion." & vbCrLf & "Severe undercutting will occur!" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             End If
 
             PGParms.Z2 = Value(txtNrOfTeethGear.Text, "Gear teeth")
@@ -187,7 +187,7 @@ Partial Public Class frmGearLife
             If PGParms.Z2 < PGParms.Z1 Then
                 optDM = msgboxa("Nr. of Gear teeth must be >= nr. pinion teeth." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then txtNrOfTeethGear.Focus() : Exit Sub
-                Okay = True
+                InputError = True
             End If
 
             ' Nr_pts marks the current stage. The error message in the Catch block shows it, so a
@@ -204,7 +204,7 @@ Partial Public Class frmGearLife
             If PGParms.omega1 <= 0 Then
                 optDM = msgboxa("Speed must be greater than 0." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             End If
 
             If rbModule.Checked Then
@@ -212,7 +212,7 @@ Partial Public Class frmGearLife
                 If PGParms.mn_Module <= 0 Then
                     optDM = msgboxa("Module must be greater than zero." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
                 PGParms.mnstub = PGParms.mn_Module
             Else
@@ -220,19 +220,19 @@ Partial Public Class frmGearLife
                 If DP <= 0 Then
                     optDM = msgboxa("Diametral pitch must be greater than zero." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
                 ' Diametral pitch is turned into a module in mm, for example 10 DP gives 2.54 mm.
                 ' A zero stub pitch means the stub pitch equals DP. A stub pitch below DP is
                 ' flagged and mnstub falls back to 25.4/DP.
                 PGParms.mn_Module = 25.4 / DP
-                If Bending Then
+                If Cylindrical Then
                     DPStub = Value(txtDPStub.Text, "Diametral stub pitch")
                     If DPStub = 0 Then DPStub = DP
                     If DPStub < DP Then
                         optDM = msgboxa("If entered, stub pitch must be equal to or greater than Diametral pitch" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
-                        Okay = True
+                        InputError = True
                         PGParms.mnstub = 25.4 / DP
                     Else
                         PGParms.mnstub = 25.4 / DPStub
@@ -250,7 +250,7 @@ Partial Public Class frmGearLife
             ' and PitchAngle(1) is the gear angle, and the two add up to the shaft angle. Both are
             ' printed later in the report.
             ReDim PitchAngle(1)
-            If Bending Then
+            If Cylindrical Then
             Else
                 ShaftAngle = PGParms.ShaftAngle
                 GearRatio = PGParms.Z2 / PGParms.Z1
@@ -268,7 +268,7 @@ Partial Public Class frmGearLife
                     If PGParms.ConeDist <= 0 Then
                         optDM = msgboxa("Cone distance must be greater than zero." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
-                        Okay = True
+                        InputError = True
                     Else
                         ' When a cone distance is given, the module is derived from it and
                         ' replaces the entered one. The value 2·A·sin(γ2) divided by Z2 gives the
@@ -298,17 +298,17 @@ Partial Public Class frmGearLife
             PGParms.b = PGParms.b * AtoUnit
 
 
-            If Bending Then
+            If Cylindrical Then
 
                 If PGParms.b > 1020 Then
                     optDM = msgboxa("Facewidth exceeds range of AGMA standard" & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
 
             Else 'CONE FACEWIDTH OUGHT TO BE COMPATIBLE WITH AGMA STANDARD
 
-                ' Answering Yes here leaves Okay unchanged, so this warning alone never blocks the
+                ' Answering Yes here leaves InputError unchanged, so this warning alone never blocks the
                 ' run.
                 If PGParms.b > 351 Then
                     optDM = msgboxa("Facewidth exceeds range of AGMA standard" & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
@@ -328,7 +328,7 @@ Partial Public Class frmGearLife
                 If FWWarning.Length > 0 Then
                     optDM = msgboxa(FWWarning & vbCrLf & "Results may not be valid" & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                     If optDM = MsgBoxResult.No Then Exit Sub
-                    Okay = True
+                    InputError = True
                 End If
             End If
 
@@ -366,7 +366,7 @@ Partial Public Class frmGearLife
 
             ' Profile shift applies only to cylindrical gears. Bevel pairs are rated with zero
             ' shift.
-            If Bending Then
+            If Cylindrical Then
                 PGParms.ProfileShift1 = Value(txtProfileShiftPinion.Text, "Profile shift Pinion") 'Eq.23.6 Note
                 PGParms.ProfileShift2 = Value(txtProfileShiftGear.Text, "Profile shift Gear") ' Eq. 23.7 Note
             Else
@@ -380,7 +380,7 @@ Partial Public Class frmGearLife
             PGParms.alpha_Pt = Atan(Tan(PGParms.alpha_N * (PI / 180)) / Cos(PGParms.beta * (PI / 180))) * (180 / PI) 'Eq. 6.2
 
 
-            If Bending Then
+            If Cylindrical Then
                 ' This is the standard center distance, m·(Z2 ± Z1)/(2·cos β). Profile shifts in
                 ' module units then move it to the operating value, with the same sign rule as the
                 ' tooth counts. Bevel pairs leave a at 0.
@@ -397,7 +397,7 @@ Partial Public Class frmGearLife
             If PGParms.P <= 0 Then
                 optDM = msgboxa("Power must be greater than 0." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             Else
                 If rbEnglish.Checked Then PGParms.P = PGParms.P * 0.7457
             End If
@@ -410,13 +410,13 @@ Partial Public Class frmGearLife
             If PGParms.CutterTipRadius1 < 0 Then
                 optDM = msgboxa("Cutter tip radius must not be less than 0." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             End If
             ' A zero cylindrical tip radius defaults to 0.25 modules when shaved and 0.2
             ' otherwise. Entries above 0.4 modules are flagged. For example, m=2 gives 0.5 or 0.4
             ' mm with a 0.8 mm limit.
             PGParms.CutterTipRadius1 = PGParms.CutterTipRadius1 * AtoUnit
-            If Bending Then
+            If Cylindrical Then
                 If PGParms.CutterTipRadius1 = 0 Then
                     If PGParms.Shaved1 Then
                         PGParms.CutterTipRadius1 = 0.25 * PGParms.mn_Module
@@ -427,7 +427,7 @@ Partial Public Class frmGearLife
                     If PGParms.CutterTipRadius1 > 0.4 * PGParms.mn_Module Then
                         optDM = msgboxa("Pinion cutter radius too large." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
-                        Okay = True
+                        InputError = True
                     End If
                 End If
             Else
@@ -438,7 +438,7 @@ Partial Public Class frmGearLife
                     If PGParms.CutterTipRadius1 > 0.4 * PGParms.mn_Module Then
                         optDM = msgboxa("Pinion cutter radius too large." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
-                        Okay = True
+                        InputError = True
                     End If
                 End If
             End If
@@ -447,10 +447,10 @@ Partial Public Class frmGearLife
             If PGParms.CutterTipRadius2 < 0 Then
                 optDM = msgboxa("Cutter tip radius must not be less than 0." & vbCrLf & "  Continue checking input input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                 If optDM = MsgBoxResult.No Then Exit Sub
-                Okay = True
+                InputError = True
             End If
             PGParms.CutterTipRadius2 = PGParms.CutterTipRadius2 * AtoUnit
-            If Bending Then
+            If Cylindrical Then
                 If PGParms.CutterTipRadius2 = 0 Then
                     If PGParms.Shaved2 Then
                         PGParms.CutterTipRadius2 = 0.25 * PGParms.mn_Module
@@ -461,7 +461,7 @@ Partial Public Class frmGearLife
                     If PGParms.CutterTipRadius2 > 0.4 * PGParms.mn_Module Then
                         optDM = msgboxa("Gear cutter radius too large." & vbCrLf & "  Continue checking input?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Input Error", 0)
                         If optDM = MsgBoxResult.No Then Exit Sub
-                        Okay = True
+                        InputError = True
                     End If
                 End If
             Else
@@ -475,14 +475,14 @@ Partial Public Class frmGearLife
             End If
             PGParms.ToothThinning = 0
 
-            ' Every "Continue checking input?" prompt answered Yes sets Okay, so the user sees all
+            ' Every "Continue checking input?" prompt answered Yes sets InputError, so the user sees all
             ' remaining input problems in one pass. The run then stops here, before the report
             ' file is opened or any rating is computed.
-            If Okay Then
+            If InputError Then
                 optDM = msgboxa("Correct input errors.", MsgBoxStyle.Critical, "Input Error", 0)
                 Exit Sub
             End If
-            If Bending Then
+            If Cylindrical Then
                 ' The operating pinion pitch diameter is 2a·Z1/(Z2 ± Z1). For example, a=80, Z1=20
                 ' and Z2=60 give 40 mm. For bevel gears dw1 is the outer pitch diameter Z1·m.
                 PGParms.dw1 = 2 * PGParms.a * PGParms.Z1 / (AddendumFactor * PGParms.Z1 + PGParms.Z2) 'Eq. 23.9
@@ -499,7 +499,7 @@ Partial Public Class frmGearLife
             ' afterwards, the partial report is shown and the run ends.
             RadiusError(0) = False : RadiusError(1) = False
             Output = False
-            If Bending Then
+            If Cylindrical Then
                 ThicknessFactorPress = 1 : RTempW = 0
                 If RTempW = 0 Then
                     PGParms.hao = WholeDepthFactorFunction(PGParms.alpha_N)
@@ -559,7 +559,7 @@ Partial Public Class frmGearLife
             ' turning counterclockwise. It is passed to the bevel geometry factor calculation.
             If rbPinSpiralLH.Checked And rbPinRotationCW.Checked Or rbPinSpiralLH.Checked = False And rbPinRotationCW.Checked = False Then HandMatch = True Else HandMatch = False
 
-            ' Material values are read again by the selected index. The Okay check above
+            ' Material values are read again by the selected index. The InputError check above
             ' guarantees both indices are at least 1 by this point.
             PGParms.sigmaFP1 = MaterialData(Material0).Bend * IdlerFactor(0)
             PGParms.sigmaFP2 = MaterialData(Material1).Bend * IdlerFactor(1)
@@ -586,7 +586,7 @@ Partial Public Class frmGearLife
             Nr_pts = 4
 
 
-            If Bending Then 'Compute Factors Bending
+            If Cylindrical Then 'Compute Factors Bending
                 CylGearFact(PGParms, Material, Testfactors)
 
 
@@ -632,17 +632,17 @@ Partial Public Class frmGearLife
             End If
             ' Each result array is indexed by life row 0 to 4 and member, where 0 is the pinion
             ' and 1 is the gear. Capacities are powers in kW.
-            ReDim PvTorque(4, 1)
+            ReDim PittingPower(4, 1)
             ReDim GearBendPower(4, 1) : ReDim StaticBend(1)
 
             Nr_pts = 8
             For iSValue = 0 To 1
                 For index = 0 To Hours.GetUpperBound(0)
-                    If Bending Then 'Compute Pitting Fatigue Power Cylindrical
-                        PvTorque(index, iSValue) = PittFatigPowerCylGr(PGParms, Testfactors, Hours(index), iSValue)
+                    If Cylindrical Then 'Compute Pitting Fatigue Power Cylindrical
+                        PittingPower(index, iSValue) = PittFatigPowerCylGr(PGParms, Testfactors, Hours(index), iSValue)
 
                     Else 'Compute Pitting Fatigue Power Bevel
-                        PvTorque(index, iSValue) = PittFatigPowerBevel(PGParms, Testfactors, Hours(index), iSValue)
+                        PittingPower(index, iSValue) = PittFatigPowerBevel(PGParms, Testfactors, Hours(index), iSValue)
 
                     End If
                 Next
@@ -654,14 +654,14 @@ Partial Public Class frmGearLife
                 ' Only cylindrical gears get a static bending capacity, computed with zero hours.
                 ' Each fatigue value below is capped at it, so no life row can report more bending
                 ' capacity than the static row.
-                If Bending Then 'Compute Static Bending Power for Cylindrical
+                If Cylindrical Then 'Compute Static Bending Power for Cylindrical
 
                     StaticBend(iSValue) = BendFatigPowerCylGr(PGParms, Testfactors, 0, iSValue, "")
 
                 End If
                 For index = 0 To Hours.GetUpperBound(0)
 
-                    If Bending Then
+                    If Cylindrical Then
                         Atext = "" 'Compute Bending Fatigue Power for Cylindrical
                         GearBendPower(index, iSValue) = BendFatigPowerCylGr(PGParms, Testfactors, Hours(index), iSValue, Atext)
                         Atext = ""
@@ -792,7 +792,7 @@ Partial Public Class frmGearLife
 
             Atext = Atext & Format(PGParms.b * DimRad, "0.###").PadLeft(10) & LengthUnit
             PrintLine(PrintFileNr, Atext)
-            If Bending = False Then
+            If Cylindrical = False Then
                 Atext = "Cone Distance    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(PGParms.ConeDist * DimRad, "0.###").PadLeft(10) & LengthUnit
                 PrintLine(PrintFileNr, Atext)
@@ -882,7 +882,7 @@ Partial Public Class frmGearLife
                 Atext = Atext & Format(PGParms.omega1, "0.0##").PadLeft(10) & " RPM"
                 PrintLine(PrintFileNr, Atext)
             End If
-            If Bending Then
+            If Cylindrical Then
                 ' The reference pinion diameter is Z1·m/cos β. For example, 20 teeth at m=2 with a
                 ' 30° helix gives 46.19 mm. The operating value is added when it differs by more
                 ' than 0.001 mm.
@@ -908,7 +908,7 @@ Partial Public Class frmGearLife
                 Atext = Atext & Format((PitchAngle(1) * (180 / PI)), "0.###").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
             End If
 
-            If Bending Then
+            If Cylindrical Then
                 Atext = "Center Distance - Standard   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format(Abs(PGParms.a_std) * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.a_std - PGParms.a) > 0.001 Then
@@ -998,25 +998,25 @@ Partial Public Class frmGearLife
             PrintLine(PrintFileNr, Atext)
             ' One number format is chosen from the first row's pinion pitting value and used for
             ' every capacity cell.
-            If Units * PvTorque(0, 0) >= 100 Then CapacityFormat = "#,##0" _
-                Else If Units * PvTorque(0, 0) >= 10 Then CapacityFormat = "0.0" _
-                    Else If Units * PvTorque(0, 0) >= 1 Then CapacityFormat = "0.00" _
-                        Else If Units * PvTorque(0, 0) >= 0.1 Then CapacityFormat = "0.000" Else CapacityFormat = "0.0000"
+            If Units * PittingPower(0, 0) >= 100 Then CapacityFormat = "#,##0" _
+                Else If Units * PittingPower(0, 0) >= 10 Then CapacityFormat = "0.0" _
+                    Else If Units * PittingPower(0, 0) >= 1 Then CapacityFormat = "0.00" _
+                        Else If Units * PittingPower(0, 0) >= 0.1 Then CapacityFormat = "0.000" Else CapacityFormat = "0.0000"
 
             For index = 0 To 4
                 Atext = Format(Hours(index), "#,##0").PadLeft(7)
                 ' A non-positive pitting capacity prints as "*".
-                If PvTorque(index, 0) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 0), CapacityFormat).PadLeft(14) _
+                If PittingPower(index, 0) > 0 Then Atext = Atext & Format(Units * PittingPower(index, 0), CapacityFormat).PadLeft(14) _
                     Else Atext = Atext & "*".PadLeft(13).PadRight(14)
 
                 Atext = Atext & Format(Units * GearBendPower(index, 0), CapacityFormat).PadLeft(14)
-                If PvTorque(index, 1) > 0 Then Atext = Atext & Format(Units * PvTorque(index, 1), CapacityFormat).PadLeft(14) _
+                If PittingPower(index, 1) > 0 Then Atext = Atext & Format(Units * PittingPower(index, 1), CapacityFormat).PadLeft(14) _
                     Else Atext = Atext & "*".PadLeft(13).PadRight(14)
                 Atext = Atext & Format(Units * GearBendPower(index, 1), CapacityFormat).PadLeft(14)
 
                 PrintLine(PrintFileNr, Atext)
             Next
-            If Bending Then
+            If Cylindrical Then
                 Atext = """Static""".PadLeft(7).PadRight(12) & " ".PadLeft(9).PadRight(15) & Format(Units * StaticBend(0), CapacityFormat).PadLeft(8).PadRight(14) & " ".PadLeft(8).PadRight(13) & Format(Units * StaticBend(1), CapacityFormat).PadLeft(9)
                 PrintLine(PrintFileNr, Atext)
             End If
@@ -1029,7 +1029,7 @@ Partial Public Class frmGearLife
             ' Torque in N·m is power in kW times 9549.297 over speed in rpm, since 60000/(2π) =
             ' 9549.297. The smaller of pitting and bending capacity governs. For example, 10 kW at
             ' 1000 rpm gives 95.49 N·m, and Torque then converts that to the chosen output unit.
-            BPvTorque = Min(PvTorque(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * Torque
+            BPvTorque = Min(PittingPower(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * Torque
             If BPvTorque >= 100 Then TorqueFormat = "#,##0" Else If BPvTorque >= 10 Then TorqueFormat = "0.0" Else If BPvTorque >= 1 Then TorqueFormat = "0.00" Else If BPvTorque >= 0.1 Then TorqueFormat = "0.000" Else TorqueFormat = "0.0000"
             ' Tangential force is torque over the pitch radius in metres, with dw1 in mm, so 2000
             ' turns the diameter into a radius in metres. Dividing by Torque undoes the torque
@@ -1042,11 +1042,11 @@ Partial Public Class frmGearLife
             If BPvTorque > 0 Then
 
                 For index = 0 To 4
-                    G1 = Min(PvTorque(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * Torque
+                    G1 = Min(PittingPower(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * Torque
                     ' Gear torque uses the gear speed omega1·Ratio, where Ratio = Z1/Z2. For
                     ' example, 1000 rpm with 20/60 teeth gives 333.3 rpm, so the gear carries
                     ' three times the pinion torque for the same power.
-                    G2 = Min(PvTorque(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
+                    G2 = Min(PittingPower(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
                     ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
                     ' The gear pitch diameter is dw1/Ratio. Because both torque and diameter scale
                     ' by the tooth ratio, the gear force equals the pinion force whenever the two
@@ -1062,7 +1062,7 @@ Partial Public Class frmGearLife
                     "".PadLeft(15) & "increase number of pinion teeth." & vbCrLf & " "
                 PrintLine(PrintFileNr, Atext)
             End If
-            If Bending Then
+            If Cylindrical Then
                 ' The static row uses the same torque and force conversions as the life rows,
                 ' without the pitting limit.
                 G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * Torque
@@ -1106,7 +1106,7 @@ Partial Public Class frmGearLife
                 Atext = "<<*Courier New,10," & 0L : PrintLine(PrintFileNr, Atext)
 
                 Atext = "Calculation by: " & txtName.Text & "  " & CurrentDate : PrintLine(PrintFileNr, Atext)
-                If Bending Then
+                If Cylindrical Then
                     Atext = "ANSI/AGMA factors are from ANSI/AGMA 2101-D04 except where noted." : PrintLine(PrintFileNr, Atext)
                     If PGParms.MeshType = 1 Then Atext = "* ANSI/AGMA standards do not cover geometry factors (J-Factors)" & vbCrLf & _
                         "* for internal gears. These internal gear factors are based on " & vbCrLf & _
