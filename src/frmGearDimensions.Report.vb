@@ -6,7 +6,6 @@ Imports System.Drawing.Printing
 Imports VB = Microsoft.VisualBasic
 Imports Microsoft.VisualBasic.FileIO
 Imports GearDesignAnalysisDimensions.SharedSubroutines
-Imports GearDesignAnalysisDimensions.frmUserOptions
 
 Partial Public Class frmGearDimensions
     Inherits System.Windows.Forms.Form
