@@ -1,6 +1,6 @@
 Partial Public Class frmGearDimensions
     Inherits System.Windows.Forms.Form
-    'Class frmGearDimensions_7 handles
+    'This part of frmGearDimensions handles
     '---gear Dimensions load, open, save,
     '---- read sabved data
     '-------select file path to save
