@@ -28,7 +28,7 @@ Partial Public Class frmGearDimensions
         Dim dimdif As Double
         Dim DiameterOverBalls(1) As Double
         Dim BDogClutch As Boolean
-        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, DiameterPitch_Operating, ArgInvA, InvArgB, DiameterBalls As Double
+        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, DiameterPitch_Operating, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
         Dim CenterDistanceBallDifferential, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
@@ -687,9 +687,9 @@ Partial Public Class frmGearDimensions
 
             ' For example, 60 teeth with m = 3 on a spur pair gives 90.
             CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleRad))
-            ' From here on DiameterBalls holds the helix angle in radians. It is replaced when the
+            ' From here on HelixAngleUsed holds the helix angle in radians. It is replaced when the
             ' helix angle is solved from the centre distance.
-            DiameterBalls = HelixAngleRad
+            HelixAngleUsed = HelixAngleRad
 
             If BCalculateHelixAngle = True Then
                 If CenterDistance_Operating <> 0 Then
@@ -700,19 +700,19 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA("Center distance too small" + vbNewLine + "for helix angle to be calculated" + vbNewLine + "Minimum center distance is " + Format(Math.Abs(TeethSpannedMax * GModule / 2.0#), ""), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterBalls = Math.Acos(WorkValue)
-                HelixAngleDeg = DiameterBalls * 57.29577951308232
-                CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(DiameterBalls))
+                HelixAngleUsed = Math.Acos(WorkValue)
+                HelixAngleDeg = HelixAngleUsed * 57.29577951308232
+                CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             End If
 
             For iq = 0 To 1
                 ' The virtual tooth count is z / cos^3(helix). For example, 20 teeth at 15 deg
                 ' gives 22.19.
-                TiSTS(iq) = Nteeth(iq) / Math.Pow(Math.Cos(DiameterBalls), 3.0)
+                TiSTS(iq) = Nteeth(iq) / Math.Pow(Math.Cos(HelixAngleUsed), 3.0)
             Next iq
             ' DiameterPitch_Operating holds the transverse pressure angle, atan(tan an / cos b).
             ' For 20 deg normal and 15 deg helix it is about 20.65 deg.
-            DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
+            DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
             ArgInvA = DiameterPitch_Operating
             ' This is cos(base helix) = sin(normal pressure angle) / sin(transverse pressure
             ' angle). DeltaB is the base helix angle used for face contact and measurement
@@ -720,7 +720,7 @@ Partial Public Class frmGearDimensions
             DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(DiameterPitch_Operating))
             For iq = 0 To 1
                 ' Pitch and base diameters are negative for an internal gear.
-                DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
+                DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
                 DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
             Next iq
 
@@ -755,7 +755,7 @@ Partial Public Class frmGearDimensions
 
             ProfileShiftSum = 0.0#
             debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "Initalize")
-            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(DiameterBalls))
+            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             DiameterPressureAngleOperating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleRad))
 
             If rbStandardCD.Checked Then
@@ -763,7 +763,7 @@ Partial Public Class frmGearDimensions
                 debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbStandardCD.Checked")
             ElseIf rbNonStandardCD.Checked Then
                 If rbRack.Checked Then
-                    CenterDistance_Operating = Nteeth(1) * GModule / (2.0# * Math.Cos(DiameterBalls)) + CenterDistance_Entered
+                    CenterDistance_Operating = Nteeth(1) * GModule / (2.0# * Math.Cos(HelixAngleUsed)) + CenterDistance_Entered
                     debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbRack.Checked")
                 Else
                     CenterDistance_Operating = CenterDistance_Entered
@@ -957,12 +957,12 @@ Partial Public Class frmGearDimensions
                 End If
                 ' This repeats the earlier transverse angle and base helix steps with the solved
                 ' helix angle, because every later formula depends on them.
-                DiameterBalls = Math.Acos(WorkValue)
-                HelixAngleDeg = DiameterBalls * 57.29577951308232
-                HelixAngleRad = DiameterBalls
-                DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
+                HelixAngleUsed = Math.Acos(WorkValue)
+                HelixAngleDeg = HelixAngleUsed * 57.29577951308232
+                HelixAngleRad = HelixAngleUsed
+                DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
                 For iq = 0 To 1
-                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
+                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
                     DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
                 Next iq
                 ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating)
@@ -1190,7 +1190,7 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 PressureAngleBallCenter = InverseInvolute(WorkValue)
-                WorkValue = Math.Cos(DiameterPitch_Operating) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(DiameterBalls))
+                WorkValue = Math.Cos(DiameterPitch_Operating) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(HelixAngleUsed))
                 If WorkValue <= 1.0# Then
                     WorkValue = Math.Acos(WorkValue)
                 Else
@@ -1295,7 +1295,7 @@ Partial Public Class frmGearDimensions
                 ' This is the arc tooth thickness at the pitch circle including the thickness
                 ' allowance. 1.5707963 is pi/2. The crest thickness then follows from the involute
                 ' difference between pitch and tip.
-                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(DiameterPitch_Operating)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(DiameterPitch_Operating)) / Math.Cos(DiameterBalls)
+                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(DiameterPitch_Operating)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(DiameterPitch_Operating)) / Math.Cos(HelixAngleUsed)
                 CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(DiameterPitch_Operating) - Involute(DiameterODBalls)) * Math.Cos(DeltaC)
 
                 If CrestThickness(i) <= 0.0# Then
@@ -1354,7 +1354,7 @@ Partial Public Class frmGearDimensions
                     ' OD.
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, DiameterBalls, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1376,7 +1376,7 @@ Partial Public Class frmGearDimensions
 
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, DiameterBalls, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin for case hardened gear, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1535,7 +1535,7 @@ Partial Public Class frmGearDimensions
             End If
 
             ' sin(base helix) = sin(helix) * cos an.
-            HelixAngleBase = Math.Asin(Math.Sin(DiameterBalls) * Math.Cos(ArgInv))
+            HelixAngleBase = Math.Asin(Math.Sin(HelixAngleUsed) * Math.Cos(ArgInv))
 
             For iq = 0 To 1
                 ' Stub teeth (hz < m) get a depth of 1.8m and all others 2.25m. A rack always gets
@@ -1577,7 +1577,7 @@ Partial Public Class frmGearDimensions
             End If
 
             ' This converts the transverse operating angle back to the normal plane, in degrees.
-            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(DiameterBalls)) * 57.29577951308232
+            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(HelixAngleUsed)) * 57.29577951308232
 
         Catch ie As Exception
             ' Any exception thrown in the calculation ends here without a report.
