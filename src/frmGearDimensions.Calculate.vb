@@ -28,7 +28,7 @@ Partial Public Class frmGearDimensions
         Dim dimdif As Double
         Dim DiameterOverBalls(1) As Double
         Dim BDogClutch As Boolean
-        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, DiameterPitch_Operating, ArgInvA, InvArgB, HelixAngleUsed As Double
+        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
         Dim CenterDistanceBallDifferential, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
@@ -710,18 +710,18 @@ Partial Public Class frmGearDimensions
                 ' gives 22.19.
                 TiSTS(iq) = Nteeth(iq) / Math.Pow(Math.Cos(HelixAngleUsed), 3.0)
             Next iq
-            ' DiameterPitch_Operating holds the transverse pressure angle, atan(tan an / cos b).
+            ' PressureAngleTransverse holds the transverse pressure angle, atan(tan an / cos b).
             ' For 20 deg normal and 15 deg helix it is about 20.65 deg.
-            DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
-            ArgInvA = DiameterPitch_Operating
+            PressureAngleTransverse = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
+            ArgInvA = PressureAngleTransverse
             ' This is cos(base helix) = sin(normal pressure angle) / sin(transverse pressure
             ' angle). DeltaB is the base helix angle used for face contact and measurement
             ' corrections.
-            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(DiameterPitch_Operating))
+            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             For iq = 0 To 1
                 ' Pitch and base diameters are negative for an internal gear.
                 DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
-                DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(PressureAngleTransverse)
             Next iq
 
             If (rbISOStandards.Checked Or rbDIN3963.Checked) Then
@@ -775,7 +775,7 @@ Partial Public Class frmGearDimensions
                 If (iq = 0 And ta(iq)) Or (iq = 1 And ta(iq)) Then
                     'do nothing
                 ElseIf (iq = 0 And rbBallDimensionP.Checked) Or (iq = 1 And rbBallDimensionG.Checked) Then
-                    ProfileShift(iq) = ProfileShiftFromBallDim(DiameterOverBalls(iq), Nteeth(iq), BallDiameter(iq), DeltaB, DiameterBase(iq), 0.5 * (BackLashMin(iq) + BackLashMax(iq)), DiameterPitch_Operating, ArgInv, ScaleCoef, bWarn1)
+                    ProfileShift(iq) = ProfileShiftFromBallDim(DiameterOverBalls(iq), Nteeth(iq), BallDiameter(iq), DeltaB, DiameterBase(iq), 0.5 * (BackLashMin(iq) + BackLashMax(iq)), PressureAngleTransverse, ArgInv, ScaleCoef, bWarn1)
 
                     ' A True bWarn1 ends the run here.
                     If bWarn1 = True Then
@@ -794,7 +794,7 @@ Partial Public Class frmGearDimensions
                         NrErrorMessages = NrErrorMessages + 1
                     End If
                 ElseIf (iq = 0 And rbBaseTanDimensionKnownP.Checked) Or (iq = 1 And rbBaseTanDimensionKnownG.Checked) Then
-                    ProfileShift(iq) = ProfileShiftFromBaseTan(GModule, Nteeth(iq), ArgInv, DiameterPitch_Operating, BaseTangentLength(iq), KnownTeethSpanned(iq), BackLashMin(iq), BackLashMax(iq))
+                    ProfileShift(iq) = ProfileShiftFromBaseTan(GModule, Nteeth(iq), ArgInv, PressureAngleTransverse, BaseTangentLength(iq), KnownTeethSpanned(iq), BackLashMin(iq), BackLashMax(iq))
                     If ProfileShift(iq) > 3.0# Or ProfileShift(iq) < -0.5 Then
                         YesNo = msgboxA("***Base Tangent specified results in excessive profile shift.  " + Format(ProfileShift(iq), "0.###") + vbNewLine + "Check values specified for" + vbNewLine + " Base tangent," + vbNewLine + " Number of teeth spanned" + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                         If YesNo = MsgBoxResult.No Then Exit Sub
@@ -834,7 +834,7 @@ Partial Public Class frmGearDimensions
                 ' a * cos(at) = aw * cos(aw) gives the operating angle. Example for a spur pair
                 ' with z1 + z2 = 60, m = 3 and 20 deg: a = 90, aw = 92, which gives aw about 23.18
                 ' deg and a shift sum of about 0.715.
-                ArgInvB = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating
+                ArgInvB = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating
                 If Math.Abs(ArgInvB) <= 1.0# Then
                     ArgInvA = Math.Acos(ArgInvB)
                 Else
@@ -849,7 +849,7 @@ Partial Public Class frmGearDimensions
 
                 ' The shift sum is (z1 + z2)(inv aw - inv at) / (2 tan an). It is the same
                 ' relation the calculated-centre-distance branch inverts.
-                ProfileShiftSum = TeethSpannedMax * (Involute(ArgInvA) - Involute(DiameterPitch_Operating)) / (2.0# * Math.Tan(ArgInv))
+                ProfileShiftSum = TeethSpannedMax * (Involute(ArgInvA) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
                 debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbNonStandardCD.Checked")
                 ' This gives the same angle from the base diameters: cos aw = (db1 + db2) / (2aw).
                 ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
@@ -871,21 +871,21 @@ Partial Public Class frmGearDimensions
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
                     ' inv aw = inv at + 2 * sum(x) * tan an / (z1 + z2). The centre distance then
                     ' follows from a * cos at / cos aw.
-                    ArgInvA = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
                 Else
                     ' For an internal pair the shift sum is taken as gear minus pinion.
                     ProfileShiftSum = ProfileShift(1) - ProfileShift(0)
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
-                    ArgInvA = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
                 End If
-                CenterDistance_Operating = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(ArgInvA)
+                CenterDistance_Operating = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(ArgInvA)
                 debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbCalculateCD.Checked")
             End If
 
             ' The operating pressure angle is checked again: below 5 deg stops, below 15 deg asks
             ' and logs.
             If Not BDogClutch And rbNonStandardCD.Checked Then
-                WorkValue = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating
+                WorkValue = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating
 
                 If WorkValue > 1.0# Then
                     YesNo = msgboxA("Impossible GeometryCenter distance is too small", MsgBoxStyle.Critical, MesgTitle)
@@ -924,7 +924,7 @@ Partial Public Class frmGearDimensions
                 ' AW2 starts as the shift sum at which the operating pressure angle falls to 5 deg
                 ' (0.0873 rad). This sum is negative. If the two undercut minima need more, it is
                 ' raised to their sum, so it ends as the smallest allowed shift sum.
-                AW2 = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(DiameterPitch_Operating)) / (2.0# * Math.Tan(ArgInv))
+                AW2 = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
                 If (TPS_TP(0) + TPS_TP(1)) > AW2 Then
                     TPS_TP(0) = Math.Max(TPS_TP(0), Nteeth(0) * AW2 / (Nteeth(0) + Math.Abs(Nteeth(1))))
                     TPS_TP(1) = Math.Max(TPS_TP(1), AW2 - TPS_TP(0))
@@ -960,15 +960,15 @@ Partial Public Class frmGearDimensions
                 HelixAngleUsed = Math.Acos(WorkValue)
                 HelixAngleDeg = HelixAngleUsed * 57.29577951308232
                 HelixAngleRad = HelixAngleUsed
-                DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
+                PressureAngleTransverse = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
                 For iq = 0 To 1
                     DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
-                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(PressureAngleTransverse)
                 Next iq
-                ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating)
+                ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating)
             End If
 
-            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(DiameterPitch_Operating))
+            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             ' This is the transverse base pitch, pi * db / z. Internal signs cancel.
             BaseArcSpacePixel = Math.PI * DiameterBase(1) / Nteeth(1)
             GearAdded = 0.0#
@@ -1036,12 +1036,12 @@ Partial Public Class frmGearDimensions
             If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
-                InvArgB = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
+                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
                 ' GP is the operating centre distance at shift sum AW2. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
                 ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
                 ' for the helix angle before it was solved and whose branch reads no GP.
-                GP = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(InvArgB)
+                GP = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(InvArgB)
             End If
 
             If BCalculateHelixAngle = False Then
@@ -1092,7 +1092,7 @@ Partial Public Class frmGearDimensions
                 ElseIf ta(0) And ta(1) Then
 
                     ProfileShiftSum = ProfileShift(0) + ProfileShift(1)
-                    WorkValue = Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax
+                    WorkValue = Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax
                     If WorkValue < Involute(0.08726646259971647) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 5 deg", MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
@@ -1182,7 +1182,7 @@ Partial Public Class frmGearDimensions
                 ' This is the involute of the pressure angle at the ball centre: 2x tan an / z + D
                 ' / (cos bb * db) + inv at - pi / (2z). Example: spur, z = 20, m = 3, D = 5.184
                 ' and x = 0 give about 24.6 deg.
-                WorkValue = 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) + BallDiameter(i) / Math.Cos(DeltaB) / DiameterBase(i) + Involute(DiameterPitch_Operating) - Math.PI / (2.0# * Nteeth(i))
+                WorkValue = 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) + BallDiameter(i) / Math.Cos(DeltaB) / DiameterBase(i) + Involute(PressureAngleTransverse) - Math.PI / (2.0# * Nteeth(i))
                 ' A non-positive involute has no inverse, so the ball cannot seat for this shift
                 ' and ball size.
                 If WorkValue <= 0.0# Then
@@ -1190,7 +1190,7 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 PressureAngleBallCenter = InverseInvolute(WorkValue)
-                WorkValue = Math.Cos(DiameterPitch_Operating) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(HelixAngleUsed))
+                WorkValue = Math.Cos(PressureAngleTransverse) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(HelixAngleUsed))
                 If WorkValue <= 1.0# Then
                     WorkValue = Math.Acos(WorkValue)
                 Else
@@ -1201,7 +1201,7 @@ Partial Public Class frmGearDimensions
                     ' This is the default span count when none was entered or known. Example:
                     ' spur, z = 20, x = 0 gives 2.72, which rounds to 3. The Sign term makes
                     ' rounding work for negative internal tooth counts.
-                    TeethSpanned(i) = CInt((Math.Tan(WorkValue) / Math.Pow(Math.Cos(DeltaB), 2.0) - 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) - Involute(DiameterPitch_Operating)) * Nteeth(i) / Math.PI + 0.5 * Math.Sign(Nteeth(i)))
+                    TeethSpanned(i) = CInt((Math.Tan(WorkValue) / Math.Pow(Math.Cos(DeltaB), 2.0) - 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) - Involute(PressureAngleTransverse)) * Nteeth(i) / Math.PI + 0.5 * Math.Sign(Nteeth(i)))
                 End If
 
                 ' Case 0 adds no extra amount. Cases 1 and 2 add a module-based amount twice to
@@ -1221,8 +1221,8 @@ Partial Public Class frmGearDimensions
                     ' Allowances are negative thickness changes, so AllowanceMin is the smaller
                     ' removal. It therefore produces the maximum measurement, and AllowanceMax the
                     ' minimum.
-                    BallCenterDiaA = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMin(i)) * (Math.Cos(DiameterPitch_Operating) / Math.Sin(PressureAngleBallCenter))
-                    BallCenterDiaB = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMax(i)) * (Math.Cos(DiameterPitch_Operating) / Math.Sin(PressureAngleBallCenter))
+                    BallCenterDiaA = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMin(i)) * (Math.Cos(PressureAngleTransverse) / Math.Sin(PressureAngleBallCenter))
+                    BallCenterDiaB = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMax(i)) * (Math.Cos(PressureAngleTransverse) / Math.Sin(PressureAngleBallCenter))
                     ' With an odd tooth count the balls are not opposite each other, so the centre
                     ' diameter is scaled by cos(pi / 2z). For z = 21 that is 0.9972. Mod of a
                     ' negative internal count still gives a non-zero remainder.
@@ -1240,7 +1240,7 @@ Partial Public Class frmGearDimensions
 
                     ' Base tangent W = m cos an [pi(k - 0.5) + z inv at] + 2xm sin an. Example: z
                     ' = 20, k = 3, m = 3, x = 0, 20 deg gives 22.98 mm.
-                    BaseTangentNominal = (Math.PI * (TeethSpanned(i) - 0.5) + Nteeth(i) * Involute(DiameterPitch_Operating)) * Math.Cos(ArgInv) * GModule + 2.0# * ProfileShift(i) * Math.Sin(ArgInv) * GModule
+                    BaseTangentNominal = (Math.PI * (TeethSpanned(i) - 0.5) + Nteeth(i) * Involute(PressureAngleTransverse)) * Math.Cos(ArgInv) * GModule + 2.0# * ProfileShift(i) * Math.Sin(ArgInv) * GModule
                     BaseTangentMax(i, iq) = Math.Abs(BaseTangentNominal + (2.0# * WorkValue + AllowanceMin(i)))
                     BaseTangentMin(i, iq) = Math.Abs(BaseTangentNominal + (2.0# * WorkValue + AllowanceMax(i)))
 
@@ -1295,8 +1295,8 @@ Partial Public Class frmGearDimensions
                 ' This is the arc tooth thickness at the pitch circle including the thickness
                 ' allowance. 1.5707963 is pi/2. The crest thickness then follows from the involute
                 ' difference between pitch and tip.
-                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(DiameterPitch_Operating)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(DiameterPitch_Operating)) / Math.Cos(HelixAngleUsed)
-                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(DiameterPitch_Operating) - Involute(DiameterODBalls)) * Math.Cos(DeltaC)
+                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(PressureAngleTransverse)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(PressureAngleTransverse)) / Math.Cos(HelixAngleUsed)
+                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(PressureAngleTransverse) - Involute(DiameterODBalls)) * Math.Cos(DeltaC)
 
                 If CrestThickness(i) <= 0.0# Then
                     If i = 0 Then
@@ -1354,7 +1354,7 @@ Partial Public Class frmGearDimensions
                     ' OD.
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, HelixAngleUsed, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1376,7 +1376,7 @@ Partial Public Class frmGearDimensions
 
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, HelixAngleUsed, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin for case hardened gear, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
