@@ -34,7 +34,7 @@ Partial Public Class frmGearDimensions
         Dim MesgTitle As String = "Input Data Check"
         Dim BallCenterDiaA, BallCenterDiaB As Double
         Dim msg, msg3 As String
-        Dim ScaleCoef, TeethSpannedMax As Double
+        Dim ScaleCoef, TeethSum As Double
         Dim TiSTS(1) As Double
         Dim ODReduced As Double
         Dim ToothDepth(1) As Double
@@ -681,12 +681,12 @@ Partial Public Class frmGearDimensions
                 End If
             End If
 
-            ' TeethSpannedMax holds the signed sum z1 + z2, not a span count. Every standard
+            ' TeethSum holds the signed sum z1 + z2. Every standard
             ' centre distance and shift-sum formula below divides or multiplies by it.
-            TeethSpannedMax = Nteeth(0) + Nteeth(1)
+            TeethSum = Nteeth(0) + Nteeth(1)
 
             ' For example, 60 teeth with m = 3 on a spur pair gives 90.
-            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleRad))
+            CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleRad))
             ' From here on HelixAngleUsed holds the helix angle in radians. It is replaced when the
             ' helix angle is solved from the centre distance.
             HelixAngleUsed = HelixAngleRad
@@ -694,15 +694,15 @@ Partial Public Class frmGearDimensions
             If BCalculateHelixAngle = True Then
                 If CenterDistance_Operating <> 0 Then
                     ' cos(helix) = (z1 + z2)m / (2a). For example, 180/190 gives 18.7 deg.
-                    WorkValue = Math.Abs(TeethSpannedMax * GModule / (2.0# * CenterDistance_Operating))
+                    WorkValue = Math.Abs(TeethSum * GModule / (2.0# * CenterDistance_Operating))
                 End If
                 If WorkValue > 1.0# Or CenterDistance_Operating = 0.0# Then
-                    YesNo = msgboxA("Center distance too small" + vbNewLine + "for helix angle to be calculated" + vbNewLine + "Minimum center distance is " + Format(Math.Abs(TeethSpannedMax * GModule / 2.0#), ""), MsgBoxStyle.Critical, MesgTitle)
+                    YesNo = msgboxA("Center distance too small" + vbNewLine + "for helix angle to be calculated" + vbNewLine + "Minimum center distance is " + Format(Math.Abs(TeethSum * GModule / 2.0#), ""), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
                 HelixAngleUsed = Math.Acos(WorkValue)
                 HelixAngleDeg = HelixAngleUsed * 57.29577951308232
-                CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleUsed))
+                CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             End If
 
             For iq = 0 To 1
@@ -755,7 +755,7 @@ Partial Public Class frmGearDimensions
 
             ProfileShiftSum = 0.0#
             debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "Initalize")
-            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleUsed))
+            CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             DiameterPressureAngleOperating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleRad))
 
             If rbStandardCD.Checked Then
@@ -849,7 +849,7 @@ Partial Public Class frmGearDimensions
 
                 ' The shift sum is (z1 + z2)(inv aw - inv at) / (2 tan an). It is the same
                 ' relation the calculated-centre-distance branch inverts.
-                ProfileShiftSum = TeethSpannedMax * (Involute(ArgInvA) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
+                ProfileShiftSum = TeethSum * (Involute(ArgInvA) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
                 debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbNonStandardCD.Checked")
                 ' This gives the same angle from the base diameters: cos aw = (db1 + db2) / (2aw).
                 ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
@@ -871,12 +871,12 @@ Partial Public Class frmGearDimensions
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
                     ' inv aw = inv at + 2 * sum(x) * tan an / (z1 + z2). The centre distance then
                     ' follows from a * cos at / cos aw.
-                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum)
                 Else
                     ' For an internal pair the shift sum is taken as gear minus pinion.
                     ProfileShiftSum = ProfileShift(1) - ProfileShift(0)
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
-                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum)
                 End If
                 CenterDistance_Operating = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(ArgInvA)
                 debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbCalculateCD.Checked")
@@ -950,7 +950,7 @@ Partial Public Class frmGearDimensions
 
                 debugR("Dim", "CenterDistance_Standard", CenterDistance_Standard, "CalculateHelixAngle")
 
-                WorkValue = TeethSpannedMax * GModule / (2.0# * CenterDistance_Standard)
+                WorkValue = TeethSum * GModule / (2.0# * CenterDistance_Standard)
                 If WorkValue > 1.0# Then
                     YesNo = msgboxA("Center distance too small for module and number of teeth", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
@@ -1036,7 +1036,7 @@ Partial Public Class frmGearDimensions
             If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
-                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
+                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSum)
                 ' GP is the operating centre distance at shift sum AW2. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
                 ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
@@ -1092,7 +1092,7 @@ Partial Public Class frmGearDimensions
                 ElseIf ta(0) And ta(1) Then
 
                     ProfileShiftSum = ProfileShift(0) + ProfileShift(1)
-                    WorkValue = Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax
+                    WorkValue = Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum
                     If WorkValue < Involute(0.08726646259971647) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 5 deg", MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
