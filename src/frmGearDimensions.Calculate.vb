@@ -51,7 +51,7 @@ Partial Public Class frmGearDimensions
         Dim MessageText As String = ""
         Dim Tolerance_FD(1) As Double
         Dim ApproachLength(1) As Double
-        Dim BaseArcSpacePixel, ContactRatio, DiameterPressureAngleOperating, RackThickness, tPia As Double
+        Dim BasePitch, ContactRatio, DiameterPressureAngleOperating, RackThickness, tPia As Double
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
@@ -970,16 +970,16 @@ Partial Public Class frmGearDimensions
 
             DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             ' This is the transverse base pitch, pi * db / z. Internal signs cancel.
-            BaseArcSpacePixel = Math.PI * DiameterBase(1) / Nteeth(1)
+            BasePitch = Math.PI * DiameterBase(1) / Nteeth(1)
             GearAdded = 0.0#
             MinimuFaceWidthReq = Math.Min(FaceWidth(0), FaceWidth(1))
 
             If rbHelical.Checked Then
                 ' Face contact ratio = b * tan(base helix) / base pitch. At least 1.15 is required
                 ' and 1.4 is preferred.
-                GearAdded = MinimuFaceWidthReq * Math.Tan(DeltaB) / BaseArcSpacePixel
+                GearAdded = MinimuFaceWidthReq * Math.Tan(DeltaB) / BasePitch
                 If GearAdded < 1.15 Then
-                    ETP = 1.15 * BaseArcSpacePixel / Math.Tan(DeltaB)
+                    ETP = 1.15 * BasePitch / Math.Tan(DeltaB)
                     YesNo = msgboxA("**Face width is less than absolute minimum required." + vbNewLine + "Increase to minimum? " + Format(ScaleCoef * ETP, "0.000"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore, MesgTitle)
                     If YesNo = MsgBoxResult.Cancel Then
                         Exit Sub
@@ -996,7 +996,7 @@ Partial Public Class frmGearDimensions
                 MesgTitle = "Information"
 
                 If GearAdded < 1.4 Then
-                    YesNo = msgboxA("**Face width is less than preferred minimum of " + Format(ScaleCoef * 1.4 * BaseArcSpacePixel / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine + _
+                    YesNo = msgboxA("**Face width is less than preferred minimum of " + Format(ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine + _
                            "Do you want to change face width?" + vbNewLine + _
                            "Yes to enter change (>= preferred mnimum)" + vbNewLine + _
                            "No to keep present value" + vbNewLine + _
@@ -1006,11 +1006,11 @@ Partial Public Class frmGearDimensions
                         Do While GearAdded <= 1.4
                             ' ETP is in display units. The 0.0005 keeps the rounded suggestion
                             ' above the minimum.
-                            ETP = ScaleCoef * 1.4 * BaseArcSpacePixel / Math.Tan(DeltaB) + 0.0005
+                            ETP = ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB) + 0.0005
                             x = InputBox("Enter face width >= " + Format(ETP, "0.000"), "Input Data Check", Format(ETP, "0.000"))
                             If Len(x) > 0 Then
                                 WorkValue = Value(x, "") / ScaleCoef
-                                GearAdded = WorkValue * Math.Tan(DeltaB) / BaseArcSpacePixel
+                                GearAdded = WorkValue * Math.Tan(DeltaB) / BasePitch
                             Else
                                 Exit Sub
                             End If
@@ -1027,7 +1027,7 @@ Partial Public Class frmGearDimensions
 
                 End If
                 ' The axial pitch is base pitch / tan(base helix).
-                msg3 = "*For minimum tooth load fluctuation, make face width  an integral multiple of " + Format(ScaleCoef * BaseArcSpacePixel / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine
+                msg3 = "*For minimum tooth load fluctuation, make face width  an integral multiple of " + Format(ScaleCoef * BasePitch / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine
 
                 YesNo = msgboxA(msg3, MsgBoxStyle.Information, MesgTitle)
 
@@ -1498,7 +1498,7 @@ Partial Public Class frmGearDimensions
                 Else
                     RollStart(iq) = RollFinish(iq) - 2.0# * (ApproachLength(0) + ApproachLength(1)) / DiameterBase(iq)
                 End If
-                ContactRatioPart(iq) = ApproachLength(iq) / BaseArcSpacePixel
+                ContactRatioPart(iq) = ApproachLength(iq) / BasePitch
                 DiameterForm(iq) = Math.Sqrt(DiameterBase(iq) ^ 2 + (2.0# * BaseTangentDiameterOverInternalgear(iq)) ^ 2)
             Next iq
 
@@ -1511,7 +1511,7 @@ Partial Public Class frmGearDimensions
             msg3 = ""
 
             If MeshCode = 1 Then
-                ContactRatio = (0.5 * (Math.Sqrt(DiameterODMin(0) ^ 2 - DiameterBase(0) ^ 2) - Math.Sqrt(DiameterODMin(1) ^ 2 - DiameterBase(1) ^ 2)) + (Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA))) / BaseArcSpacePixel
+                ContactRatio = (0.5 * (Math.Sqrt(DiameterODMin(0) ^ 2 - DiameterBase(0) ^ 2) - Math.Sqrt(DiameterODMin(1) ^ 2 - DiameterBase(1) ^ 2)) + (Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA))) / BasePitch
             Else
                 ContactRatio = ContactRatioPart(0) + ContactRatioPart(1)
             End If
