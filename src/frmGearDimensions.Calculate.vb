@@ -28,7 +28,7 @@ Partial Public Class frmGearDimensions
         Dim dimdif As Double
         Dim DiameterOverBalls(1) As Double
         Dim BDogClutch As Boolean
-        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
+        Dim FaceContactRatio, PressureAngleBallCenter, DiameterODBalls, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
         Dim CenterDistanceBallDifferential, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
@@ -55,7 +55,7 @@ Partial Public Class frmGearDimensions
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
-        Dim DiameterPitch_Min, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimuFaceWidthReq As Double
+        Dim DiameterPitch_Min, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimumFaceWidth As Double
         Dim Mess1 As String
         Dim YesNo As MsgBoxResult
         Dim i As Integer
@@ -971,14 +971,14 @@ Partial Public Class frmGearDimensions
             DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             ' This is the transverse base pitch, pi * db / z. Internal signs cancel.
             BasePitch = Math.PI * DiameterBase(1) / Nteeth(1)
-            GearAdded = 0.0#
-            MinimuFaceWidthReq = Math.Min(FaceWidth(0), FaceWidth(1))
+            FaceContactRatio = 0.0#
+            MinimumFaceWidth = Math.Min(FaceWidth(0), FaceWidth(1))
 
             If rbHelical.Checked Then
                 ' Face contact ratio = b * tan(base helix) / base pitch. At least 1.15 is required
                 ' and 1.4 is preferred.
-                GearAdded = MinimuFaceWidthReq * Math.Tan(DeltaB) / BasePitch
-                If GearAdded < 1.15 Then
+                FaceContactRatio = MinimumFaceWidth * Math.Tan(DeltaB) / BasePitch
+                If FaceContactRatio < 1.15 Then
                     ETP = 1.15 * BasePitch / Math.Tan(DeltaB)
                     YesNo = msgboxA("**Face width is less than absolute minimum required." + vbNewLine + "Increase to minimum? " + Format(ScaleCoef * ETP, "0.000"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore, MesgTitle)
                     If YesNo = MsgBoxResult.Cancel Then
@@ -990,12 +990,12 @@ Partial Public Class frmGearDimensions
                         txtFaceWidthG.Text = Format(ScaleCoef * FaceWidth(1), "0.###")
                         ' The ratio is set to the minimum just reached so the preferred check
                         ' still follows.
-                        GearAdded = 1.15
+                        FaceContactRatio = 1.15
                     End If
                 End If
                 MesgTitle = "Information"
 
-                If GearAdded < 1.4 Then
+                If FaceContactRatio < 1.4 Then
                     YesNo = msgboxA("**Face width is less than preferred minimum of " + Format(ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine + _
                            "Do you want to change face width?" + vbNewLine + _
                            "Yes to enter change (>= preferred mnimum)" + vbNewLine + _
@@ -1003,14 +1003,14 @@ Partial Public Class frmGearDimensions
                            "Cancel to return to main screen", MsgBoxStyle.Information Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore, MesgTitle)
                     If YesNo = MsgBoxResult.Cancel Then Exit Sub
                     If YesNo = MsgBoxResult.Yes Then
-                        Do While GearAdded <= 1.4
+                        Do While FaceContactRatio <= 1.4
                             ' ETP is in display units. The 0.0005 keeps the rounded suggestion
                             ' above the minimum.
                             ETP = ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB) + 0.0005
                             x = InputBox("Enter face width >= " + Format(ETP, "0.000"), "Input Data Check", Format(ETP, "0.000"))
                             If Len(x) > 0 Then
                                 WorkValue = Value(x, "") / ScaleCoef
-                                GearAdded = WorkValue * Math.Tan(DeltaB) / BasePitch
+                                FaceContactRatio = WorkValue * Math.Tan(DeltaB) / BasePitch
                             Else
                                 Exit Sub
                             End If
@@ -1521,8 +1521,8 @@ Partial Public Class frmGearDimensions
             CenterDistance_Operating = Math.Abs(CenterDistance_Operating)
             TeethSpanned(1) = Math.Abs(TeethSpanned(1))
 
-            If GearAdded <> 0.0# Then
-                msg3 = msg3 + "Face contact ratio " + Format(GearAdded, "0.000") + vbNewLine + vbNewLine
+            If FaceContactRatio <> 0.0# Then
+                msg3 = msg3 + "Face contact ratio " + Format(FaceContactRatio, "0.000") + vbNewLine + vbNewLine
             End If
             If msg3 <> "" Then
                 YesNo = msgboxA(msg3, MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Information")
