@@ -59,7 +59,7 @@ Partial Public Class frmGearDimensions
         Dim Mess1 As String
         Dim YesNo As MsgBoxResult
         Dim i As Integer
-        Dim ScaleConst, Temper, Tarf As Integer
+        Dim SpanRecommended, SpanMin, SpanMax As Integer
         Dim MsgPrefix As String
         Dim ArgInvB, ETP, DisplayPressureAngleOperating, ArcThickness, CrestCheck, CosDiamBase As Double
         Dim FPrintForm As frmPrintResults
@@ -445,18 +445,18 @@ Partial Public Class frmGearDimensions
                 End If
                 ' The recommended span is about z * angle / 180 / cos(helix) + 0.5 + shift term.
                 ' For z = 30, 20 deg, spur and x = 0 this is 4, giving a range of 3 to 5.
-                ScaleConst = CInt(Nteeth(0) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(0) / (Math.PI + Math.Tan(ArgInv)))
+                SpanRecommended = CInt(Nteeth(0) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(0) / (Math.PI + Math.Tan(ArgInv)))
 
-                Temper = Math.Max(ScaleConst - 1, 2)
+                SpanMin = Math.Max(SpanRecommended - 1, 2)
 
-                Tarf = ScaleConst + 1
+                SpanMax = SpanRecommended + 1
 
-                If SpecialTeethSpanned(0) < Temper Or SpecialTeethSpanned(0) > Tarf Then
+                If SpecialTeethSpanned(0) < SpanMin Or SpecialTeethSpanned(0) > SpanMax Then
                     msg = "Nr. of pinon teeth spanned ( " + Format(SpecialTeethSpanned(0), "0") + " ) is outside recomended range." + vbNewLine
-                    If Temper = Tarf Then
-                        msg = msg + "Recommended number of pinion teeth spanned is " + Format(Temper, "0")
+                    If SpanMin = SpanMax Then
+                        msg = msg + "Recommended number of pinion teeth spanned is " + Format(SpanMin, "0")
                     Else
-                        msg = msg + "Range for number of pinion teeth spanned is " + Format(Temper, "0") + " to " + Format(Tarf, "0")
+                        msg = msg + "Range for number of pinion teeth spanned is " + Format(SpanMin, "0") + " to " + Format(SpanMax, "0")
                     End If
 
                     msg = msg + vbNewLine + "Results may be inaccurate." + vbNewLine + "Do you want to proceed?"
@@ -519,17 +519,17 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                ScaleConst = CInt(Nteeth(1) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(1) / (Math.PI + Math.Tan(ArgInv)))
+                SpanRecommended = CInt(Nteeth(1) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(1) / (Math.PI + Math.Tan(ArgInv)))
 
-                Temper = Math.Max(ScaleConst - 1, 2)
+                SpanMin = Math.Max(SpanRecommended - 1, 2)
 
-                Tarf = ScaleConst + 1
-                If SpecialTeethSpanned(1) < Temper Or SpecialTeethSpanned(1) > Tarf Then
+                SpanMax = SpanRecommended + 1
+                If SpecialTeethSpanned(1) < SpanMin Or SpecialTeethSpanned(1) > SpanMax Then
                     msg = "Nr. of gear teeth spanned ( " + Format(SpecialTeethSpanned(1), "0") + " ) is outside recomended range" + vbNewLine
-                    If Temper = Tarf Then
-                        msg = msg + "Recommended number of gear teeth spanned is " + Format(Temper, "0")
+                    If SpanMin = SpanMax Then
+                        msg = msg + "Recommended number of gear teeth spanned is " + Format(SpanMin, "0")
                     Else
-                        msg = msg + "Range for number of gear teeth spanned is " + Format(Temper, "0") + " to " + Format(Tarf, "0")
+                        msg = msg + "Range for number of gear teeth spanned is " + Format(SpanMin, "0") + " to " + Format(SpanMax, "0")
                     End If
                     msg = msg + vbNewLine + "Results may be inaccurate" + vbNewLine + "Do you want to proceed?"
                     YesNo = msgboxA(msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, MesgTitle)
