@@ -28,7 +28,7 @@ Partial Public Class frmGearDimensions
         Dim dimdif As Double
         Dim DiameterOverBalls(1) As Double
         Dim BDogClutch As Boolean
-        Dim FaceContactRatio, PressureAngleBallCenter, DiameterODBalls, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
+        Dim FaceContactRatio, PressureAngleBallCenter, PressureAngleTip, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
         Dim CenterDistanceBallDifferential, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
@@ -1289,14 +1289,14 @@ Partial Public Class frmGearDimensions
                     CosDiamBase = Math.Sign(CosDiamBase)
                 End If
 
-                DiameterODBalls = Math.Acos(CosDiamBase)
+                PressureAngleTip = Math.Acos(CosDiamBase)
                 DeltaC = Math.Atan(DiameterODMin(i) * Math.Tan(HelixAngleRad) / DiameterPitch(i))
 
                 ' This is the arc tooth thickness at the pitch circle including the thickness
                 ' allowance. 1.5707963 is pi/2. The crest thickness then follows from the involute
                 ' difference between pitch and tip.
                 ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(PressureAngleTransverse)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(PressureAngleTransverse)) / Math.Cos(HelixAngleUsed)
-                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(PressureAngleTransverse) - Involute(DiameterODBalls)) * Math.Cos(DeltaC)
+                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(PressureAngleTransverse) - Involute(PressureAngleTip)) * Math.Cos(DeltaC)
 
                 If CrestThickness(i) <= 0.0# Then
                     If i = 0 Then
@@ -1352,8 +1352,8 @@ Partial Public Class frmGearDimensions
                     ' Reducing the OD thickens the crest by about 1/tan(tip angle) per unit of
                     ' diameter. Example: crest short by 0.4 at a 30 deg tip angle needs 0.69 less
                     ' OD.
-                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
-                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
+                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
+                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
                     ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
@@ -1374,8 +1374,8 @@ Partial Public Class frmGearDimensions
                 ' passed 0.4m, so one tooth never gets both messages.
                 If CrestCheck < 0.0# And CrestThickness(i) > 0.4 * GModule Then
 
-                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
-                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
+                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
+                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
                     ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin for case hardened gear, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
