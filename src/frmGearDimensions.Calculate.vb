@@ -30,7 +30,7 @@ Partial Public Class frmGearDimensions
         Dim BDogClutch As Boolean
         Dim FaceContactRatio, PressureAngleBallCenter, PressureAngleTip, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
-        Dim CenterDistanceBallDifferential, k, k1 As Double
+        Dim LineOfActionLength, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
         Dim BallCenterDiaA, BallCenterDiaB As Double
         Dim msg, msg3 As String
@@ -44,7 +44,7 @@ Partial Public Class frmGearDimensions
         Dim ta(1) As Boolean
         Dim ProfileShiftSum As Double
         Dim Quality_AGMA_A(1) As Integer
-        Dim BaseTangentDiameterOverInternalgear(1) As Double
+        Dim ContactStartLength(1) As Double
         Dim DeltaB, DeltaC As Double
         Dim ByHelixAngleInput As Boolean
         Dim Tolerance_fpt(1) As Double
@@ -1467,15 +1467,15 @@ Partial Public Class frmGearDimensions
             Next i
 
             ' This is the base tangent length between the two tangency points, |aw| sin aw.
-            CenterDistanceBallDifferential = Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA)
+            LineOfActionLength = Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA)
 
             ' This is each gear's start of contact along the line of action: the mating gear's tip
             ' path minus the base-circle tangent length.
-            BaseTangentDiameterOverInternalgear(0) = 0.5 * (Math.Sqrt(DiameterODMax(1) ^ 2 - DiameterBase(1) ^ 2)) - (CenterDistanceBallDifferential)
+            ContactStartLength(0) = 0.5 * (Math.Sqrt(DiameterODMax(1) ^ 2 - DiameterBase(1) ^ 2)) - (LineOfActionLength)
             If MeshCode = 1 Then
-                BaseTangentDiameterOverInternalgear(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) + CenterDistanceBallDifferential
+                ContactStartLength(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) + LineOfActionLength
             Else
-                BaseTangentDiameterOverInternalgear(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) - (CenterDistanceBallDifferential)
+                ContactStartLength(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) - (LineOfActionLength)
             End If
 
             For iq = 0 To 1
@@ -1494,12 +1494,12 @@ Partial Public Class frmGearDimensions
                     Tolerance_Tct(iq) = Math.Abs(BackLashMax(iq) - BackLashMin(iq)) / (2.0# * Math.Sin(ArgInv))
                 End If
                 If MeshCode = 1 Then
-                    RollStart(iq) = BaseTangentDiameterOverInternalgear(iq) * 2.0# / Math.Abs(DiameterBase(iq))
+                    RollStart(iq) = ContactStartLength(iq) * 2.0# / Math.Abs(DiameterBase(iq))
                 Else
                     RollStart(iq) = RollFinish(iq) - 2.0# * (ApproachLength(0) + ApproachLength(1)) / DiameterBase(iq)
                 End If
                 ContactRatioPart(iq) = ApproachLength(iq) / BasePitch
-                DiameterForm(iq) = Math.Sqrt(DiameterBase(iq) ^ 2 + (2.0# * BaseTangentDiameterOverInternalgear(iq)) ^ 2)
+                DiameterForm(iq) = Math.Sqrt(DiameterBase(iq) ^ 2 + (2.0# * ContactStartLength(iq)) ^ 2)
             Next iq
 
             ' The internal-gear signs are dropped only after every signed formula has run, just
