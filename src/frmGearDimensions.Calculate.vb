@@ -19,7 +19,7 @@ Partial Public Class frmGearDimensions
         SaveData(FileDataName)
 
         Dim BCurvyMax, BCurvyMin As Double
-        Dim DiameterOverOneBall(1), DiameterBall(1) As Double
+        Dim KnownBallDiameter(1), DiameterBall(1) As Double
         Dim BaseTangentNominal As Double
         Dim BaseTangentLength(1) As Double
         Dim BCalculateHelixAngle As Boolean
@@ -70,7 +70,7 @@ Partial Public Class frmGearDimensions
         NrErrorMessages = 0
         For iq = 0 To 1
             BallDiameter(iq) = 0.0#
-            DiameterOverOneBall(iq) = 0.0#
+            KnownBallDiameter(iq) = 0.0#
             DiameterBall(iq) = 0.0#
             DiameterOverBalls(iq) = 0.0#
             ProfileShift(iq) = 0.0#
@@ -565,10 +565,10 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA("Dimension over balls not entered for pinion.", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterOverOneBall(0) = Value(txtBallDiaKnownP.Text, "")
+                KnownBallDiameter(0) = Value(txtBallDiaKnownP.Text, "")
                 ' The ball used for the known measurement replaces the default or inspection ball
                 ' for all later calculations.
-                BallDiameter(0) = DiameterOverOneBall(0)
+                BallDiameter(0) = KnownBallDiameter(0)
                 If BallDiameter(0) <= 0.0# Then
                     YesNo = msgboxA("Ball diameter for pinion measurement not entered", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
@@ -576,7 +576,7 @@ Partial Public Class frmGearDimensions
 
             Else
                 DiameterOverBalls(0) = 0.0#
-                DiameterOverOneBall(0) = 0.0#
+                KnownBallDiameter(0) = 0.0#
             End If
             If rbBaseTanDimensionKnownG.Checked Then
                 BaseTangentLength(1) = Value(txtBaseTangentKnownG.Text, "")
@@ -600,16 +600,16 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA("Dimension over balls not entered.", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterOverOneBall(1) = Value(txtBallDiaKnownG.Text, "")
-                BallDiameter(1) = DiameterOverOneBall(1)
-                If DiameterOverOneBall(1) <= 0.0# Then
+                KnownBallDiameter(1) = Value(txtBallDiaKnownG.Text, "")
+                BallDiameter(1) = KnownBallDiameter(1)
+                If KnownBallDiameter(1) <= 0.0# Then
                     YesNo = msgboxA("Ball diameter not entered for Gear", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
 
             Else
                 DiameterOverBalls(1) = 0.0#
-                DiameterOverOneBall(1) = 0.0#
+                KnownBallDiameter(1) = 0.0#
             End If
 
             ' After this block every length is in mm. ScaleCoef then converts mm to inches only
