@@ -55,7 +55,7 @@ Partial Public Class frmGearDimensions
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
-        Dim DiameterPitch_Min, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimumFaceWidth As Double
+        Dim BallDiameterPreferredMax, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimumFaceWidth As Double
         Dim Mess1 As String
         Dim YesNo As MsgBoxResult
         Dim i As Integer
@@ -389,7 +389,7 @@ Partial Public Class frmGearDimensions
             ' 6.512 to 8, and maximum 10.
             BallDiameterMin = 1.44 * GModule
             BallDiameterLimit = 1.628 * GModule
-            DiameterPitch_Min = 2.0# * GModule
+            BallDiameterPreferredMax = 2.0# * GModule
             BallDiameterMax = 2.5 * GModule
 
             ' The default is computed first so it remains in use when the override box is empty.
@@ -418,9 +418,9 @@ Partial Public Class frmGearDimensions
                         MsgPrefix = "Pin diameter for pinion measurement is to large" + vbNewLine + "Maximum is " + Format(ScaleCoef * BallDiameterMax, "0.000")
                         YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
-                    ElseIf Not (BallDiameter(0) > BallDiameterLimit And BallDiameter(0) < DiameterPitch_Min) Then
+                    ElseIf Not (BallDiameter(0) > BallDiameterLimit And BallDiameter(0) < BallDiameterPreferredMax) Then
                         MsgPrefix = "Pin diameter for pinion measurement " + Format(ScaleCoef * BallDiameter(0), "0.000#") + " is out of recommended range" + vbNewLine + _
-                           "Range is " + Format(ScaleCoef * (BallDiameterLimit + 0.001), "0.000") + " to " + Format(ScaleCoef * DiameterPitch_Min - 0.001, "0.000")
+                           "Range is " + Format(ScaleCoef * (BallDiameterLimit + 0.001), "0.000") + " to " + Format(ScaleCoef * BallDiameterPreferredMax - 0.001, "0.000")
                         msg = MsgPrefix
                         msg = msg + vbNewLine + "Results may be inaccuate." + vbNewLine + "Do you want to continue"
                         YesNo = msgboxA(msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, MesgTitle)
@@ -473,7 +473,7 @@ Partial Public Class frmGearDimensions
             If rbInternalGear.Checked Then
                 BallDiameterMin = 1.44 * GModule
                 BallDiameterLimit = 1.44 * GModule
-                DiameterPitch_Min = 1.728 * GModule
+                BallDiameterPreferredMax = 1.728 * GModule
                 BallDiameterMax = 2.5 * GModule
             End If
 
@@ -498,9 +498,9 @@ Partial Public Class frmGearDimensions
                         MsgPrefix = "Pin diameter for gear measurement is to large" + vbNewLine + "Maximum is " + Format(ScaleCoef * BallDiameterMax, "0.000")
                         YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
-                    ElseIf Not (BallDiameter(1) > BallDiameterLimit And BallDiameter(1) < DiameterPitch_Min) Then
+                    ElseIf Not (BallDiameter(1) > BallDiameterLimit And BallDiameter(1) < BallDiameterPreferredMax) Then
                         MsgPrefix = "Pin diameter for gear measurement " + Format(ScaleCoef * BallDiameter(1), "0.000#") + " is out of recommended range" + vbNewLine + _
-                           "Range is " + Format(ScaleCoef * BallDiameterLimit + 0.001, "0.000#") + " to " + Format(ScaleCoef * DiameterPitch_Min - 0.001, "0.000#")
+                           "Range is " + Format(ScaleCoef * BallDiameterLimit + 0.001, "0.000#") + " to " + Format(ScaleCoef * BallDiameterPreferredMax - 0.001, "0.000#")
                         msg = MsgPrefix
                         msg = msg + vbNewLine + "Results may be inaccurate." + vbNewLine + "Do you want to continue"
                         YesNo = msgboxA(msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, MesgTitle)
