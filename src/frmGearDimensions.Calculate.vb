@@ -18,7 +18,7 @@ Partial Public Class frmGearDimensions
         FileDataName = DataFile & SaveForNext
         SaveData(FileDataName)
 
-        Dim BCurvyMax, BCurvyMin As Double
+        Dim BacklashSpecialMax, BacklashSpecialMin As Double
         Dim KnownBallDiameter(1), DiameterBall(1) As Double
         Dim BaseTangentNominal As Double
         Dim BaseTangentLength(1) As Double
@@ -268,23 +268,23 @@ Partial Public Class frmGearDimensions
             debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "Center distance entered")
 
             If rbBacklashSpecial.Checked Then
-                BCurvyMax = Value(txtSpecialBklashMax.Text, "") / ScaleCoef
-                BCurvyMin = Value(txtSpecialBklashMin.Text, "") / ScaleCoef
+                BacklashSpecialMax = Value(txtSpecialBklashMax.Text, "") / ScaleCoef
+                BacklashSpecialMin = Value(txtSpecialBklashMin.Text, "") / ScaleCoef
                 ' Limits are in mm against the module. For m = 2, above 0.3 is refused and above
                 ' 0.14 is queried.
-                If BCurvyMax > 0.15 * GModule Then
-                    YesNo = msgboxA("Excessive Maximum Backlash tolerance specified " + Format(ScaleCoef * BCurvyMax, "0.0###"), MsgBoxStyle.Critical, MesgTitle)
+                If BacklashSpecialMax > 0.15 * GModule Then
+                    YesNo = msgboxA("Excessive Maximum Backlash tolerance specified " + Format(ScaleCoef * BacklashSpecialMax, "0.0###"), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
-                ElseIf BCurvyMax > 0.07 * GModule Then
-                    YesNo = msgboxA("Unusually large Maximum Backlash tolerance specified " + Format(ScaleCoef * BCurvyMax, "0.0###") + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
+                ElseIf BacklashSpecialMax > 0.07 * GModule Then
+                    YesNo = msgboxA("Unusually large Maximum Backlash tolerance specified " + Format(ScaleCoef * BacklashSpecialMax, "0.0###") + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                     If YesNo <> MsgBoxResult.Yes Then
                         Exit Sub
                     End If
                 End If
-                If BCurvyMin >= BCurvyMax Then
-                    YesNo = msgboxA("Minimum Backlash must be less than Maximum Backlash " + Format(ScaleCoef * BCurvyMin, "0.0##"), MsgBoxStyle.Critical, MesgTitle)
+                If BacklashSpecialMin >= BacklashSpecialMax Then
+                    YesNo = msgboxA("Minimum Backlash must be less than Maximum Backlash " + Format(ScaleCoef * BacklashSpecialMin, "0.0##"), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
-                ElseIf BCurvyMax <= 0.0# Or BCurvyMin <= 0.0# Then
+                ElseIf BacklashSpecialMax <= 0.0# Or BacklashSpecialMin <= 0.0# Then
                     YesNo = msgboxA("Warning - Zero or negative backlash tolerance specified" + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                     If YesNo <> MsgBoxResult.Yes Then
                         Exit Sub
@@ -292,11 +292,11 @@ Partial Public Class frmGearDimensions
                 End If
                 ' The values go back to input units so the English block converts all lengths
                 ' exactly once.
-                BCurvyMax = ScaleCoef * BCurvyMax
-                BCurvyMin = ScaleCoef * BCurvyMin
+                BacklashSpecialMax = ScaleCoef * BacklashSpecialMax
+                BacklashSpecialMin = ScaleCoef * BacklashSpecialMin
             Else
-                BCurvyMax = 0.0#
-                BCurvyMin = 0.0#
+                BacklashSpecialMax = 0.0#
+                BacklashSpecialMin = 0.0#
             End If
 
             If rbBacklashBC.Checked Then
@@ -615,8 +615,8 @@ Partial Public Class frmGearDimensions
             ' After this block every length is in mm. ScaleCoef then converts mm to inches only
             ' for display.
             If rbEnglish.Checked Then
-                BCurvyMax = BCurvyMax * 25.4
-                BCurvyMin = BCurvyMin * 25.4
+                BacklashSpecialMax = BacklashSpecialMax * 25.4
+                BacklashSpecialMin = BacklashSpecialMin * 25.4
                 CenterDistance_Entered = CenterDistance_Entered * 25.4
                 CenterDistance_Operating = CenterDistance_Operating * 25.4
                 For iq = 0 To 1
@@ -725,7 +725,7 @@ Partial Public Class frmGearDimensions
             Next iq
 
             If (rbISOStandards.Checked Or rbDIN3963.Checked) Then
-                BackLashAllowanceISO(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BCurvyMin, BCurvyMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
+                BackLashAllowanceISO(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BacklashSpecialMin, BacklashSpecialMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
                 If IErrorMessage > 0 Then
                     YesNo = msgboxA("DIN/ISO standards do not apply to this case." + vbNewLine + _
                         "AGMA standard backlash is used" + vbNewLine + _
@@ -739,7 +739,7 @@ Partial Public Class frmGearDimensions
                     AllowanceMax(1) = 1.5 * AllowanceMin(1)
                 End If
             Else
-                BackLashAllowanceAGMA(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BCurvyMin, BCurvyMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
+                BackLashAllowanceAGMA(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BacklashSpecialMin, BacklashSpecialMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
             End If
             For iq = 0 To 1
                 If AllowanceMin(iq) = 0.0# Then BacklashLetters = "Special"
