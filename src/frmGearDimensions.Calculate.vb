@@ -133,7 +133,7 @@ Partial Public Class frmGearDimensions
 
             ' Degrees, minutes and seconds are combined: 20 deg 30 min gives 20.5.
             PressureAngle = (Value(txtPressureAngleSec.Text, "") / 60.0# + Value(txtPressureAngleMin.Text, "")) / 60.0# + Value(txtPressureAngleDeg.Text, "")
-            ArgInv = PressureAngle * 0.017453292519943295
+            ArgInv = PressureAngle * DegToRad
 
             'get module or diametral pitch and convert to module.
             If rbModule.Checked Then
@@ -204,7 +204,7 @@ Partial Public Class frmGearDimensions
                     HelixAngleRad = 0.0#
                 Else
                     HelixAngleDeg = (Value(txtHelixAngleSec.Text, "") / 60.0# + Value(txtHelixAngleMin.Text, "")) / 60.0# + Value(txtHelixAngleDeg.Text, "")
-                    HelixAngleRad = HelixAngleDeg * 0.017453292519943295
+                    HelixAngleRad = HelixAngleDeg * DegToRad
                     If HelixAngleRad <= 0.0# Then
                         YesNo = msgboxA("Helical gear specified but no helix angle entered" + vbNewLine + "Select spur gear or enter helix angle", MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
@@ -701,7 +701,7 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 HelixAngleUsed = Math.Acos(WorkValue)
-                HelixAngleDeg = HelixAngleUsed * 57.29577951308232
+                HelixAngleDeg = HelixAngleUsed * RadToDeg
                 CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             End If
 
@@ -892,15 +892,15 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 ArgInvA = Math.Acos(WorkValue)
-                If ArgInvA * 57.29577951308232 < 5.0# Then
+                If ArgInvA * RadToDeg < 5.0# Then
                     msg = "Center distance specified is too small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(5.0#, "0.0") + " deg(" + Format(ArgInvA * 57.29577951308232, "0.00") + ")"
+                        "Operating pressure angle is below " + Format(5.0#, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
                     YesNo = msgboxA(msg, MsgBoxStyle.OkOnly, MesgTitle)
 
                     Exit Sub
-                ElseIf ArgInvA * 57.29577951308232 < 15.0# Then
+                ElseIf ArgInvA * RadToDeg < 15.0# Then
                     msg = "Center distance specified is small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(15.0#, "0.0") + " deg(" + Format(ArgInvA * 57.29577951308232, "0.00") + ")" + vbNewLine + _
+                        "Operating pressure angle is below " + Format(15.0#, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")" + vbNewLine + _
                         "Do you want to continue"
                     YesNo = msgboxA(msg, MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, MesgTitle)
                     If YesNo = MsgBoxResult.No Then Exit Sub
@@ -958,7 +958,7 @@ Partial Public Class frmGearDimensions
                 ' This repeats the earlier transverse angle and base helix steps with the solved
                 ' helix angle, because every later formula depends on them.
                 HelixAngleUsed = Math.Acos(WorkValue)
-                HelixAngleDeg = HelixAngleUsed * 57.29577951308232
+                HelixAngleDeg = HelixAngleUsed * RadToDeg
                 HelixAngleRad = HelixAngleUsed
                 PressureAngleTransverse = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
                 For iq = 0 To 1
@@ -1106,7 +1106,7 @@ Partial Public Class frmGearDimensions
 
                     ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
 
-                    DisplayPressureAngleOperating = ArgInvA * 57.29577951308232
+                    DisplayPressureAngleOperating = ArgInvA * RadToDeg
                     If WorkValue < Involute(0.17453292519943295) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 10 deg.", MsgBoxStyle.Exclamation, "Data Check")
                     End If
@@ -1577,7 +1577,7 @@ Partial Public Class frmGearDimensions
             End If
 
             ' This converts the transverse operating angle back to the normal plane, in degrees.
-            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(HelixAngleUsed)) * 57.29577951308232
+            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(HelixAngleUsed)) * RadToDeg
 
         Catch ie As Exception
             ' Any exception thrown in the calculation ends here without a report.
