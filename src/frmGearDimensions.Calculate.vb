@@ -892,15 +892,15 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 ArgInvA = Math.Acos(WorkValue)
-                If ArgInvA * RadToDeg < 5.0# Then
+                If ArgInvA * RadToDeg < MinAlowPressAng Then
                     msg = "Center distance specified is too small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(5.0#, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
+                        "Operating pressure angle is below " + Format(MinAlowPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
                     YesNo = msgboxA(msg, MsgBoxStyle.OkOnly, MesgTitle)
 
                     Exit Sub
-                ElseIf ArgInvA * RadToDeg < 15.0# Then
+                ElseIf ArgInvA * RadToDeg < MinRecPressAng Then
                     msg = "Center distance specified is small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(15.0#, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")" + vbNewLine + _
+                        "Operating pressure angle is below " + Format(MinRecPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")" + vbNewLine + _
                         "Do you want to continue"
                     YesNo = msgboxA(msg, MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, MesgTitle)
                     If YesNo = MsgBoxResult.No Then Exit Sub
