@@ -19,7 +19,7 @@ Partial Public Class frmGearDimensions
         Dim fmt As String
         Dim fmt3 As String
         Dim fmt5 As String
-        Dim PageNr As Integer
+        Dim PadWidth As Integer
 
         Const ColFirst As Integer = 25 ' Columns for tabular line
         Const ColFirstB As Integer = 32 ' Columns for tabular line
@@ -92,12 +92,12 @@ Partial Public Class frmGearDimensions
             ' Unless ReversionTest is set, the calculation ID is replaced by two spaces, which
             ' still go through the centring below.
             If ReversionTest = False Then Line2 = "  "
-            PageNr = Len(Line2)
+            PadWidth = Len(Line2)
             ' Padding to (ColSecond + length) \ 2 puts the text's midpoint near column
             ' ColSecond/2. For example, a 13-character ID gives (47 + 13) \ 2 = 30, which is 17
             ' spaces then the ID.
-            PageNr = (ColSecond + PageNr) \ 2 ' Finds a number that will center the job description in colSecond columns.
-            Line2 = Line2.PadLeft(PageNr)
+            PadWidth = (ColSecond + PadWidth) \ 2 ' Finds a number that will center the job description in colSecond columns.
+            Line2 = Line2.PadLeft(PadWidth)
             PrintLine(OutPutHandle, Line2)
 
             If rbLACR.Checked = True Then PrintLine(OutPutHandle, "HCR(High Contact Ratio) Gear - Use with caution")
