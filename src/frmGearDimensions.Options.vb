@@ -369,7 +369,7 @@ Partial Public Class frmGearDimensions
         End If
 
     End Sub
-    Private Sub opBacklashBC_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashBC.CheckedChanged
+    Private Sub optBacklashBC_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashBC.CheckedChanged
         ' Change 02/10/16 New control framework
         If rbBacklashBC.Checked Then
             BacklashLetters = "BC" ' Change 02/05/17
@@ -404,14 +404,14 @@ Partial Public Class frmGearDimensions
             gbSpecialBacklash.Visible = False
         End If
     End Sub
-    Private Sub rbStandard_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashStandard.CheckedChanged
+    Private Sub optBacklashStandard_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashStandard.CheckedChanged
         ' Change 02/10/16 New control framework
         If rbBacklashStandard.Checked Then
             BacklashLetters = "Standard" ' Change 02/05/17
             gbSpecialBacklash.Visible = False
         End If
     End Sub
-    Private Sub rbReduced_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashReduced.CheckedChanged
+    Private Sub optBacklashReduced_CheckedChanged(ByVal sender As Object, ByVal eventArgs As EventArgs) Handles rbBacklashReduced.CheckedChanged
         ' Change 02/10/16 New control framework
         If rbBacklashReduced.Checked Then
             BacklashLetters = "Reduced" ' Change 02/05/17
