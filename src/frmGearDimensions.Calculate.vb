@@ -46,12 +46,11 @@ Partial Public Class frmGearDimensions
         Dim Quality_AGMA_A(1) As Integer
         Dim ContactStartLength(1) As Double
         Dim DeltaB, DeltaC As Double
-        Dim ByHelixAngleInput As Boolean
         Dim Tolerance_fpt(1) As Double
         Dim MessageText As String = ""
         Dim Tolerance_FD(1) As Double
         Dim ApproachLength(1) As Double
-        Dim BasePitch, ContactRatio, DiameterPressureAngleOperating, RackThickness, tPia As Double
+        Dim BasePitch, ContactRatio, RackThickness, tPia As Double
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
@@ -61,7 +60,7 @@ Partial Public Class frmGearDimensions
         Dim i As Integer
         Dim SpanRecommended, SpanMin, SpanMax As Integer
         Dim MsgPrefix As String
-        Dim ArgInvB, ETP, DisplayPressureAngleOperating, ArcThickness, CrestCheck, CosDiamBase As Double
+        Dim ArgInvB, ETP, ArcThickness, CrestCheck, CosDiamBase As Double
         Dim FPrintForm As frmPrintResults
 
         ' These arrays are not declared here and outlive the call, so values from an earlier run
@@ -633,7 +632,6 @@ Partial Public Class frmGearDimensions
             End If
 
             BCalculateHelixAngle = chkCalculateHelixAngle.Checked
-            ByHelixAngleInput = (HelixAngleDeg = 0.0# Or HelixAngleDeg = 23.0#) And (BCalculateHelixAngle = False)
 
             ' Equal tooth counts on an internal gear form a dog clutch.
             BDogClutch = (Nteeth(1) = Nteeth(0)) And rbInternalGear.Checked
@@ -756,7 +754,6 @@ Partial Public Class frmGearDimensions
             ProfileShiftSum = 0.0#
             debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "Initalize")
             CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
-            DiameterPressureAngleOperating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleRad))
 
             If rbStandardCD.Checked Then
                 CenterDistance_Operating = CenterDistance_Standard
@@ -1106,7 +1103,6 @@ Partial Public Class frmGearDimensions
 
                     ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
 
-                    DisplayPressureAngleOperating = ArgInvA * RadToDeg
                     If WorkValue < Involute(0.17453292519943295) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 10 deg.", MsgBoxStyle.Exclamation, "Data Check")
                     End If
