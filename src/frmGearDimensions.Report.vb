@@ -13,7 +13,7 @@ Partial Public Class frmGearDimensions
 
     Private Sub OutputTempFile(ByVal TempPrintFile As String)
         ' Output Sample file
-        Dim I, BallCen As Integer
+        Dim I, DiaIndex As Integer
         Dim ConversionCoeff As Double
         Dim Line2 As String
         Dim fmt As String
@@ -568,25 +568,25 @@ Partial Public Class frmGearDimensions
                 PrintLine(OutPutHandle, "      manufacture the gears to the specific quality.  Closer tolerances")
                 PrintLine(OutPutHandle, "      may be required for other reasons(e.g. bearing fit). ")
 
-                ' BallCen indexes the two reference diameters here. A diameter of zero or less
+                ' DiaIndex indexes the two reference diameters here. A diameter of zero or less
                 ' suppresses its whole block, and index 2 of Tolerance_Run is the O.D. run-out
                 ' written after the loop.
-                For BallCen = 0 To 1 ' Print out Bore and O.D. Data
-                    If ReferenceDiameters(I, BallCen) > 0 Then
-                        Line2 = "Reference Diameter".PadRight(ColFirstB) + VB.Format(ConversionCoeff * (ReferenceDiameters(I, BallCen)), "0.0##").PadLeft(8)
+                For DiaIndex = 0 To 1 ' Print out Bore and O.D. Data
+                    If ReferenceDiameters(I, DiaIndex) > 0 Then
+                        Line2 = "Reference Diameter".PadRight(ColFirstB) + VB.Format(ConversionCoeff * (ReferenceDiameters(I, DiaIndex)), "0.0##").PadLeft(8)
                         Line2 = Line2.PadRight(ColSecond) + "Bore".PadLeft(8) + "Shaft".PadLeft(8)
                         PrintLine(OutPutHandle, Line2)
                         ' Bore, shaft and run-out tolerances are stored a thousand times larger
                         ' than the other lengths, so they are divided by 1000 before conversion.
                         ' For example, 25 prints as 0.0250 in metric, or 0.00098 in inches.
-                        Line2 = "Size & Form Tolerance".PadRight(ColSecond) + VB.Format(ConversionCoeff * (Tolerance_Bore(I, BallCen) / 1000), fmt5).PadLeft(8)
-                        Line2 = Line2 + VB.Format(ConversionCoeff * (Tolerance_shaft(I, BallCen) / 1000), fmt5).PadLeft(8)
+                        Line2 = "Size & Form Tolerance".PadRight(ColSecond) + VB.Format(ConversionCoeff * (Tolerance_Bore(I, DiaIndex) / 1000), fmt5).PadLeft(8)
+                        Line2 = Line2 + VB.Format(ConversionCoeff * (Tolerance_shaft(I, DiaIndex) / 1000), fmt5).PadLeft(8)
                         PrintLine(OutPutHandle, Line2)
 
-                        Line2 = "Run-out Tolerance".PadRight(ColSecond) + VB.Format(ConversionCoeff * (Tolerance_Run(I, BallCen) / 1000), fmt5).PadLeft(12)
+                        Line2 = "Run-out Tolerance".PadRight(ColSecond) + VB.Format(ConversionCoeff * (Tolerance_Run(I, DiaIndex) / 1000), fmt5).PadLeft(12)
                         PrintLine(OutPutHandle, Line2)
                     End If
-                Next BallCen
+                Next DiaIndex
 
                 Line2 = "O.D. Radial Run-out and Axial run-out tolerance".PadRight(ColSecond) + VB.Format(ConversionCoeff * (Tolerance_Run(I, 2) / 1000), fmt5).PadLeft(12)
                 PrintLine(OutPutHandle, Line2)
