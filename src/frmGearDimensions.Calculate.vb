@@ -18,8 +18,8 @@ Partial Public Class frmGearDimensions
         FileDataName = DataFile & SaveForNext
         SaveData(FileDataName)
 
-        Dim BCurvyMax, BCurvyMin As Double
-        Dim DiameterOverOneBall(1), DiameterBall(1) As Double
+        Dim BacklashSpecialMax, BacklashSpecialMin As Double
+        Dim KnownBallDiameter(1), DiameterBall(1) As Double
         Dim BaseTangentNominal As Double
         Dim BaseTangentLength(1) As Double
         Dim BCalculateHelixAngle As Boolean
@@ -28,13 +28,13 @@ Partial Public Class frmGearDimensions
         Dim dimdif As Double
         Dim DiameterOverBalls(1) As Double
         Dim BDogClutch As Boolean
-        Dim GearAdded, PressureAngleBallCenter, DiameterODBalls, DiameterPitch_Operating, ArgInvA, InvArgB, DiameterBalls As Double
+        Dim FaceContactRatio, PressureAngleBallCenter, PressureAngleTip, PressureAngleTransverse, ArgInvA, InvArgB, HelixAngleUsed As Double
         Dim SpecialTeethSpanned(1), KnownTeethSpanned(1) As Integer
-        Dim CenterDistanceBallDifferential, k, k1 As Double
+        Dim LineOfActionLength, k, k1 As Double
         Dim MesgTitle As String = "Input Data Check"
         Dim BallCenterDiaA, BallCenterDiaB As Double
         Dim msg, msg3 As String
-        Dim ScaleCoef, TeethSpannedMax As Double
+        Dim ScaleCoef, TeethSum As Double
         Dim TiSTS(1) As Double
         Dim ODReduced As Double
         Dim ToothDepth(1) As Double
@@ -44,24 +44,23 @@ Partial Public Class frmGearDimensions
         Dim ta(1) As Boolean
         Dim ProfileShiftSum As Double
         Dim Quality_AGMA_A(1) As Integer
-        Dim BaseTangentDiameterOverInternalgear(1) As Double
+        Dim ContactStartLength(1) As Double
         Dim DeltaB, DeltaC As Double
-        Dim ByHelixAngleInput As Boolean
         Dim Tolerance_fpt(1) As Double
         Dim MessageText As String = ""
         Dim Tolerance_FD(1) As Double
         Dim ApproachLength(1) As Double
-        Dim BaseArcSpacePixel, ContactRatio, DiameterPressureAngleOperating, RackThickness, tPia As Double
+        Dim BasePitch, ContactRatio, RackThickness, tPia As Double
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
-        Dim DiameterPitch_Min, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimuFaceWidthReq As Double
+        Dim BallDiameterPreferredMax, BallDiameterMax, BallDiameterLimit, BallDiameterMin, MinimumFaceWidth As Double
         Dim Mess1 As String
         Dim YesNo As MsgBoxResult
         Dim i As Integer
-        Dim ScaleConst, Temper, Tarf As Integer
+        Dim SpanRecommended, SpanMin, SpanMax As Integer
         Dim MsgPrefix As String
-        Dim ArgInvB, ETP, DisplayPressureAngleOperating, ArcThickness, CrestCheck, CosDiamBase As Double
+        Dim ArgInvB, ETP, ArcThickness, CrestCheck, CosDiamBase As Double
         Dim FPrintForm As frmPrintResults
 
         ' These arrays are not declared here and outlive the call, so values from an earlier run
@@ -70,7 +69,7 @@ Partial Public Class frmGearDimensions
         NrErrorMessages = 0
         For iq = 0 To 1
             BallDiameter(iq) = 0.0#
-            DiameterOverOneBall(iq) = 0.0#
+            KnownBallDiameter(iq) = 0.0#
             DiameterBall(iq) = 0.0#
             DiameterOverBalls(iq) = 0.0#
             ProfileShift(iq) = 0.0#
@@ -133,7 +132,7 @@ Partial Public Class frmGearDimensions
 
             ' Degrees, minutes and seconds are combined: 20 deg 30 min gives 20.5.
             PressureAngle = (Value(txtPressureAngleSec.Text, "") / 60.0# + Value(txtPressureAngleMin.Text, "")) / 60.0# + Value(txtPressureAngleDeg.Text, "")
-            ArgInv = PressureAngle * 0.017453292519943295
+            ArgInv = PressureAngle * DegToRad
 
             'get module or diametral pitch and convert to module.
             If rbModule.Checked Then
@@ -204,7 +203,7 @@ Partial Public Class frmGearDimensions
                     HelixAngleRad = 0.0#
                 Else
                     HelixAngleDeg = (Value(txtHelixAngleSec.Text, "") / 60.0# + Value(txtHelixAngleMin.Text, "")) / 60.0# + Value(txtHelixAngleDeg.Text, "")
-                    HelixAngleRad = HelixAngleDeg * 0.017453292519943295
+                    HelixAngleRad = HelixAngleDeg * DegToRad
                     If HelixAngleRad <= 0.0# Then
                         YesNo = msgboxA("Helical gear specified but no helix angle entered" + vbNewLine + "Select spur gear or enter helix angle", MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
@@ -268,23 +267,23 @@ Partial Public Class frmGearDimensions
             debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "Center distance entered")
 
             If rbBacklashSpecial.Checked Then
-                BCurvyMax = Value(txtSpecialBklashMax.Text, "") / ScaleCoef
-                BCurvyMin = Value(txtSpecialBklashMin.Text, "") / ScaleCoef
+                BacklashSpecialMax = Value(txtSpecialBklashMax.Text, "") / ScaleCoef
+                BacklashSpecialMin = Value(txtSpecialBklashMin.Text, "") / ScaleCoef
                 ' Limits are in mm against the module. For m = 2, above 0.3 is refused and above
                 ' 0.14 is queried.
-                If BCurvyMax > 0.15 * GModule Then
-                    YesNo = msgboxA("Excessive Maximum Backlash tolerance specified " + Format(ScaleCoef * BCurvyMax, "0.0###"), MsgBoxStyle.Critical, MesgTitle)
+                If BacklashSpecialMax > 0.15 * GModule Then
+                    YesNo = msgboxA("Excessive Maximum Backlash tolerance specified " + Format(ScaleCoef * BacklashSpecialMax, "0.0###"), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
-                ElseIf BCurvyMax > 0.07 * GModule Then
-                    YesNo = msgboxA("Unusually large Maximum Backlash tolerance specified " + Format(ScaleCoef * BCurvyMax, "0.0###") + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
+                ElseIf BacklashSpecialMax > 0.07 * GModule Then
+                    YesNo = msgboxA("Unusually large Maximum Backlash tolerance specified " + Format(ScaleCoef * BacklashSpecialMax, "0.0###") + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                     If YesNo <> MsgBoxResult.Yes Then
                         Exit Sub
                     End If
                 End If
-                If BCurvyMin >= BCurvyMax Then
-                    YesNo = msgboxA("Minimum Backlash must be less than Maximum Backlash " + Format(ScaleCoef * BCurvyMin, "0.0##"), MsgBoxStyle.Critical, MesgTitle)
+                If BacklashSpecialMin >= BacklashSpecialMax Then
+                    YesNo = msgboxA("Minimum Backlash must be less than Maximum Backlash " + Format(ScaleCoef * BacklashSpecialMin, "0.0##"), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
-                ElseIf BCurvyMax <= 0.0# Or BCurvyMin <= 0.0# Then
+                ElseIf BacklashSpecialMax <= 0.0# Or BacklashSpecialMin <= 0.0# Then
                     YesNo = msgboxA("Warning - Zero or negative backlash tolerance specified" + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                     If YesNo <> MsgBoxResult.Yes Then
                         Exit Sub
@@ -292,11 +291,11 @@ Partial Public Class frmGearDimensions
                 End If
                 ' The values go back to input units so the English block converts all lengths
                 ' exactly once.
-                BCurvyMax = ScaleCoef * BCurvyMax
-                BCurvyMin = ScaleCoef * BCurvyMin
+                BacklashSpecialMax = ScaleCoef * BacklashSpecialMax
+                BacklashSpecialMin = ScaleCoef * BacklashSpecialMin
             Else
-                BCurvyMax = 0.0#
-                BCurvyMin = 0.0#
+                BacklashSpecialMax = 0.0#
+                BacklashSpecialMin = 0.0#
             End If
 
             If rbBacklashBC.Checked Then
@@ -389,7 +388,7 @@ Partial Public Class frmGearDimensions
             ' 6.512 to 8, and maximum 10.
             BallDiameterMin = 1.44 * GModule
             BallDiameterLimit = 1.628 * GModule
-            DiameterPitch_Min = 2.0# * GModule
+            BallDiameterPreferredMax = 2.0# * GModule
             BallDiameterMax = 2.5 * GModule
 
             ' The default is computed first so it remains in use when the override box is empty.
@@ -418,9 +417,9 @@ Partial Public Class frmGearDimensions
                         MsgPrefix = "Pin diameter for pinion measurement is to large" + vbNewLine + "Maximum is " + Format(ScaleCoef * BallDiameterMax, "0.000")
                         YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
-                    ElseIf Not (BallDiameter(0) > BallDiameterLimit And BallDiameter(0) < DiameterPitch_Min) Then
+                    ElseIf Not (BallDiameter(0) > BallDiameterLimit And BallDiameter(0) < BallDiameterPreferredMax) Then
                         MsgPrefix = "Pin diameter for pinion measurement " + Format(ScaleCoef * BallDiameter(0), "0.000#") + " is out of recommended range" + vbNewLine + _
-                           "Range is " + Format(ScaleCoef * (BallDiameterLimit + 0.001), "0.000") + " to " + Format(ScaleCoef * DiameterPitch_Min - 0.001, "0.000")
+                           "Range is " + Format(ScaleCoef * (BallDiameterLimit + 0.001), "0.000") + " to " + Format(ScaleCoef * BallDiameterPreferredMax - 0.001, "0.000")
                         msg = MsgPrefix
                         msg = msg + vbNewLine + "Results may be inaccuate." + vbNewLine + "Do you want to continue"
                         YesNo = msgboxA(msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, MesgTitle)
@@ -445,18 +444,18 @@ Partial Public Class frmGearDimensions
                 End If
                 ' The recommended span is about z * angle / 180 / cos(helix) + 0.5 + shift term.
                 ' For z = 30, 20 deg, spur and x = 0 this is 4, giving a range of 3 to 5.
-                ScaleConst = CInt(Nteeth(0) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(0) / (Math.PI + Math.Tan(ArgInv)))
+                SpanRecommended = CInt(Nteeth(0) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(0) / (Math.PI + Math.Tan(ArgInv)))
 
-                Temper = Math.Max(ScaleConst - 1, 2)
+                SpanMin = Math.Max(SpanRecommended - 1, 2)
 
-                Tarf = ScaleConst + 1
+                SpanMax = SpanRecommended + 1
 
-                If SpecialTeethSpanned(0) < Temper Or SpecialTeethSpanned(0) > Tarf Then
+                If SpecialTeethSpanned(0) < SpanMin Or SpecialTeethSpanned(0) > SpanMax Then
                     msg = "Nr. of pinon teeth spanned ( " + Format(SpecialTeethSpanned(0), "0") + " ) is outside recomended range." + vbNewLine
-                    If Temper = Tarf Then
-                        msg = msg + "Recommended number of pinion teeth spanned is " + Format(Temper, "0")
+                    If SpanMin = SpanMax Then
+                        msg = msg + "Recommended number of pinion teeth spanned is " + Format(SpanMin, "0")
                     Else
-                        msg = msg + "Range for number of pinion teeth spanned is " + Format(Temper, "0") + " to " + Format(Tarf, "0")
+                        msg = msg + "Range for number of pinion teeth spanned is " + Format(SpanMin, "0") + " to " + Format(SpanMax, "0")
                     End If
 
                     msg = msg + vbNewLine + "Results may be inaccurate." + vbNewLine + "Do you want to proceed?"
@@ -473,7 +472,7 @@ Partial Public Class frmGearDimensions
             If rbInternalGear.Checked Then
                 BallDiameterMin = 1.44 * GModule
                 BallDiameterLimit = 1.44 * GModule
-                DiameterPitch_Min = 1.728 * GModule
+                BallDiameterPreferredMax = 1.728 * GModule
                 BallDiameterMax = 2.5 * GModule
             End If
 
@@ -498,9 +497,9 @@ Partial Public Class frmGearDimensions
                         MsgPrefix = "Pin diameter for gear measurement is to large" + vbNewLine + "Maximum is " + Format(ScaleCoef * BallDiameterMax, "0.000")
                         YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
-                    ElseIf Not (BallDiameter(1) > BallDiameterLimit And BallDiameter(1) < DiameterPitch_Min) Then
+                    ElseIf Not (BallDiameter(1) > BallDiameterLimit And BallDiameter(1) < BallDiameterPreferredMax) Then
                         MsgPrefix = "Pin diameter for gear measurement " + Format(ScaleCoef * BallDiameter(1), "0.000#") + " is out of recommended range" + vbNewLine + _
-                           "Range is " + Format(ScaleCoef * BallDiameterLimit + 0.001, "0.000#") + " to " + Format(ScaleCoef * DiameterPitch_Min - 0.001, "0.000#")
+                           "Range is " + Format(ScaleCoef * BallDiameterLimit + 0.001, "0.000#") + " to " + Format(ScaleCoef * BallDiameterPreferredMax - 0.001, "0.000#")
                         msg = MsgPrefix
                         msg = msg + vbNewLine + "Results may be inaccurate." + vbNewLine + "Do you want to continue"
                         YesNo = msgboxA(msg, MsgBoxStyle.Critical Or MsgBoxStyle.YesNo, MesgTitle)
@@ -519,17 +518,17 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA(MsgPrefix, MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                ScaleConst = CInt(Nteeth(1) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(1) / (Math.PI + Math.Tan(ArgInv)))
+                SpanRecommended = CInt(Nteeth(1) * PressureAngle / (180.0# * Math.Cos(HelixAngleRad)) + 0.5 + 2.0# * ProfileShift(1) / (Math.PI + Math.Tan(ArgInv)))
 
-                Temper = Math.Max(ScaleConst - 1, 2)
+                SpanMin = Math.Max(SpanRecommended - 1, 2)
 
-                Tarf = ScaleConst + 1
-                If SpecialTeethSpanned(1) < Temper Or SpecialTeethSpanned(1) > Tarf Then
+                SpanMax = SpanRecommended + 1
+                If SpecialTeethSpanned(1) < SpanMin Or SpecialTeethSpanned(1) > SpanMax Then
                     msg = "Nr. of gear teeth spanned ( " + Format(SpecialTeethSpanned(1), "0") + " ) is outside recomended range" + vbNewLine
-                    If Temper = Tarf Then
-                        msg = msg + "Recommended number of gear teeth spanned is " + Format(Temper, "0")
+                    If SpanMin = SpanMax Then
+                        msg = msg + "Recommended number of gear teeth spanned is " + Format(SpanMin, "0")
                     Else
-                        msg = msg + "Range for number of gear teeth spanned is " + Format(Temper, "0") + " to " + Format(Tarf, "0")
+                        msg = msg + "Range for number of gear teeth spanned is " + Format(SpanMin, "0") + " to " + Format(SpanMax, "0")
                     End If
                     msg = msg + vbNewLine + "Results may be inaccurate" + vbNewLine + "Do you want to proceed?"
                     YesNo = msgboxA(msg, MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, MesgTitle)
@@ -565,10 +564,10 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA("Dimension over balls not entered for pinion.", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterOverOneBall(0) = Value(txtBallDiaKnownP.Text, "")
+                KnownBallDiameter(0) = Value(txtBallDiaKnownP.Text, "")
                 ' The ball used for the known measurement replaces the default or inspection ball
                 ' for all later calculations.
-                BallDiameter(0) = DiameterOverOneBall(0)
+                BallDiameter(0) = KnownBallDiameter(0)
                 If BallDiameter(0) <= 0.0# Then
                     YesNo = msgboxA("Ball diameter for pinion measurement not entered", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
@@ -576,7 +575,7 @@ Partial Public Class frmGearDimensions
 
             Else
                 DiameterOverBalls(0) = 0.0#
-                DiameterOverOneBall(0) = 0.0#
+                KnownBallDiameter(0) = 0.0#
             End If
             If rbBaseTanDimensionKnownG.Checked Then
                 BaseTangentLength(1) = Value(txtBaseTangentKnownG.Text, "")
@@ -600,23 +599,23 @@ Partial Public Class frmGearDimensions
                     YesNo = msgboxA("Dimension over balls not entered.", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterOverOneBall(1) = Value(txtBallDiaKnownG.Text, "")
-                BallDiameter(1) = DiameterOverOneBall(1)
-                If DiameterOverOneBall(1) <= 0.0# Then
+                KnownBallDiameter(1) = Value(txtBallDiaKnownG.Text, "")
+                BallDiameter(1) = KnownBallDiameter(1)
+                If KnownBallDiameter(1) <= 0.0# Then
                     YesNo = msgboxA("Ball diameter not entered for Gear", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
 
             Else
                 DiameterOverBalls(1) = 0.0#
-                DiameterOverOneBall(1) = 0.0#
+                KnownBallDiameter(1) = 0.0#
             End If
 
             ' After this block every length is in mm. ScaleCoef then converts mm to inches only
             ' for display.
             If rbEnglish.Checked Then
-                BCurvyMax = BCurvyMax * 25.4
-                BCurvyMin = BCurvyMin * 25.4
+                BacklashSpecialMax = BacklashSpecialMax * 25.4
+                BacklashSpecialMin = BacklashSpecialMin * 25.4
                 CenterDistance_Entered = CenterDistance_Entered * 25.4
                 CenterDistance_Operating = CenterDistance_Operating * 25.4
                 For iq = 0 To 1
@@ -633,7 +632,6 @@ Partial Public Class frmGearDimensions
             End If
 
             BCalculateHelixAngle = chkCalculateHelixAngle.Checked
-            ByHelixAngleInput = (HelixAngleDeg = 0.0# Or HelixAngleDeg = 23.0#) And (BCalculateHelixAngle = False)
 
             ' Equal tooth counts on an internal gear form a dog clutch.
             BDogClutch = (Nteeth(1) = Nteeth(0)) And rbInternalGear.Checked
@@ -681,51 +679,51 @@ Partial Public Class frmGearDimensions
                 End If
             End If
 
-            ' TeethSpannedMax holds the signed sum z1 + z2, not a span count. Every standard
+            ' TeethSum holds the signed sum z1 + z2. Every standard
             ' centre distance and shift-sum formula below divides or multiplies by it.
-            TeethSpannedMax = Nteeth(0) + Nteeth(1)
+            TeethSum = Nteeth(0) + Nteeth(1)
 
             ' For example, 60 teeth with m = 3 on a spur pair gives 90.
-            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(HelixAngleRad))
-            ' From here on DiameterBalls holds the helix angle in radians. It is replaced when the
+            CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleRad))
+            ' From here on HelixAngleUsed holds the helix angle in radians. It is replaced when the
             ' helix angle is solved from the centre distance.
-            DiameterBalls = HelixAngleRad
+            HelixAngleUsed = HelixAngleRad
 
             If BCalculateHelixAngle = True Then
                 If CenterDistance_Operating <> 0 Then
                     ' cos(helix) = (z1 + z2)m / (2a). For example, 180/190 gives 18.7 deg.
-                    WorkValue = Math.Abs(TeethSpannedMax * GModule / (2.0# * CenterDistance_Operating))
+                    WorkValue = Math.Abs(TeethSum * GModule / (2.0# * CenterDistance_Operating))
                 End If
                 If WorkValue > 1.0# Or CenterDistance_Operating = 0.0# Then
-                    YesNo = msgboxA("Center distance too small" + vbNewLine + "for helix angle to be calculated" + vbNewLine + "Minimum center distance is " + Format(Math.Abs(TeethSpannedMax * GModule / 2.0#), ""), MsgBoxStyle.Critical, MesgTitle)
+                    YesNo = msgboxA("Center distance too small" + vbNewLine + "for helix angle to be calculated" + vbNewLine + "Minimum center distance is " + Format(Math.Abs(TeethSum * GModule / 2.0#), ""), MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
-                DiameterBalls = Math.Acos(WorkValue)
-                HelixAngleDeg = DiameterBalls * 57.29577951308232
-                CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(DiameterBalls))
+                HelixAngleUsed = Math.Acos(WorkValue)
+                HelixAngleDeg = HelixAngleUsed * RadToDeg
+                CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
             End If
 
             For iq = 0 To 1
                 ' The virtual tooth count is z / cos^3(helix). For example, 20 teeth at 15 deg
                 ' gives 22.19.
-                TiSTS(iq) = Nteeth(iq) / Math.Pow(Math.Cos(DiameterBalls), 3.0)
+                TiSTS(iq) = Nteeth(iq) / Math.Pow(Math.Cos(HelixAngleUsed), 3.0)
             Next iq
-            ' DiameterPitch_Operating holds the transverse pressure angle, atan(tan an / cos b).
+            ' PressureAngleTransverse holds the transverse pressure angle, atan(tan an / cos b).
             ' For 20 deg normal and 15 deg helix it is about 20.65 deg.
-            DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
-            ArgInvA = DiameterPitch_Operating
+            PressureAngleTransverse = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
+            ArgInvA = PressureAngleTransverse
             ' This is cos(base helix) = sin(normal pressure angle) / sin(transverse pressure
             ' angle). DeltaB is the base helix angle used for face contact and measurement
             ' corrections.
-            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(DiameterPitch_Operating))
+            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             For iq = 0 To 1
                 ' Pitch and base diameters are negative for an internal gear.
-                DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
-                DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
+                DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(PressureAngleTransverse)
             Next iq
 
             If (rbISOStandards.Checked Or rbDIN3963.Checked) Then
-                BackLashAllowanceISO(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BCurvyMin, BCurvyMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
+                BackLashAllowanceISO(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BacklashSpecialMin, BacklashSpecialMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
                 If IErrorMessage > 0 Then
                     YesNo = msgboxA("DIN/ISO standards do not apply to this case." + vbNewLine + _
                         "AGMA standard backlash is used" + vbNewLine + _
@@ -739,7 +737,7 @@ Partial Public Class frmGearDimensions
                     AllowanceMax(1) = 1.5 * AllowanceMin(1)
                 End If
             Else
-                BackLashAllowanceAGMA(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BCurvyMin, BCurvyMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
+                BackLashAllowanceAGMA(MeshCode, DiameterPitch, GModule, QualityDIN_ISO_AGMA_A, BacklashSpecialMin, BacklashSpecialMax, BacklashLetters, IErrorMessage, AllowanceMin, AllowanceMax)
             End If
             For iq = 0 To 1
                 If AllowanceMin(iq) = 0.0# Then BacklashLetters = "Special"
@@ -755,15 +753,14 @@ Partial Public Class frmGearDimensions
 
             ProfileShiftSum = 0.0#
             debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "Initalize")
-            CenterDistance_Standard = TeethSpannedMax * GModule / (2.0# * Math.Cos(DiameterBalls))
-            DiameterPressureAngleOperating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleRad))
+            CenterDistance_Standard = TeethSum * GModule / (2.0# * Math.Cos(HelixAngleUsed))
 
             If rbStandardCD.Checked Then
                 CenterDistance_Operating = CenterDistance_Standard
                 debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbStandardCD.Checked")
             ElseIf rbNonStandardCD.Checked Then
                 If rbRack.Checked Then
-                    CenterDistance_Operating = Nteeth(1) * GModule / (2.0# * Math.Cos(DiameterBalls)) + CenterDistance_Entered
+                    CenterDistance_Operating = Nteeth(1) * GModule / (2.0# * Math.Cos(HelixAngleUsed)) + CenterDistance_Entered
                     debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbRack.Checked")
                 Else
                     CenterDistance_Operating = CenterDistance_Entered
@@ -775,7 +772,7 @@ Partial Public Class frmGearDimensions
                 If (iq = 0 And ta(iq)) Or (iq = 1 And ta(iq)) Then
                     'do nothing
                 ElseIf (iq = 0 And rbBallDimensionP.Checked) Or (iq = 1 And rbBallDimensionG.Checked) Then
-                    ProfileShift(iq) = ProfileShiftFromBallDim(DiameterOverBalls(iq), Nteeth(iq), BallDiameter(iq), DeltaB, DiameterBase(iq), 0.5 * (BackLashMin(iq) + BackLashMax(iq)), DiameterPitch_Operating, ArgInv, ScaleCoef, bWarn1)
+                    ProfileShift(iq) = ProfileShiftFromBallDim(DiameterOverBalls(iq), Nteeth(iq), BallDiameter(iq), DeltaB, DiameterBase(iq), 0.5 * (BackLashMin(iq) + BackLashMax(iq)), PressureAngleTransverse, ArgInv, ScaleCoef, bWarn1)
 
                     ' A True bWarn1 ends the run here.
                     If bWarn1 = True Then
@@ -794,7 +791,7 @@ Partial Public Class frmGearDimensions
                         NrErrorMessages = NrErrorMessages + 1
                     End If
                 ElseIf (iq = 0 And rbBaseTanDimensionKnownP.Checked) Or (iq = 1 And rbBaseTanDimensionKnownG.Checked) Then
-                    ProfileShift(iq) = ProfileShiftFromBaseTan(GModule, Nteeth(iq), ArgInv, DiameterPitch_Operating, BaseTangentLength(iq), KnownTeethSpanned(iq), BackLashMin(iq), BackLashMax(iq))
+                    ProfileShift(iq) = ProfileShiftFromBaseTan(GModule, Nteeth(iq), ArgInv, PressureAngleTransverse, BaseTangentLength(iq), KnownTeethSpanned(iq), BackLashMin(iq), BackLashMax(iq))
                     If ProfileShift(iq) > 3.0# Or ProfileShift(iq) < -0.5 Then
                         YesNo = msgboxA("***Base Tangent specified results in excessive profile shift.  " + Format(ProfileShift(iq), "0.###") + vbNewLine + "Check values specified for" + vbNewLine + " Base tangent," + vbNewLine + " Number of teeth spanned" + vbNewLine + "Do you want to proceed with the calculation?", MsgBoxStyle.Question Or MsgBoxStyle.Critical Or MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, MesgTitle)
                         If YesNo = MsgBoxResult.No Then Exit Sub
@@ -834,7 +831,7 @@ Partial Public Class frmGearDimensions
                 ' a * cos(at) = aw * cos(aw) gives the operating angle. Example for a spur pair
                 ' with z1 + z2 = 60, m = 3 and 20 deg: a = 90, aw = 92, which gives aw about 23.18
                 ' deg and a shift sum of about 0.715.
-                ArgInvB = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating
+                ArgInvB = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating
                 If Math.Abs(ArgInvB) <= 1.0# Then
                     ArgInvA = Math.Acos(ArgInvB)
                 Else
@@ -849,7 +846,7 @@ Partial Public Class frmGearDimensions
 
                 ' The shift sum is (z1 + z2)(inv aw - inv at) / (2 tan an). It is the same
                 ' relation the calculated-centre-distance branch inverts.
-                ProfileShiftSum = TeethSpannedMax * (Involute(ArgInvA) - Involute(DiameterPitch_Operating)) / (2.0# * Math.Tan(ArgInv))
+                ProfileShiftSum = TeethSum * (Involute(ArgInvA) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
                 debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbNonStandardCD.Checked")
                 ' This gives the same angle from the base diameters: cos aw = (db1 + db2) / (2aw).
                 ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
@@ -871,36 +868,36 @@ Partial Public Class frmGearDimensions
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
                     ' inv aw = inv at + 2 * sum(x) * tan an / (z1 + z2). The centre distance then
                     ' follows from a * cos at / cos aw.
-                    ArgInvA = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum)
                 Else
                     ' For an internal pair the shift sum is taken as gear minus pinion.
                     ProfileShiftSum = ProfileShift(1) - ProfileShift(0)
                     debugR("Dim", "ProfileShiftSum", ProfileShiftSum, "rbCalculateCD.Checked")
-                    ArgInvA = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax)
+                    ArgInvA = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum)
                 End If
-                CenterDistance_Operating = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(ArgInvA)
+                CenterDistance_Operating = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(ArgInvA)
                 debugR("Dim", "CenterDistance_Operating", CenterDistance_Operating, "rbCalculateCD.Checked")
             End If
 
             ' The operating pressure angle is checked again: below 5 deg stops, below 15 deg asks
             ' and logs.
             If Not BDogClutch And rbNonStandardCD.Checked Then
-                WorkValue = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating
+                WorkValue = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating
 
                 If WorkValue > 1.0# Then
                     YesNo = msgboxA("Impossible GeometryCenter distance is too small", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
                 ArgInvA = Math.Acos(WorkValue)
-                If ArgInvA * 57.29577951308232 < 5.0# Then
+                If ArgInvA * RadToDeg < MinAlowPressAng Then
                     msg = "Center distance specified is too small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(5.0#, "0.0") + " deg(" + Format(ArgInvA * 57.29577951308232, "0.00") + ")"
+                        "Operating pressure angle is below " + Format(MinAlowPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
                     YesNo = msgboxA(msg, MsgBoxStyle.OkOnly, MesgTitle)
 
                     Exit Sub
-                ElseIf ArgInvA * 57.29577951308232 < 15.0# Then
+                ElseIf ArgInvA * RadToDeg < MinRecPressAng Then
                     msg = "Center distance specified is small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(15.0#, "0.0") + " deg(" + Format(ArgInvA * 57.29577951308232, "0.00") + ")" + vbNewLine + _
+                        "Operating pressure angle is below " + Format(MinRecPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")" + vbNewLine + _
                         "Do you want to continue"
                     YesNo = msgboxA(msg, MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, MesgTitle)
                     If YesNo = MsgBoxResult.No Then Exit Sub
@@ -924,7 +921,7 @@ Partial Public Class frmGearDimensions
                 ' AW2 starts as the shift sum at which the operating pressure angle falls to 5 deg
                 ' (0.0873 rad). This sum is negative. If the two undercut minima need more, it is
                 ' raised to their sum, so it ends as the smallest allowed shift sum.
-                AW2 = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(DiameterPitch_Operating)) / (2.0# * Math.Tan(ArgInv))
+                AW2 = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
                 If (TPS_TP(0) + TPS_TP(1)) > AW2 Then
                     TPS_TP(0) = Math.Max(TPS_TP(0), Nteeth(0) * AW2 / (Nteeth(0) + Math.Abs(Nteeth(1))))
                     TPS_TP(1) = Math.Max(TPS_TP(1), AW2 - TPS_TP(0))
@@ -950,36 +947,36 @@ Partial Public Class frmGearDimensions
 
                 debugR("Dim", "CenterDistance_Standard", CenterDistance_Standard, "CalculateHelixAngle")
 
-                WorkValue = TeethSpannedMax * GModule / (2.0# * CenterDistance_Standard)
+                WorkValue = TeethSum * GModule / (2.0# * CenterDistance_Standard)
                 If WorkValue > 1.0# Then
                     YesNo = msgboxA("Center distance too small for module and number of teeth", MsgBoxStyle.Critical, MesgTitle)
                     Exit Sub
                 End If
                 ' This repeats the earlier transverse angle and base helix steps with the solved
                 ' helix angle, because every later formula depends on them.
-                DiameterBalls = Math.Acos(WorkValue)
-                HelixAngleDeg = DiameterBalls * 57.29577951308232
-                HelixAngleRad = DiameterBalls
-                DiameterPitch_Operating = Math.Atan(Math.Tan(ArgInv) / Math.Cos(DiameterBalls))
+                HelixAngleUsed = Math.Acos(WorkValue)
+                HelixAngleDeg = HelixAngleUsed * RadToDeg
+                HelixAngleRad = HelixAngleUsed
+                PressureAngleTransverse = Math.Atan(Math.Tan(ArgInv) / Math.Cos(HelixAngleUsed))
                 For iq = 0 To 1
-                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(DiameterBalls)
-                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(DiameterPitch_Operating)
+                    DiameterPitch(iq) = Nteeth(iq) * GModule / Math.Cos(HelixAngleUsed)
+                    DiameterBase(iq) = DiameterPitch(iq) * Math.Cos(PressureAngleTransverse)
                 Next iq
-                ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / CenterDistance_Operating)
+                ArgInvA = Math.Acos(CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / CenterDistance_Operating)
             End If
 
-            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(DiameterPitch_Operating))
+            DeltaB = Math.Acos(Math.Sin(ArgInv) / Math.Sin(PressureAngleTransverse))
             ' This is the transverse base pitch, pi * db / z. Internal signs cancel.
-            BaseArcSpacePixel = Math.PI * DiameterBase(1) / Nteeth(1)
-            GearAdded = 0.0#
-            MinimuFaceWidthReq = Math.Min(FaceWidth(0), FaceWidth(1))
+            BasePitch = Math.PI * DiameterBase(1) / Nteeth(1)
+            FaceContactRatio = 0.0#
+            MinimumFaceWidth = Math.Min(FaceWidth(0), FaceWidth(1))
 
             If rbHelical.Checked Then
                 ' Face contact ratio = b * tan(base helix) / base pitch. At least 1.15 is required
                 ' and 1.4 is preferred.
-                GearAdded = MinimuFaceWidthReq * Math.Tan(DeltaB) / BaseArcSpacePixel
-                If GearAdded < 1.15 Then
-                    ETP = 1.15 * BaseArcSpacePixel / Math.Tan(DeltaB)
+                FaceContactRatio = MinimumFaceWidth * Math.Tan(DeltaB) / BasePitch
+                If FaceContactRatio < 1.15 Then
+                    ETP = 1.15 * BasePitch / Math.Tan(DeltaB)
                     YesNo = msgboxA("**Face width is less than absolute minimum required." + vbNewLine + "Increase to minimum? " + Format(ScaleCoef * ETP, "0.000"), MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question Or MsgBoxStyle.AbortRetryIgnore, MesgTitle)
                     If YesNo = MsgBoxResult.Cancel Then
                         Exit Sub
@@ -990,27 +987,27 @@ Partial Public Class frmGearDimensions
                         txtFaceWidthG.Text = Format(ScaleCoef * FaceWidth(1), "0.###")
                         ' The ratio is set to the minimum just reached so the preferred check
                         ' still follows.
-                        GearAdded = 1.15
+                        FaceContactRatio = 1.15
                     End If
                 End If
                 MesgTitle = "Information"
 
-                If GearAdded < 1.4 Then
-                    YesNo = msgboxA("**Face width is less than preferred minimum of " + Format(ScaleCoef * 1.4 * BaseArcSpacePixel / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine + _
+                If FaceContactRatio < 1.4 Then
+                    YesNo = msgboxA("**Face width is less than preferred minimum of " + Format(ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine + _
                            "Do you want to change face width?" + vbNewLine + _
                            "Yes to enter change (>= preferred mnimum)" + vbNewLine + _
                            "No to keep present value" + vbNewLine + _
                            "Cancel to return to main screen", MsgBoxStyle.Information Or MsgBoxStyle.YesNoCancel Or MsgBoxStyle.AbortRetryIgnore, MesgTitle)
                     If YesNo = MsgBoxResult.Cancel Then Exit Sub
                     If YesNo = MsgBoxResult.Yes Then
-                        Do While GearAdded <= 1.4
+                        Do While FaceContactRatio <= 1.4
                             ' ETP is in display units. The 0.0005 keeps the rounded suggestion
                             ' above the minimum.
-                            ETP = ScaleCoef * 1.4 * BaseArcSpacePixel / Math.Tan(DeltaB) + 0.0005
+                            ETP = ScaleCoef * 1.4 * BasePitch / Math.Tan(DeltaB) + 0.0005
                             x = InputBox("Enter face width >= " + Format(ETP, "0.000"), "Input Data Check", Format(ETP, "0.000"))
                             If Len(x) > 0 Then
                                 WorkValue = Value(x, "") / ScaleCoef
-                                GearAdded = WorkValue * Math.Tan(DeltaB) / BaseArcSpacePixel
+                                FaceContactRatio = WorkValue * Math.Tan(DeltaB) / BasePitch
                             Else
                                 Exit Sub
                             End If
@@ -1027,7 +1024,7 @@ Partial Public Class frmGearDimensions
 
                 End If
                 ' The axial pitch is base pitch / tan(base helix).
-                msg3 = "*For minimum tooth load fluctuation, make face width  an integral multiple of " + Format(ScaleCoef * BaseArcSpacePixel / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine
+                msg3 = "*For minimum tooth load fluctuation, make face width  an integral multiple of " + Format(ScaleCoef * BasePitch / Math.Tan(DeltaB), "0.000") + vbNewLine + vbNewLine
 
                 YesNo = msgboxA(msg3, MsgBoxStyle.Information, MesgTitle)
 
@@ -1036,12 +1033,12 @@ Partial Public Class frmGearDimensions
             If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
-                InvArgB = InverseInvolute(Involute(DiameterPitch_Operating) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSpannedMax)
+                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSum)
                 ' GP is the operating centre distance at shift sum AW2. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
                 ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
                 ' for the helix angle before it was solved and whose branch reads no GP.
-                GP = CenterDistance_Standard * Math.Cos(DiameterPitch_Operating) / Math.Cos(InvArgB)
+                GP = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(InvArgB)
             End If
 
             If BCalculateHelixAngle = False Then
@@ -1092,7 +1089,7 @@ Partial Public Class frmGearDimensions
                 ElseIf ta(0) And ta(1) Then
 
                     ProfileShiftSum = ProfileShift(0) + ProfileShift(1)
-                    WorkValue = Involute(DiameterPitch_Operating) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSpannedMax
+                    WorkValue = Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSum * Math.Tan(ArgInv) / TeethSum
                     If WorkValue < Involute(0.08726646259971647) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 5 deg", MsgBoxStyle.Critical, MesgTitle)
                         Exit Sub
@@ -1106,7 +1103,6 @@ Partial Public Class frmGearDimensions
 
                     ArgInvA = Math.Acos((DiameterBase(0) + DiameterBase(1)) / (2.0# * CenterDistance_Operating))
 
-                    DisplayPressureAngleOperating = ArgInvA * 57.29577951308232
                     If WorkValue < Involute(0.17453292519943295) Then
                         YesNo = msgboxA("*** Profile shift specified will result in operating" + vbNewLine + "pressure angle of less than 10 deg.", MsgBoxStyle.Exclamation, "Data Check")
                     End If
@@ -1182,7 +1178,7 @@ Partial Public Class frmGearDimensions
                 ' This is the involute of the pressure angle at the ball centre: 2x tan an / z + D
                 ' / (cos bb * db) + inv at - pi / (2z). Example: spur, z = 20, m = 3, D = 5.184
                 ' and x = 0 give about 24.6 deg.
-                WorkValue = 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) + BallDiameter(i) / Math.Cos(DeltaB) / DiameterBase(i) + Involute(DiameterPitch_Operating) - Math.PI / (2.0# * Nteeth(i))
+                WorkValue = 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) + BallDiameter(i) / Math.Cos(DeltaB) / DiameterBase(i) + Involute(PressureAngleTransverse) - Math.PI / (2.0# * Nteeth(i))
                 ' A non-positive involute has no inverse, so the ball cannot seat for this shift
                 ' and ball size.
                 If WorkValue <= 0.0# Then
@@ -1190,7 +1186,7 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 PressureAngleBallCenter = InverseInvolute(WorkValue)
-                WorkValue = Math.Cos(DiameterPitch_Operating) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(DiameterBalls))
+                WorkValue = Math.Cos(PressureAngleTransverse) * Nteeth(i) / (Nteeth(i) + 2.0# * ProfileShift(i) * Math.Cos(HelixAngleUsed))
                 If WorkValue <= 1.0# Then
                     WorkValue = Math.Acos(WorkValue)
                 Else
@@ -1201,7 +1197,7 @@ Partial Public Class frmGearDimensions
                     ' This is the default span count when none was entered or known. Example:
                     ' spur, z = 20, x = 0 gives 2.72, which rounds to 3. The Sign term makes
                     ' rounding work for negative internal tooth counts.
-                    TeethSpanned(i) = CInt((Math.Tan(WorkValue) / Math.Pow(Math.Cos(DeltaB), 2.0) - 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) - Involute(DiameterPitch_Operating)) * Nteeth(i) / Math.PI + 0.5 * Math.Sign(Nteeth(i)))
+                    TeethSpanned(i) = CInt((Math.Tan(WorkValue) / Math.Pow(Math.Cos(DeltaB), 2.0) - 2.0# * ProfileShift(i) * Math.Tan(ArgInv) / Nteeth(i) - Involute(PressureAngleTransverse)) * Nteeth(i) / Math.PI + 0.5 * Math.Sign(Nteeth(i)))
                 End If
 
                 ' Case 0 adds no extra amount. Cases 1 and 2 add a module-based amount twice to
@@ -1221,8 +1217,8 @@ Partial Public Class frmGearDimensions
                     ' Allowances are negative thickness changes, so AllowanceMin is the smaller
                     ' removal. It therefore produces the maximum measurement, and AllowanceMax the
                     ' minimum.
-                    BallCenterDiaA = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMin(i)) * (Math.Cos(DiameterPitch_Operating) / Math.Sin(PressureAngleBallCenter))
-                    BallCenterDiaB = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMax(i)) * (Math.Cos(DiameterPitch_Operating) / Math.Sin(PressureAngleBallCenter))
+                    BallCenterDiaA = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMin(i)) * (Math.Cos(PressureAngleTransverse) / Math.Sin(PressureAngleBallCenter))
+                    BallCenterDiaB = DiameterBase(i) / Math.Cos(PressureAngleBallCenter) + (2.0# * WorkValue + AllowanceMax(i)) * (Math.Cos(PressureAngleTransverse) / Math.Sin(PressureAngleBallCenter))
                     ' With an odd tooth count the balls are not opposite each other, so the centre
                     ' diameter is scaled by cos(pi / 2z). For z = 21 that is 0.9972. Mod of a
                     ' negative internal count still gives a non-zero remainder.
@@ -1240,7 +1236,7 @@ Partial Public Class frmGearDimensions
 
                     ' Base tangent W = m cos an [pi(k - 0.5) + z inv at] + 2xm sin an. Example: z
                     ' = 20, k = 3, m = 3, x = 0, 20 deg gives 22.98 mm.
-                    BaseTangentNominal = (Math.PI * (TeethSpanned(i) - 0.5) + Nteeth(i) * Involute(DiameterPitch_Operating)) * Math.Cos(ArgInv) * GModule + 2.0# * ProfileShift(i) * Math.Sin(ArgInv) * GModule
+                    BaseTangentNominal = (Math.PI * (TeethSpanned(i) - 0.5) + Nteeth(i) * Involute(PressureAngleTransverse)) * Math.Cos(ArgInv) * GModule + 2.0# * ProfileShift(i) * Math.Sin(ArgInv) * GModule
                     BaseTangentMax(i, iq) = Math.Abs(BaseTangentNominal + (2.0# * WorkValue + AllowanceMin(i)))
                     BaseTangentMin(i, iq) = Math.Abs(BaseTangentNominal + (2.0# * WorkValue + AllowanceMax(i)))
 
@@ -1289,14 +1285,14 @@ Partial Public Class frmGearDimensions
                     CosDiamBase = Math.Sign(CosDiamBase)
                 End If
 
-                DiameterODBalls = Math.Acos(CosDiamBase)
+                PressureAngleTip = Math.Acos(CosDiamBase)
                 DeltaC = Math.Atan(DiameterODMin(i) * Math.Tan(HelixAngleRad) / DiameterPitch(i))
 
                 ' This is the arc tooth thickness at the pitch circle including the thickness
                 ' allowance. 1.5707963 is pi/2. The crest thickness then follows from the involute
                 ' difference between pitch and tip.
-                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(DiameterPitch_Operating)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(DiameterPitch_Operating)) / Math.Cos(DiameterBalls)
-                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(DiameterPitch_Operating) - Involute(DiameterODBalls)) * Math.Cos(DeltaC)
+                ArcThickness = ((1.5707963267948966 + 2.0# * ProfileShift(i) * Math.Tan(PressureAngleTransverse)) * GModule + 2.0# * AllowanceMin(i) / Math.Cos(PressureAngleTransverse)) / Math.Cos(HelixAngleUsed)
+                CrestThickness(i) = DiameterODMin(i) * (ArcThickness / DiameterPitch(i) + Involute(PressureAngleTransverse) - Involute(PressureAngleTip)) * Math.Cos(DeltaC)
 
                 If CrestThickness(i) <= 0.0# Then
                     If i = 0 Then
@@ -1352,9 +1348,9 @@ Partial Public Class frmGearDimensions
                     ' Reducing the OD thickens the crest by about 1/tan(tip angle) per unit of
                     ' diameter. Example: crest short by 0.4 at a 30 deg tip angle needs 0.69 less
                     ' OD.
-                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
-                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, DiameterBalls, AllowanceMin(i))
+                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
+                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1374,9 +1370,9 @@ Partial Public Class frmGearDimensions
                 ' passed 0.4m, so one tooth never gets both messages.
                 If CrestCheck < 0.0# And CrestThickness(i) > 0.4 * GModule Then
 
-                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(DiameterODBalls)
-                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(DiameterODBalls))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), DiameterPitch_Operating, DiameterBalls, AllowanceMin(i))
+                    ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
+                    WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin for case hardened gear, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1467,15 +1463,15 @@ Partial Public Class frmGearDimensions
             Next i
 
             ' This is the base tangent length between the two tangency points, |aw| sin aw.
-            CenterDistanceBallDifferential = Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA)
+            LineOfActionLength = Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA)
 
             ' This is each gear's start of contact along the line of action: the mating gear's tip
             ' path minus the base-circle tangent length.
-            BaseTangentDiameterOverInternalgear(0) = 0.5 * (Math.Sqrt(DiameterODMax(1) ^ 2 - DiameterBase(1) ^ 2)) - (CenterDistanceBallDifferential)
+            ContactStartLength(0) = 0.5 * (Math.Sqrt(DiameterODMax(1) ^ 2 - DiameterBase(1) ^ 2)) - (LineOfActionLength)
             If MeshCode = 1 Then
-                BaseTangentDiameterOverInternalgear(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) + CenterDistanceBallDifferential
+                ContactStartLength(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) + LineOfActionLength
             Else
-                BaseTangentDiameterOverInternalgear(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) - (CenterDistanceBallDifferential)
+                ContactStartLength(1) = 0.5 * (Math.Sqrt(DiameterODMax(0) ^ 2 - DiameterBase(0) ^ 2)) - (LineOfActionLength)
             End If
 
             For iq = 0 To 1
@@ -1494,12 +1490,12 @@ Partial Public Class frmGearDimensions
                     Tolerance_Tct(iq) = Math.Abs(BackLashMax(iq) - BackLashMin(iq)) / (2.0# * Math.Sin(ArgInv))
                 End If
                 If MeshCode = 1 Then
-                    RollStart(iq) = BaseTangentDiameterOverInternalgear(iq) * 2.0# / Math.Abs(DiameterBase(iq))
+                    RollStart(iq) = ContactStartLength(iq) * 2.0# / Math.Abs(DiameterBase(iq))
                 Else
                     RollStart(iq) = RollFinish(iq) - 2.0# * (ApproachLength(0) + ApproachLength(1)) / DiameterBase(iq)
                 End If
-                ContactRatioPart(iq) = ApproachLength(iq) / BaseArcSpacePixel
-                DiameterForm(iq) = Math.Sqrt(DiameterBase(iq) ^ 2 + (2.0# * BaseTangentDiameterOverInternalgear(iq)) ^ 2)
+                ContactRatioPart(iq) = ApproachLength(iq) / BasePitch
+                DiameterForm(iq) = Math.Sqrt(DiameterBase(iq) ^ 2 + (2.0# * ContactStartLength(iq)) ^ 2)
             Next iq
 
             ' The internal-gear signs are dropped only after every signed formula has run, just
@@ -1511,7 +1507,7 @@ Partial Public Class frmGearDimensions
             msg3 = ""
 
             If MeshCode = 1 Then
-                ContactRatio = (0.5 * (Math.Sqrt(DiameterODMin(0) ^ 2 - DiameterBase(0) ^ 2) - Math.Sqrt(DiameterODMin(1) ^ 2 - DiameterBase(1) ^ 2)) + (Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA))) / BaseArcSpacePixel
+                ContactRatio = (0.5 * (Math.Sqrt(DiameterODMin(0) ^ 2 - DiameterBase(0) ^ 2) - Math.Sqrt(DiameterODMin(1) ^ 2 - DiameterBase(1) ^ 2)) + (Math.Abs(CenterDistance_Operating) * Math.Sin(ArgInvA))) / BasePitch
             Else
                 ContactRatio = ContactRatioPart(0) + ContactRatioPart(1)
             End If
@@ -1521,8 +1517,8 @@ Partial Public Class frmGearDimensions
             CenterDistance_Operating = Math.Abs(CenterDistance_Operating)
             TeethSpanned(1) = Math.Abs(TeethSpanned(1))
 
-            If GearAdded <> 0.0# Then
-                msg3 = msg3 + "Face contact ratio " + Format(GearAdded, "0.000") + vbNewLine + vbNewLine
+            If FaceContactRatio <> 0.0# Then
+                msg3 = msg3 + "Face contact ratio " + Format(FaceContactRatio, "0.000") + vbNewLine + vbNewLine
             End If
             If msg3 <> "" Then
                 YesNo = msgboxA(msg3, MsgBoxStyle.Information Or MsgBoxStyle.OkOnly, "Information")
@@ -1535,7 +1531,7 @@ Partial Public Class frmGearDimensions
             End If
 
             ' sin(base helix) = sin(helix) * cos an.
-            HelixAngleBase = Math.Asin(Math.Sin(DiameterBalls) * Math.Cos(ArgInv))
+            HelixAngleBase = Math.Asin(Math.Sin(HelixAngleUsed) * Math.Cos(ArgInv))
 
             For iq = 0 To 1
                 ' Stub teeth (hz < m) get a depth of 1.8m and all others 2.25m. A rack always gets
@@ -1577,7 +1573,7 @@ Partial Public Class frmGearDimensions
             End If
 
             ' This converts the transverse operating angle back to the normal plane, in degrees.
-            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(DiameterBalls)) * 57.29577951308232
+            PressureAngleOperating = Math.Atan(Math.Tan(ArgInvA) * Math.Cos(HelixAngleUsed)) * RadToDeg
 
         Catch ie As Exception
             ' Any exception thrown in the calculation ends here without a report.
