@@ -98,10 +98,10 @@ Module ProjectParameters
     Public DebugStringA As String = ""
     Public First As Boolean = True
     Public SuppressPrint As Boolean = False
-    Public StrB89 As String = ""
-    Public StrB89A As String = ""
-    Public ReversionTest As Boolean = False
-    Public ReversionFileDataInput As String                                                       ' revision test
+    Public IntExtTestValues As String = ""
+    Public IntExtTestHeading As String = ""
+    Public RegressionTest As Boolean = False
+    Public RegressionFileDataInput As String                                                       ' regression test
     Public ReleaseVersion As String
 
 
@@ -136,7 +136,7 @@ Module ProjectParameters
     ''' These are in degrees. Convert them before comparing with radian angles, e.g. 15 × DegToRad ≈
     ''' 0.2618 rad.
     ''' </summary>
-    Public Const MinAlowPressAng As Double = 5.0
+    Public Const MinAllowPressAng As Double = 5.0
     Public Const MinRecPressAng As Double = 15.0
 
     Public Const MinPinionTeethCyl As Integer = 8
@@ -161,7 +161,7 @@ Module ProjectParameters
     ''' </summary>
     Public Const AGMA2000 As Integer = 1
     Public Const AGMA2015 As Integer = 2
-    Public Const DIN3693 As Integer = 3
+    Public Const DIN3963 As Integer = 3
     Public Const ISO As Integer = 4
 
     Public Const InLbf As Integer = 1

@@ -100,11 +100,11 @@ Partial Module SharedSubroutines
   End Function
 
   ''' <summary>
-  ''' When ReversionTest or GenIJ is set, no dialog appears and rNr is returned. When rNr is omitted
+  ''' When RegressionTest or GenIJ is set, no dialog appears and rNr is returned. When rNr is omitted
   ''' that is 0, which matches no button.
   ''' </summary>
   Public Function msgboxA(MsgA As String, MsgStyle As MsgBoxStyle, Title As String, Optional rNr As MsgBoxResult = Nothing) As MsgBoxResult
-    If ReversionTest = False And GenIJ = False Then
+    If RegressionTest = False And GenIJ = False Then
       msgboxA = MsgBox(MsgA, MsgStyle, Title)
     Else
       Return rNr

@@ -1195,8 +1195,8 @@ Partial Public Class frmGearDesign
         txtProfileShiftPinion.Text = Format(ProfShift(0), "0.000")
         txtProfileShiftGear.Text = Format(ProfShift(1), "0.000")
         gbxResults.Visible = True
-        ' The results window is skipped when ReversionTest is set.
-        If Not ReversionTest Then
+        ' The results window is skipped when RegressionTest is set.
+        If Not RegressionTest Then
             Dim PrintForm As New frmPrintResults
             ResultsFile = TempPrintFile
             PrintForm.ShowDialog(Me)

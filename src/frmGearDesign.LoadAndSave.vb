@@ -93,17 +93,17 @@ Partial Public Class frmGearDesign
 
         ' Regression mode reads one input file, recalculates, writes inputs plus printed results
         ' to a matching output file, and then closes the form.
-        If ProjectParameters.ReversionTest Then
+        If ProjectParameters.RegressionTest Then
             Dim FileNr As Integer
             FileNr = FreeFile()
-            FileOpen(FileNr, ProjectParameters.ReversionFileDataInput, OpenMode.Input, OpenAccess.Read)
+            FileOpen(FileNr, ProjectParameters.RegressionFileDataInput, OpenMode.Input, OpenAccess.Read)
             Dim FileDataInput As String = ""
             Input(FileNr, FileDataInput)
             ' The first field only has to contain the marker, in any case. The release version
             ' that SaveData writes after it is not checked.
             Dim x As Integer = InStr(FileDataInput, "InputDataForGearDesign", CompareMethod.Text)
             If x <= 0 Then
-                msgboxA(ProjectParameters.ReversionFileDataInput & " is not a valid Design input file ", MsgBoxStyle.Critical, "Error")
+                msgboxA(ProjectParameters.RegressionFileDataInput & " is not a valid Design input file ", MsgBoxStyle.Critical, "Error")
                 FileClose(FileNr)
                 Exit Sub
             End If
@@ -121,7 +121,7 @@ Partial Public Class frmGearDesign
             ' Replace changes every occurrence of "Input" in the path, not only the folder name.
             ' For example "C:\T\Input\a.txt" becomes "C:\T\Output\R 5 a.txt" when ReleaseVersion
             ' is "5".
-            Dim FileDataOutput As String = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output")
+            Dim FileDataOutput As String = Replace(ProjectParameters.RegressionFileDataInput, "Input", "Output")
             FileDataOutput = Replace(FileDataOutput, "Output\", "Output\R " & ProjectParameters.ReleaseVersion & " ")
             ' The inputs go first, written fresh. The printed results are then appended record by
             ' record, so the output can be re-read as an input file followed by results.

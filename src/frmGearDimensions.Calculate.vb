@@ -889,9 +889,9 @@ Partial Public Class frmGearDimensions
                     Exit Sub
                 End If
                 ArgInvA = Math.Acos(WorkValue)
-                If ArgInvA * RadToDeg < MinAlowPressAng Then
+                If ArgInvA * RadToDeg < MinAllowPressAng Then
                     msg = "Center distance specified is too small." + vbNewLine + _
-                        "Operating pressure angle is below " + Format(MinAlowPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
+                        "Operating pressure angle is below " + Format(MinAllowPressAng, "0.0") + " deg(" + Format(ArgInvA * RadToDeg, "0.00") + ")"
                     YesNo = msgboxA(msg, MsgBoxStyle.OkOnly, MesgTitle)
 
                     Exit Sub
@@ -1583,8 +1583,8 @@ Partial Public Class frmGearDimensions
 
         OutputTempFile(TempPrintFile)
 
-        ' With ReversionTest set the file is written but no dialog is shown.
-        If ReversionTest Then Exit Sub
+        ' With RegressionTest set the file is written but no dialog is shown.
+        If RegressionTest Then Exit Sub
 
         FPrintForm = New frmPrintResults
         ResultsFile = TempPrintFile

@@ -60,16 +60,16 @@ Partial Public Class frmGearDimensions
             Exit Sub
         End If
         'if reversion testing is desired then do the following
-        If ProjectParameters.ReversionTest = True Then
+        If ProjectParameters.RegressionTest = True Then
             filenr = FreeFile()
-            FileOpen(filenr, ProjectParameters.ReversionFileDataInput, OpenMode.Input, OpenAccess.Read)
+            FileOpen(filenr, ProjectParameters.RegressionFileDataInput, OpenMode.Input, OpenAccess.Read)
             Dim FileString As String = ""
             Input(filenr, FileString)
             ' The first field must contain this marker (case-insensitive) for the file to count as
             ' a gear dimension input file.
             Dim itest As Integer = InStr(FileString, "InputDataForGearDimensions", CompareMethod.Text)
             If itest <= 0 Then
-                Dim ff As MsgBoxResult = msgboxA(ProjectParameters.ReversionFileDataInput + " is not a valid Dimension input file ", MsgBoxStyle.Critical, "Error")
+                Dim ff As MsgBoxResult = msgboxA(ProjectParameters.RegressionFileDataInput + " is not a valid Dimension input file ", MsgBoxStyle.Critical, "Error")
                 FileClose(filenr)
                 Exit Sub
             End If
@@ -86,17 +86,17 @@ Partial Public Class frmGearDimensions
 
             ' FileDataName is kept here and put back after the output is written, undoing anything
             ' the calculation or save leaves in it.
-            Dim ReversionValue As String = FileDataName
-            Dim FileToPrintReversion As String
+            Dim RegressionValue As String = FileDataName
+            Dim FileToPrintRegression As String
 
             ' Replaces every "Input" in the path, case-sensitively, including any in the file
             ' name. E.g. "Tests\Input\F01.txt" becomes "Tests\Output\F01.txt" and then
             ' "Tests\Output\R <ReleaseVersion> F01.txt". The second Replace only acts when a
             ' folder named "Output" is followed by a backslash.
-            FileToPrintReversion = Replace(ProjectParameters.ReversionFileDataInput, "Input", "Output", 1, -1)
-            FileToPrintReversion = Replace(FileToPrintReversion, "Output\", "Output\" + "R " + ProjectParameters.ReleaseVersion + " ")
+            FileToPrintRegression = Replace(ProjectParameters.RegressionFileDataInput, "Input", "Output", 1, -1)
+            FileToPrintRegression = Replace(FileToPrintRegression, "Output\", "Output\" + "R " + ProjectParameters.ReleaseVersion + " ")
             ' The inputs are written first, and the report is appended after them below.
-            SaveData(FileToPrintReversion)
+            SaveData(FileToPrintRegression)
 
             '---*** copy the print file to the summary file there should bee version info from the tool strip menu item
             'read info from the tempprint file ndd1 created when run was done
@@ -104,7 +104,7 @@ Partial Public Class frmGearDimensions
             FileOpen(ndd1, ProjectParameters.TempPrintFile, OpenMode.Input)
             'write info to the appriopriate file
             Dim ndd2 As Integer = FreeFile()
-            FileOpen(ndd2, FileToPrintReversion, OpenMode.Append)
+            FileOpen(ndd2, FileToPrintRegression, OpenMode.Append)
             Dim StringDataLine As String = Nothing
             'read nd1 data line by line and then write to summary file
             While (Not EOF(ndd1))
@@ -113,7 +113,7 @@ Partial Public Class frmGearDimensions
             End While
 
 
-            FileDataName = ReversionValue
+            FileDataName = RegressionValue
             FileClose(ndd1)
             FileClose(ndd2) 'close files
             ' The regression run ends here without restoring the last-used inputs.

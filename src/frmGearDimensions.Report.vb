@@ -89,9 +89,9 @@ Partial Public Class frmGearDimensions
             Line2 = "<<*Courier New,14," & 1
             PrintLine(OutPutHandle, Line2)
             Line2 = txtCalculationID.Text
-            ' Unless ReversionTest is set, the calculation ID is replaced by two spaces, which
+            ' Unless RegressionTest is set, the calculation ID is replaced by two spaces, which
             ' still go through the centring below.
-            If ReversionTest = False Then Line2 = "  "
+            If RegressionTest = False Then Line2 = "  "
             PadWidth = Len(Line2)
             ' Padding to (ColSecond + length) \ 2 puts the text's midpoint near column
             ' ColSecond/2. For example, a 13-character ID gives (47 + 13) \ 2 = 30, which is 17

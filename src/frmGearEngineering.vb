@@ -11,11 +11,11 @@ Public Class frmGearEngineering
         Dim Args As ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
         If Args.Count > 0 AndAlso Args(0).ToUpper = "/IJ" Then GenIJ = True
         If Args.Count > 1 AndAlso Args(0).ToUpper = "/R" Then
-            ReversionTest = True
-            ReversionFileDataInput = Args(1)
+            RegressionTest = True
+            RegressionFileDataInput = Args(1)
             Dim FileNr As Integer = FreeFile()
             Dim Marker As String = ""
-            FileOpen(FileNr, ReversionFileDataInput, OpenMode.Input, OpenAccess.Read)
+            FileOpen(FileNr, RegressionFileDataInput, OpenMode.Input, OpenAccess.Read)
             Input(FileNr, Marker)
             FileClose(FileNr)
             rbGearDesign.Checked = InStr(Marker, DesignDataFileID, CompareMethod.Text) > 0

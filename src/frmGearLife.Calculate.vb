@@ -675,7 +675,7 @@ Partial Public Class frmGearLife
 
             ' First is cleared so DebugStringA is written only once. DebugString is appended on
             ' every run. The Int/Ext table takes the same heading and record.
-            If EITest Then StrB89A &= DebugStringA : StrB89 &= DebugString
+            If EITest Then IntExtTestHeading &= DebugStringA : IntExtTestValues &= DebugString
             If First Then
                 DebugStringA = DebugStringA & vbCrLf
                 My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugStringA, True)
@@ -1335,7 +1335,7 @@ Partial Public Class frmGearLife
 
         ' Regression runs and suppressed printing still leave the report in TempPrintFile, but
         ' skip the dialog.
-        If ReversionTest Or SuppressPrint Then Exit Sub
+        If RegressionTest Or SuppressPrint Then Exit Sub
         Dim frmprt As New frmPrintResults
 
         ResultsFile = TempPrintFile

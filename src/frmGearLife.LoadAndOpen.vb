@@ -125,24 +125,24 @@ Partial Public Class frmGearLife
         Dim PrintFileInputNR As Integer
         Dim PrintFileOutputNR As Integer
         Dim OldFileData As String
-        ' Regression mode reads ReversionFileDataInput and recalculates. It writes the inputs plus
+        ' Regression mode reads RegressionFileDataInput and recalculates. It writes the inputs plus
         ' the report to an output file, then closes the form without waiting for the user.
-        If ReversionTest Then
+        If RegressionTest Then
             fileinputnumber =
                 FreeFile()
-            FileOpen(fileinputnumber, ReversionFileDataInput, OpenMode.Input, OpenAccess.Read)
+            FileOpen(fileinputnumber, RegressionFileDataInput, OpenMode.Input, OpenAccess.Read)
             Temp = ""
             Input(fileinputnumber, Temp)
             ' The first field must contain the marker somewhere in it. CompareMethod.Text makes
             ' the match case-insensitive.
             Start = InStr(Temp, "InputDataForGearAnalysis", CompareMethod.Text)
             If Not Start > 0 Then
-                msgboxA(ReversionFileDataInput & " is not a valid Analysis input file ", vbCritical, "Error", 0)
+                msgboxA(RegressionFileDataInput & " is not a valid Analysis input file ", vbCritical, "Error", 0)
                 FileClose(fileinputnumber)
                 Exit Sub
             End If
             ' ReadSavedData closes the file itself on both its success and error paths.
-            ReadSavedData(fileinputnumber, ReversionFileDataInput)
+            ReadSavedData(fileinputnumber, RegressionFileDataInput)
             FileClose(fileinputnumber)
 
             X = Nothing ' most code ignore EventArgs
@@ -156,7 +156,7 @@ Partial Public Class frmGearLife
             ' Replace is case-sensitive and changes every "Input" in the path, including the file
             ' name. For example, "Input\spur.txt" becomes "Output\spur.txt", then "Output\R " &
             ' ReleaseVersion & " spur.txt".
-            PrintFileName = Replace(ReversionFileDataInput, "Input", "Output")
+            PrintFileName = Replace(RegressionFileDataInput, "Input", "Output")
             PrintFileName = Replace(PrintFileName, "Output\",
                                    "Output\" & "R " & ReleaseVersion & " ")
             ' SaveData writes the input values first. The report from TempPrintFile is then

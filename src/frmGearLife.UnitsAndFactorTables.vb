@@ -240,16 +240,16 @@ Partial Public Class frmGearLife
                         For A = 0 To 1
                             If A = 0 Then rbExternal.Checked = True Else rbInternal.Checked = True
                             Call btnCalculate_Click(Nothing, Nothing)
-                            ' F lets the StrB89A heading into the report only after the first
-                            ' calculation; afterwards StrB89A is cleared on every pass. Each
-                            ' StrB89 result is appended to the dated file and cleared, so a second
+                            ' F lets the IntExtTestHeading into the report only after the first
+                            ' calculation; afterwards IntExtTestHeading is cleared on every pass. Each
+                            ' IntExtTestValues result is appended to the dated file and cleared, so a second
                             ' run on the same day adds to the same file.
-                            If F Then ProjectParameters.StrB89A = ProjectParameters.StrB89A + ControlChars.CrLf : My.Computer.FileSystem.WriteAllText(FNAME, ProjectParameters.StrB89A, True) : F = False
-                            ProjectParameters.StrB89A = ""
-                            ProjectParameters.StrB89 = ProjectParameters.StrB89 + ControlChars.CrLf : My.Computer.FileSystem.WriteAllText(FNAME, ProjectParameters.StrB89, True) : ProjectParameters.StrB89 = ""
+                            If F Then ProjectParameters.IntExtTestHeading = ProjectParameters.IntExtTestHeading + ControlChars.CrLf : My.Computer.FileSystem.WriteAllText(FNAME, ProjectParameters.IntExtTestHeading, True) : F = False
+                            ProjectParameters.IntExtTestHeading = ""
+                            ProjectParameters.IntExtTestValues = ProjectParameters.IntExtTestValues + ControlChars.CrLf : My.Computer.FileSystem.WriteAllText(FNAME, ProjectParameters.IntExtTestValues, True) : ProjectParameters.IntExtTestValues = ""
                         Next A
                     Next L
-                    ProjectParameters.StrB89 = ProjectParameters.StrB89 + ControlChars.CrLf
+                    ProjectParameters.IntExtTestValues = ProjectParameters.IntExtTestValues + ControlChars.CrLf
                 Next K
             Next B
         Next J

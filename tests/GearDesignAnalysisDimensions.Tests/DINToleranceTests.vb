@@ -25,7 +25,7 @@ Public Class DINToleranceTests
     <Fact>
     Public Sub RackKeepsISOAndOutOfRangeGivesZero()
         Dim FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt As Double
-        ProjectParameters.ReversionTest = True
+        ProjectParameters.RegressionTest = True
         Try
             FF = 1 : FP = 1 : FPA = 1 : FR = 1 : FB = 1 : Tct = 1 : Ttct = 1
             CalcTolerancesDIN(1, 2, 75, 6, 1.5, 15, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
@@ -34,7 +34,7 @@ Public Class DINToleranceTests
             CalcTolerancesDIN(1, 0, -60, 6, 0.75, 30, 0, FF, FP, FPA, FR, FB, Tct, Ttct, FD, Fpt)
             Assert.Equal(0.0, FF + FP + FPA + FR + FB + Fpt)
         Finally
-            ProjectParameters.ReversionTest = False
+            ProjectParameters.RegressionTest = False
         End Try
     End Sub
 

@@ -26,12 +26,12 @@ Public Class DimensionsTests
         Directory.CreateDirectory(Folder & "Input")
         Directory.CreateDirectory(Folder & "Output")
         File.Copy(ProjectParameters.DataFile & "LastDimensionRun.txt", Folder & "Input" & Sep & Name)
-        ProjectParameters.ReversionTest = True
-        ProjectParameters.ReversionFileDataInput = ProjectParameters.DataFile & "Dimension\Input\" & Name
+        ProjectParameters.RegressionTest = True
+        ProjectParameters.RegressionFileDataInput = ProjectParameters.DataFile & "Dimension\Input\" & Name
         Try
             Call New frmGearDimensions().Show()
         Finally
-            ProjectParameters.ReversionTest = False
+            ProjectParameters.RegressionTest = False
         End Try
         Return File.ReadAllText(Folder & "Output" & Sep & "R " & ProjectParameters.ReleaseVersion & " " & Name)
     End Function
@@ -316,7 +316,7 @@ Public Class DimensionsTests
         Dim F As New frmGearDimensions
         F.Show()
         Pair(F, "20", "40", "20")
-        ProjectParameters.ReversionTest = True
+        ProjectParameters.RegressionTest = True
         Try
             F.rbHelical.Checked = True
             F.btnCalculateDimensions.PerformClick()
@@ -328,7 +328,7 @@ Public Class DimensionsTests
             Assert.Equal(0.0, F.DiameterPitch(0))
             Assert.False(File.Exists(ProjectParameters.TempPrintFile))
         Finally
-            ProjectParameters.ReversionTest = False
+            ProjectParameters.RegressionTest = False
             F.Close()
         End Try
     End Sub
@@ -346,7 +346,7 @@ Public Class DimensionsTests
         F.rbCalculateCD.Checked = True
         F.txtSpecifiedProfileShiftP.Text = "0.5"
         F.txtSpecifiedProfileShiftG.Text = "0"
-        ProjectParameters.ReversionTest = True
+        ProjectParameters.RegressionTest = True
         Try
             F.chkInspectionBallDiaG.Checked = True
             F.txtInspectionBallDiameterG.Text = "11"
@@ -356,7 +356,7 @@ Public Class DimensionsTests
             F.btnCalculateDimensions.PerformClick()
             Assert.Single(Regex.Matches(File.ReadAllText(ProjectParameters.TempPrintFile), "crest width to thin").Cast(Of Match)())
         Finally
-            ProjectParameters.ReversionTest = False
+            ProjectParameters.RegressionTest = False
             F.Close()
         End Try
     End Sub

@@ -3,7 +3,7 @@ Imports System.Text.RegularExpressions
 ''' <summary>
 ''' The Gear Design window as a user runs it: in regression mode (Load reads the input file,
 ''' calculates, writes the Output file beside it and closes), or shown, through its own buttons,
-''' with ReversionTest keeping msgboxA and the report window quiet.
+''' with RegressionTest keeping msgboxA and the report window quiet.
 ''' </summary>
 Public Class GearDesignTests
     ''' <summary>Fills a shown window and keeps it with Cancel, the window's own save.</summary>
@@ -135,12 +135,12 @@ Public Class GearDesignTests
     Private Function Calculated(Setup As Action(Of frmGearDesign)) As frmGearDesign
         Dim Form As New frmGearDesign
         Form.Show()
-        ReversionTest = True
+        RegressionTest = True
         Try
             Setup(Form)
             Form.btnCalculate.PerformClick()
         Finally
-            ReversionTest = False
+            RegressionTest = False
         End Try
         Return Form
     End Function

@@ -5,7 +5,7 @@ Imports Microsoft.Win32
 
 ''' <summary>
 ''' The material table window, opened as Gear Engineering opens it, driven through its handlers.
-''' ReversionTest lets msgboxA answer 0, which is neither No nor Cancel, so every question goes on.
+''' RegressionTest lets msgboxA answer 0, which is neither No nor Cancel, so every question goes on.
 ''' </summary>
 Public Class MaterialTableTests
     Implements IDisposable
@@ -16,14 +16,14 @@ Public Class MaterialTableTests
     Public Sub New()
         StartInNewFolder()
         N = ProjectParameters.MaterialTable.GetLength(0) - 1
-        ProjectParameters.ReversionTest = True
+        ProjectParameters.RegressionTest = True
         Form = New frmAddEditMaterialTable
         Form.Show()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
-        ProjectParameters.ReversionTest = False
+        ProjectParameters.RegressionTest = False
     End Sub
 
     Private Shared Function RegistryCount() As Integer
@@ -171,7 +171,7 @@ Public Class MaterialTableTests
         Form.cmbMaterial.SelectedIndex = 1
         TypeMaterial("Edited steel", "29,000,000", "100,000")
         ' The user answers Cancel to "Confirm change to Material".
-        ProjectParameters.ReversionTest = False
+        ProjectParameters.RegressionTest = False
         Answering(Sub() Form.btnSaveChanges.PerformClick(), DialogResult.Cancel)
         Assert.Equal(First, ProjectParameters.MaterialData(1))
     End Sub

@@ -19,13 +19,13 @@ Module TestFolders
     ''' closes. Returns that Output file.
     ''' </summary>
     Function Regression(InputFile As String, Open As Action) As String
-        ProjectParameters.ReversionTest = True
-        ProjectParameters.ReversionFileDataInput = InputFile
+        ProjectParameters.RegressionTest = True
+        ProjectParameters.RegressionFileDataInput = InputFile
         Try
             Open()
         Finally
-            ProjectParameters.ReversionTest = False
-            ProjectParameters.ReversionFileDataInput = Nothing
+            ProjectParameters.RegressionTest = False
+            ProjectParameters.RegressionFileDataInput = Nothing
         End Try
         Return File.ReadAllText(InputFile.Replace("Input", "Output"))
     End Function
