@@ -24,7 +24,7 @@ Partial Public Class frmGearLife
         Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
         Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
         Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
-        Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
+        Dim Material1 As Integer, Ratio As Double, MeshSign As Double
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
@@ -101,14 +101,14 @@ Partial Public Class frmGearLife
             Else
                 Material(1) = MaterialData(Material1)
             End If
-            ' AddendumFactor carries the sign of Z1 in the center distance and operating pitch
+            ' MeshSign carries the sign of Z1 in the center distance and operating pitch
             ' diameter formulas. Internal gears subtract it and external gears add it. For
             ' example, with m=2, Z1=20, Z2=60 and no helix, a_std is 80 for an external mesh and
             ' 40 for an internal one.
             If rbInternal.Checked Then
-                PGParms.MeshType = 1 : AddendumFactor = -1
+                PGParms.MeshType = 1 : MeshSign = -1
             Else
-                PGParms.MeshType = 0 : AddendumFactor = 1
+                PGParms.MeshType = 0 : MeshSign = 1
             End If
             ' Degrees, minutes and seconds are combined as (sec/60 + min)/60 + deg. For example,
             ' 20°30'0" gives 20.5 degrees. The same rule is used for the helix, shaft and spiral
@@ -384,8 +384,8 @@ Partial Public Class frmGearLife
                 ' This is the standard center distance, m·(Z2 ± Z1)/(2·cos β). Profile shifts in
                 ' module units then move it to the operating value, with the same sign rule as the
                 ' tooth counts. Bevel pairs leave a at 0.
-                PGParms.a_std = PGParms.mn_Module * (PGParms.Z2 + AddendumFactor * PGParms.Z1) / (2 * Cos(PGParms.beta * (PI / 180))) 'Eq. 23.2
-                PGParms.a = PGParms.a_std + PGParms.mn_Module * AddendumFactor * (PGParms.ProfileShift1 + PGParms.ProfileShift2) 'Eqs. 23.3,.4
+                PGParms.a_std = PGParms.mn_Module * (PGParms.Z2 + MeshSign * PGParms.Z1) / (2 * Cos(PGParms.beta * (PI / 180))) 'Eq. 23.2
+                PGParms.a = PGParms.a_std + PGParms.mn_Module * MeshSign * (PGParms.ProfileShift1 + PGParms.ProfileShift2) 'Eqs. 23.3,.4
             Else
                 PGParms.a = 0
             End If
@@ -485,7 +485,7 @@ Partial Public Class frmGearLife
             If Cylindrical Then
                 ' The operating pinion pitch diameter is 2a·Z1/(Z2 ± Z1). For example, a=80, Z1=20
                 ' and Z2=60 give 40 mm. For bevel gears dw1 is the outer pitch diameter Z1·m.
-                PGParms.dw1 = 2 * PGParms.a * PGParms.Z1 / (AddendumFactor * PGParms.Z1 + PGParms.Z2) 'Eq. 23.9
+                PGParms.dw1 = 2 * PGParms.a * PGParms.Z1 / (MeshSign * PGParms.Z1 + PGParms.Z2) 'Eq. 23.9
             Else
                 PGParms.dw1 = PGParms.Z1 * PGParms.mn_Module
             End If
