@@ -29,7 +29,7 @@ Partial Public Class frmGearLife
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
         Dim Pname As String, HertzU As String, FactorHertz As Double, Output As Boolean
-        Dim BPvTorque As Double, Torque As Double, G2 As Double, G1 As Double
+        Dim BPvTorque As Double, FactorTorque As Double, G2 As Double, G1 As Double
         Dim BV As String, Atext As String, BT As String, BW As Double
         Dim optDM As MsgBoxResult
         Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
@@ -770,7 +770,7 @@ Partial Public Class frmGearLife
             ' N·m→in·lbf 8.850746 or N·m→ft·lbf 0.7375622.
             If rbMetric.Checked Then
                 DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : SigmaT = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
-                FactorForce = 1 : Torque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
+                FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
             Else
                 DimRad = 0.03937007874015748 : LengthUnit = " in"
                 FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
@@ -779,9 +779,9 @@ Partial Public Class frmGearLife
                 Units = 1.341022 : unittxt = " HP"
                 FactorForce = 0.224809
                 If TorqueUnitUsed = InLbf Then
-                    Torque = 8.850746 : BV = "[In Lbf]"
+                    FactorTorque = 8.850746 : BV = "[In Lbf]"
                 Else
-                    Torque = 0.7375621666666666 : BV = "[Ft Lbf]"
+                    FactorTorque = 0.7375621666666666 : BV = "[Ft Lbf]"
                 End If
                 BD = "[Lbf]" : BW = PI / 304.8 : BT = "Ft/min"
             End If
@@ -1028,30 +1028,30 @@ Partial Public Class frmGearLife
             PrintLine(PrintFileNr, Atext)
             ' Torque in N·m is power in kW times 9549.297 over speed in rpm, since 60000/(2π) =
             ' 9549.297. The smaller of pitting and bending capacity governs. For example, 10 kW at
-            ' 1000 rpm gives 95.49 N·m, and Torque then converts that to the chosen output unit.
-            BPvTorque = Min(PittingPower(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * Torque
+            ' 1000 rpm gives 95.49 N·m, and FactorTorque then converts that to the chosen output unit.
+            BPvTorque = Min(PittingPower(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * FactorTorque
             If BPvTorque >= 100 Then TorqueFormat = "#,##0" Else If BPvTorque >= 10 Then TorqueFormat = "0.0" Else If BPvTorque >= 1 Then TorqueFormat = "0.00" Else If BPvTorque >= 0.1 Then TorqueFormat = "0.000" Else TorqueFormat = "0.0000"
             ' Tangential force is torque over the pitch radius in metres, with dw1 in mm, so 2000
-            ' turns the diameter into a radius in metres. Dividing by Torque undoes the torque
+            ' turns the diameter into a radius in metres. Dividing by FactorTorque undoes the torque
             ' unit before FactorForce is applied. For example, 95.49 N·m on a 40 mm diameter gives
             ' 95.49/0.02 = 4774.6 N.
-            BPvTorque = BPvTorque / (PGParms.dw1 / 2000) * FactorForce / Torque
+            BPvTorque = BPvTorque / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
             If BPvTorque >= 100 Then ForceFormat = "#,##0" Else If BPvTorque > 10 Then ForceFormat = "0.0" Else If BPvTorque >= 1 Then ForceFormat = "0.00" Else If BPvTorque >= 0.1 Then ForceFormat = "0.000" Else ForceFormat = "0.0000"
             ' The table is printed only when the governing force for the longest life is positive.
             ' Otherwise the note below explains the "*" entries in the capacity table.
             If BPvTorque > 0 Then
 
                 For index = 0 To 4
-                    G1 = Min(PittingPower(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * Torque
+                    G1 = Min(PittingPower(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * FactorTorque
                     ' Gear torque uses the gear speed omega1·Ratio, where Ratio = Z1/Z2. For
                     ' example, 1000 rpm with 20/60 teeth gives 333.3 rpm, so the gear carries
                     ' three times the pinion torque for the same power.
-                    G2 = Min(PittingPower(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                    ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
+                    G2 = Min(PittingPower(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * FactorTorque
+                    ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
                     ' The gear pitch diameter is dw1/Ratio. Because both torque and diameter scale
                     ' by the tooth ratio, the gear force equals the pinion force whenever the two
                     ' capacities are equal.
-                    ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                    ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / FactorTorque
                     Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, TorqueFormat).PadLeft(9).PadRight(12) & Format(G2, TorqueFormat).PadLeft(10).PadRight(15)
                     Atext = Atext & Format(ForcePinion, ForceFormat).PadLeft(9).PadRight(15) & Format(ForceGear, ForceFormat).PadLeft(9)
                     PrintLine(PrintFileNr, Atext)
@@ -1065,10 +1065,10 @@ Partial Public Class frmGearLife
             If Cylindrical Then
                 ' The static row uses the same torque and force conversions as the life rows,
                 ' without the pitting limit.
-                G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * Torque
-                G2 = StaticBend(1) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
-                ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * FactorTorque
+                G2 = StaticBend(1) / (PGParms.omega1 * Ratio) * 9549.297 * FactorTorque
+                ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
+                ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / FactorTorque
                 Atext = "Static".PadLeft(7).PadRight(12) & Format(G1, "#,##0").PadLeft(9).PadRight(12) & Format(G2, "#,##0").PadLeft(10).PadRight(15)
                 Atext = Atext & Format(ForcePinion, "#,##0").PadLeft(9).PadRight(15) & Format(ForceGear, "#,##0").PadLeft(9)
                 PrintLine(PrintFileNr, Atext)
