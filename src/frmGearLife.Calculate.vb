@@ -21,7 +21,7 @@ Partial Public Class frmGearLife
         Dim InputError As Boolean = False
         Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
-        Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
+        Dim StressU As String, FactorZE As Double, PrintFileNr As Integer
         Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
         Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, MeshSign As Double
@@ -769,12 +769,12 @@ Partial Public Class frmGearLife
             ' 12.043 (that is, √145.038), kW→hp 1.341022, and N→lbf 0.224809. Torque uses
             ' N·m→in·lbf 8.850746 or N·m→ft·lbf 0.7375622.
             If rbMetric.Checked Then
-                DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : SigmaT = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
+                DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : FactorZE = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
                 FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
             Else
                 DimRad = 0.03937007874015748 : LengthUnit = " in"
                 FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
-                SigmaT = 12.043 : StressU = "(Lbf/in^2)^0.5"
+                FactorZE = 12.043 : StressU = "(Lbf/in^2)^0.5"
 
                 Units = 1.341022 : unittxt = " HP"
                 FactorForce = 0.224809
@@ -1191,7 +1191,7 @@ Partial Public Class frmGearLife
                     Atext = "Ytheta - Temperature Factor 19".PadRight(47)
                     Atext = Atext & Format(Testfactors.YTheta, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZE - Elastic Coefficient 12".PadRight(47)
-                    Atext = Atext & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
+                    Atext = Atext & Format(Testfactors.ZE * FactorZE, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
                     Atext = "ZR - Surface Condition Factor Pit 13".PadRight(47)
                     Atext = Atext & Format(Testfactors.Zr(0), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZW - Hardness Ratio Factor 17".PadRight(47)
@@ -1290,7 +1290,7 @@ Partial Public Class frmGearLife
                         Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     End If
                     Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
-                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * FactorZE, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
                     Atext = "ZI (I) - Geometry Factor - Pitting 15".PadRight(47) & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZW (CH) - Hardness Ratio Factor 17".PadRight(47) & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     If GearType = 3 Or GearType = 4 Then
