@@ -19,7 +19,6 @@ Partial Public Class frmGearLife
         Dim Material(1) As ProjectParameters.GearMaterial
         Dim Nr_pts As Integer = 0
         Dim InputError As Boolean = False
-        Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
         Dim StressU As String, FactorZE As Double, PrintFileNr As Integer
         Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
@@ -28,7 +27,7 @@ Partial Public Class frmGearLife
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
-        Dim Pname As String, HertzU As String, FactorHertz As Double, Output As Boolean
+        Dim Pname As String, HertzU As String, FactorHertz As Double
         Dim BPvTorque As Double, FactorTorque As Double, G2 As Double, G1 As Double
         Dim BV As String, Atext As String, BT As String, BW As Double
         Dim optDM As MsgBoxResult
@@ -498,9 +497,8 @@ Partial Public Class frmGearLife
             ' Both radius error flags are cleared before the factor calculations. If either is set
             ' afterwards, the partial report is shown and the run ends.
             RadiusError(0) = False : RadiusError(1) = False
-            Output = False
             If Cylindrical Then
-                ThicknessFactorPress = 1 : RTempW = 0
+                RTempW = 0
                 If RTempW = 0 Then
                     PGParms.hao = WholeDepthFactorFunction(PGParms.alpha_N)
                 Else
@@ -512,7 +510,6 @@ Partial Public Class frmGearLife
                             "No to use usual value" & vbCrLf & _
                             "Cancel to return to input screen", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Verification", 0)
                         If optDM = MsgBoxResult.Yes Then
-                            Output = True
                             PGParms.hao = RTempW
                         ElseIf optDM = MsgBoxResult.No Then
                         ElseIf optDM = MsgBoxResult.Cancel Then
@@ -521,7 +518,6 @@ Partial Public Class frmGearLife
                     End If
                 End If
             Else 'THIS IS AGMA 2003 calculation of thickness factor
-                ThicknessFactorPress = 1
             End If
 
 
