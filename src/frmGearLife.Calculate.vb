@@ -29,7 +29,7 @@ Partial Public Class frmGearLife
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
         Dim Pname As String, HertzU As String, FactorHertz As Double
         Dim BPvTorque As Double, FactorTorque As Double, G2 As Double, G1 As Double
-        Dim BV As String, Atext As String, BT As String, BW As Double
+        Dim BV As String, Atext As String
         Dim optDM As MsgBoxResult
         Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
         Dim FWLimitCone As Double, FWLimitModule As Double, BevelTCR() As Double
@@ -766,7 +766,7 @@ Partial Public Class frmGearLife
             ' N·m→in·lbf 8.850746 or N·m→ft·lbf 0.7375622.
             If rbMetric.Checked Then
                 DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : FactorZE = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
-                FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
+                FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]"
             Else
                 DimRad = 0.03937007874015748 : LengthUnit = " in"
                 FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
@@ -779,7 +779,7 @@ Partial Public Class frmGearLife
                 Else
                     FactorTorque = 0.7375621666666666 : BV = "[Ft Lbf]"
                 End If
-                BD = "[Lbf]" : BW = PI / 304.8 : BT = "Ft/min"
+                BD = "[Lbf]"
             End If
 
             ' Ratio is Z1/Z2 and scales speeds and diameters from the pinion to the gear.
