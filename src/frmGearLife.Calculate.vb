@@ -19,18 +19,17 @@ Partial Public Class frmGearLife
         Dim Material(1) As ProjectParameters.GearMaterial
         Dim Nr_pts As Integer = 0
         Dim InputError As Boolean = False
-        Dim ThicknessFactorPress As Double
         Dim AtoUnit As Double, RTempW As Double, PitchAngle() As Double
-        Dim StressU As String, SigmaT As Double, PrintFileNr As Integer
+        Dim StressU As String, FactorZE As Double, PrintFileNr As Integer
         Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
         Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
-        Dim Material1 As Integer, Ratio As Double, AddendumFactor As Double
+        Dim Material1 As Integer, Ratio As Double, MeshSign As Double
         Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
-        Dim Pname As String, HertzU As String, FactorHertz As Double, Output As Boolean
-        Dim BPvTorque As Double, Torque As Double, G2 As Double, G1 As Double
-        Dim BV As String, Atext As String, BT As String, BW As Double
+        Dim Pname As String, HertzU As String, FactorHertz As Double
+        Dim BPvTorque As Double, FactorTorque As Double, G2 As Double, G1 As Double
+        Dim BV As String, Atext As String
         Dim optDM As MsgBoxResult
         Dim ShaftAngle As Double, GearRatio As Double, PitchDiameter() As Double
         Dim FWLimitCone As Double, FWLimitModule As Double, BevelTCR() As Double
@@ -101,14 +100,14 @@ Partial Public Class frmGearLife
             Else
                 Material(1) = MaterialData(Material1)
             End If
-            ' AddendumFactor carries the sign of Z1 in the center distance and operating pitch
+            ' MeshSign carries the sign of Z1 in the center distance and operating pitch
             ' diameter formulas. Internal gears subtract it and external gears add it. For
             ' example, with m=2, Z1=20, Z2=60 and no helix, a_std is 80 for an external mesh and
             ' 40 for an internal one.
             If rbInternal.Checked Then
-                PGParms.MeshType = 1 : AddendumFactor = -1
+                PGParms.MeshType = 1 : MeshSign = -1
             Else
-                PGParms.MeshType = 0 : AddendumFactor = 1
+                PGParms.MeshType = 0 : MeshSign = 1
             End If
             ' Degrees, minutes and seconds are combined as (sec/60 + min)/60 + deg. For example,
             ' 20°30'0" gives 20.5 degrees. The same rule is used for the helix, shaft and spiral
@@ -384,8 +383,8 @@ Partial Public Class frmGearLife
                 ' This is the standard center distance, m·(Z2 ± Z1)/(2·cos β). Profile shifts in
                 ' module units then move it to the operating value, with the same sign rule as the
                 ' tooth counts. Bevel pairs leave a at 0.
-                PGParms.a_std = PGParms.mn_Module * (PGParms.Z2 + AddendumFactor * PGParms.Z1) / (2 * Cos(PGParms.beta * (PI / 180))) 'Eq. 23.2
-                PGParms.a = PGParms.a_std + PGParms.mn_Module * AddendumFactor * (PGParms.ProfileShift1 + PGParms.ProfileShift2) 'Eqs. 23.3,.4
+                PGParms.a_std = PGParms.mn_Module * (PGParms.Z2 + MeshSign * PGParms.Z1) / (2 * Cos(PGParms.beta * (PI / 180))) 'Eq. 23.2
+                PGParms.a = PGParms.a_std + PGParms.mn_Module * MeshSign * (PGParms.ProfileShift1 + PGParms.ProfileShift2) 'Eqs. 23.3,.4
             Else
                 PGParms.a = 0
             End If
@@ -485,7 +484,7 @@ Partial Public Class frmGearLife
             If Cylindrical Then
                 ' The operating pinion pitch diameter is 2a·Z1/(Z2 ± Z1). For example, a=80, Z1=20
                 ' and Z2=60 give 40 mm. For bevel gears dw1 is the outer pitch diameter Z1·m.
-                PGParms.dw1 = 2 * PGParms.a * PGParms.Z1 / (AddendumFactor * PGParms.Z1 + PGParms.Z2) 'Eq. 23.9
+                PGParms.dw1 = 2 * PGParms.a * PGParms.Z1 / (MeshSign * PGParms.Z1 + PGParms.Z2) 'Eq. 23.9
             Else
                 PGParms.dw1 = PGParms.Z1 * PGParms.mn_Module
             End If
@@ -498,9 +497,8 @@ Partial Public Class frmGearLife
             ' Both radius error flags are cleared before the factor calculations. If either is set
             ' afterwards, the partial report is shown and the run ends.
             RadiusError(0) = False : RadiusError(1) = False
-            Output = False
             If Cylindrical Then
-                ThicknessFactorPress = 1 : RTempW = 0
+                RTempW = 0
                 If RTempW = 0 Then
                     PGParms.hao = WholeDepthFactorFunction(PGParms.alpha_N)
                 Else
@@ -512,7 +510,6 @@ Partial Public Class frmGearLife
                             "No to use usual value" & vbCrLf & _
                             "Cancel to return to input screen", MsgBoxStyle.OkCancel + MsgBoxStyle.AbortRetryIgnore + MsgBoxStyle.Question, "Verification", 0)
                         If optDM = MsgBoxResult.Yes Then
-                            Output = True
                             PGParms.hao = RTempW
                         ElseIf optDM = MsgBoxResult.No Then
                         ElseIf optDM = MsgBoxResult.Cancel Then
@@ -521,7 +518,6 @@ Partial Public Class frmGearLife
                     End If
                 End If
             Else 'THIS IS AGMA 2003 calculation of thickness factor
-                ThicknessFactorPress = 1
             End If
 
 
@@ -769,21 +765,21 @@ Partial Public Class frmGearLife
             ' 12.043 (that is, √145.038), kW→hp 1.341022, and N→lbf 0.224809. Torque uses
             ' N·m→in·lbf 8.850746 or N·m→ft·lbf 0.7375622.
             If rbMetric.Checked Then
-                DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : SigmaT = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
-                FactorForce = 1 : Torque = 1 : BV = "[N M]" : BD = "[N]" : BW = PI / 60000 : BT = "m/sec"
+                DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : FactorZE = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
+                FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]"
             Else
                 DimRad = 0.03937007874015748 : LengthUnit = " in"
                 FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
-                SigmaT = 12.043 : StressU = "(Lbf/in^2)^0.5"
+                FactorZE = 12.043 : StressU = "(Lbf/in^2)^0.5"
 
                 Units = 1.341022 : unittxt = " HP"
                 FactorForce = 0.224809
                 If TorqueUnitUsed = InLbf Then
-                    Torque = 8.850746 : BV = "[In Lbf]"
+                    FactorTorque = 8.850746 : BV = "[In Lbf]"
                 Else
-                    Torque = 0.7375621666666666 : BV = "[Ft Lbf]"
+                    FactorTorque = 0.7375621666666666 : BV = "[Ft Lbf]"
                 End If
-                BD = "[Lbf]" : BW = PI / 304.8 : BT = "Ft/min"
+                BD = "[Lbf]"
             End If
 
             ' Ratio is Z1/Z2 and scales speeds and diameters from the pinion to the gear.
@@ -1028,30 +1024,30 @@ Partial Public Class frmGearLife
             PrintLine(PrintFileNr, Atext)
             ' Torque in N·m is power in kW times 9549.297 over speed in rpm, since 60000/(2π) =
             ' 9549.297. The smaller of pitting and bending capacity governs. For example, 10 kW at
-            ' 1000 rpm gives 95.49 N·m, and Torque then converts that to the chosen output unit.
-            BPvTorque = Min(PittingPower(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * Torque
+            ' 1000 rpm gives 95.49 N·m, and FactorTorque then converts that to the chosen output unit.
+            BPvTorque = Min(PittingPower(0, 0), GearBendPower(0, 0)) / PGParms.omega1 * 9549.297 * FactorTorque
             If BPvTorque >= 100 Then TorqueFormat = "#,##0" Else If BPvTorque >= 10 Then TorqueFormat = "0.0" Else If BPvTorque >= 1 Then TorqueFormat = "0.00" Else If BPvTorque >= 0.1 Then TorqueFormat = "0.000" Else TorqueFormat = "0.0000"
             ' Tangential force is torque over the pitch radius in metres, with dw1 in mm, so 2000
-            ' turns the diameter into a radius in metres. Dividing by Torque undoes the torque
+            ' turns the diameter into a radius in metres. Dividing by FactorTorque undoes the torque
             ' unit before FactorForce is applied. For example, 95.49 N·m on a 40 mm diameter gives
             ' 95.49/0.02 = 4774.6 N.
-            BPvTorque = BPvTorque / (PGParms.dw1 / 2000) * FactorForce / Torque
+            BPvTorque = BPvTorque / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
             If BPvTorque >= 100 Then ForceFormat = "#,##0" Else If BPvTorque > 10 Then ForceFormat = "0.0" Else If BPvTorque >= 1 Then ForceFormat = "0.00" Else If BPvTorque >= 0.1 Then ForceFormat = "0.000" Else ForceFormat = "0.0000"
             ' The table is printed only when the governing force for the longest life is positive.
             ' Otherwise the note below explains the "*" entries in the capacity table.
             If BPvTorque > 0 Then
 
                 For index = 0 To 4
-                    G1 = Min(PittingPower(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * Torque
+                    G1 = Min(PittingPower(index, 0), GearBendPower(index, 0)) / PGParms.omega1 * 9549.297 * FactorTorque
                     ' Gear torque uses the gear speed omega1·Ratio, where Ratio = Z1/Z2. For
                     ' example, 1000 rpm with 20/60 teeth gives 333.3 rpm, so the gear carries
                     ' three times the pinion torque for the same power.
-                    G2 = Min(PittingPower(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                    ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
+                    G2 = Min(PittingPower(index, 1), GearBendPower(index, 1)) / (PGParms.omega1 * Ratio) * 9549.297 * FactorTorque
+                    ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
                     ' The gear pitch diameter is dw1/Ratio. Because both torque and diameter scale
                     ' by the tooth ratio, the gear force equals the pinion force whenever the two
                     ' capacities are equal.
-                    ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                    ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / FactorTorque
                     Atext = Format(Hours(index), "#,##0").PadLeft(7).PadRight(12) & Format(G1, TorqueFormat).PadLeft(9).PadRight(12) & Format(G2, TorqueFormat).PadLeft(10).PadRight(15)
                     Atext = Atext & Format(ForcePinion, ForceFormat).PadLeft(9).PadRight(15) & Format(ForceGear, ForceFormat).PadLeft(9)
                     PrintLine(PrintFileNr, Atext)
@@ -1065,10 +1061,10 @@ Partial Public Class frmGearLife
             If Cylindrical Then
                 ' The static row uses the same torque and force conversions as the life rows,
                 ' without the pitting limit.
-                G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * Torque
-                G2 = StaticBend(1) / (PGParms.omega1 * Ratio) * 9549.297 * Torque
-                ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / Torque
-                ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / Torque
+                G1 = StaticBend(0) / PGParms.omega1 * 9549.297 * FactorTorque
+                G2 = StaticBend(1) / (PGParms.omega1 * Ratio) * 9549.297 * FactorTorque
+                ForcePinion = G1 / (PGParms.dw1 / 2000) * FactorForce / FactorTorque
+                ForceGear = G2 / (PGParms.dw1 / Ratio / 2000) * FactorForce / FactorTorque
                 Atext = "Static".PadLeft(7).PadRight(12) & Format(G1, "#,##0").PadLeft(9).PadRight(12) & Format(G2, "#,##0").PadLeft(10).PadRight(15)
                 Atext = Atext & Format(ForcePinion, "#,##0").PadLeft(9).PadRight(15) & Format(ForceGear, "#,##0").PadLeft(9)
                 PrintLine(PrintFileNr, Atext)
@@ -1191,7 +1187,7 @@ Partial Public Class frmGearLife
                     Atext = "Ytheta - Temperature Factor 19".PadRight(47)
                     Atext = Atext & Format(Testfactors.YTheta, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZE - Elastic Coefficient 12".PadRight(47)
-                    Atext = Atext & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
+                    Atext = Atext & Format(Testfactors.ZE * FactorZE, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
                     Atext = "ZR - Surface Condition Factor Pit 13".PadRight(47)
                     Atext = Atext & Format(Testfactors.Zr(0), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZW - Hardness Ratio Factor 17".PadRight(47)
@@ -1290,7 +1286,7 @@ Partial Public Class frmGearLife
                         Atext = Atext & (Format(Testfactors.Ks(0), "0.###")).PadLeft(7) & (Format(Testfactors.Ks(1), "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     End If
                     Atext = "YZ (KR) - Reliability factor 19".PadRight(47) & Format(Testfactors.YZ, "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
-                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * SigmaT, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
+                    Atext = "ZE (CP) - Elastic Coefficient 21".PadRight(47) & Format(Testfactors.ZE * FactorZE, "0").PadLeft(7) & StressU : PrintLine(PrintFileNr, Atext)
                     Atext = "ZI (I) - Geometry Factor - Pitting 15".PadRight(47) & Format(Testfactors.Z_I, "0.000").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "ZW (CH) - Hardness Ratio Factor 17".PadRight(47) & Format(Testfactors.Zw(0), "0.###").PadLeft(7) & Format(Testfactors.Zw(1), "0.###").PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     If GearType = 3 Or GearType = 4 Then
