@@ -235,14 +235,14 @@ Module AGMAFunctions
         Dim aw, inv_aw As Double
         Dim alpha_n As Double = PGParms.alpha_N * (Math.PI / 180)          'convert to radians
         Dim alpha_t As Double = Math.Atan(Math.Tan(alpha_n) / Math.Cos(PGParms.beta * (Math.PI / 180)))
-        Dim N1, N2, E1, E2, MTExt As Double
+        Dim N1, N2, x1, x2, MTExt As Double
         N1 = PGParms.Z1
         N2 = PGParms.Z2
-        E1 = PGParms.ProfileShift1
-        E2 = PGParms.ProfileShift2
+        x1 = PGParms.ProfileShift1
+        x2 = PGParms.ProfileShift2
         If PGParms.MeshType = InternalGearMesh Then MTExt = -1 Else MTExt = 1
         ' For MeshType 1 the signs flip, so the shift and tooth sums become differences.
-        aw = (2 * Math.Tan(alpha_n)) * (E1 + E2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
+        aw = (2 * Math.Tan(alpha_n)) * (x1 + x2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
         PhiTOperating = InverseInvolute(aw)
     End Function
 
