@@ -232,7 +232,7 @@ Module AGMAFunctions
     End Function
 
     Function PhiTOperating(ByRef PGParms As ProjectParameters.GearDesc) As Double
-        Dim aw, inv_aw As Double
+        Dim inv_aw As Double
         Dim alpha_n As Double = PGParms.alpha_N * (Math.PI / 180)          'convert to radians
         Dim alpha_t As Double = Math.Atan(Math.Tan(alpha_n) / Math.Cos(PGParms.beta * (Math.PI / 180)))
         Dim N1, N2, x1, x2, MTExt As Double
@@ -242,8 +242,8 @@ Module AGMAFunctions
         x2 = PGParms.ProfileShift2
         If PGParms.MeshType = InternalGearMesh Then MTExt = -1 Else MTExt = 1
         ' For MeshType 1 the signs flip, so the shift and tooth sums become differences.
-        aw = (2 * Math.Tan(alpha_n)) * (x1 + x2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
-        PhiTOperating = InverseInvolute(aw)
+        inv_aw = (2 * Math.Tan(alpha_n)) * (x1 + x2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
+        PhiTOperating = InverseInvolute(inv_aw)
     End Function
 
 
