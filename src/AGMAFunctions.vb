@@ -195,19 +195,19 @@ Module AGMAFunctions
     End Function
 
     Function YNTfactorBevel(ByVal HoursLife As Double, ByVal RPM As Double) As Double
-        Dim NL1, NL, N As Double
+        Dim YnT, NL, N As Double
         N = RPM * 60.0 * HoursLife         'number of revolutions
         NL = N
         ' The three pieces meet, giving 2.7 at 1000 cycles and about 1.04 at 3e6 cycles.
         Select Case NL
             Case Is <= 1000                 'Constant life factor Very short life
-                NL1 = 2.7
+                YnT = 2.7
             Case Is <= 3.0E+06              'Long life of more than 1000 cycles
-                NL1 = 6.1514 * (N ^ -0.1192)
+                YnT = 6.1514 * (N ^ -0.1192)
             Case Else                       'High life
-                NL1 = 1.683 * (N ^ -0.0323)
+                YnT = 1.683 * (N ^ -0.0323)
         End Select
-        Return NL1
+        Return YnT
     End Function
 
     Function ZE_Factor(ByVal PGMaterial() As ProjectParameters.GearMaterial) As Double
