@@ -140,7 +140,7 @@ Module AGMAFunctions
 
     Function CV1_DPG(ByVal PGParms As ProjectParameters.GearDesc) As Double  'Dyn Fact for all but critical application pinion
         Dim N1 As Double = PGParms.Z1       'nr of teeth pinion
-        Dim delt As Double = PGParms.beta
+        Dim beta As Double = PGParms.beta
         Dim DP As Double = 25.4 / PGParms.mn_Module     'transverse diametral pitch
         Dim W1 As Double = PGParms.omega1         'pinion speed
         Dim bevel As Boolean = PGParms.Conical
@@ -148,10 +148,10 @@ Module AGMAFunctions
         ' DP = 25.4/module converts a millimetre module to diametral pitch. The pitch diameter
         ' N1/(DP·cos) is then in inches, and multiplying by π·W1/12 gives feet per minute when W1
         ' is in rev/min.
-        Dim V1t As Double = Math.PI * N1 * W1 / (12.0 * DP * Math.Cos(delt * (Math.PI / 180))) 'PITCH LINE VELOCITY
+        Dim V1t As Double = Math.PI * N1 * W1 / (12.0 * DP * Math.Cos(beta * (Math.PI / 180))) 'PITCH LINE VELOCITY
         Dim Vs1, Bsv, Slope, CV As Double
         ' For bevel gears the cosine is multiplied back out, so the helix angle has no effect.
-        If bevel Then V1t = V1t * Math.Cos(delt * (Math.PI / 180))
+        If bevel Then V1t = V1t * Math.Cos(beta * (Math.PI / 180))
         If Ni < 12 Then
             Bsv = (12 - Ni) ^ 0.667 / 4
             Vs1 = 50 + 56 * (1 - Bsv)
