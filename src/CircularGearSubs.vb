@@ -50,7 +50,6 @@ Module CircularGearSubs
 								ByVal HoursLife As Double, _
 								ByVal PorG As Integer) As Double
 
-		Dim GearHP As Double
 		Dim omega As Double
 		Dim dw, b As Double
 		Dim KH, Ko, Kv, Ks As Double
@@ -58,8 +57,6 @@ Module CircularGearSubs
 		Dim SigmaH As Double
 		Dim YTheta, YZ As Double
 		Dim ZE, Z_I, Zn, Zr, Zw As Double
-		Dim LifeFactor As Double
-		Dim RptStr As String
 		Dim k As Integer
 		omega = PGParms.omega1
 		dw = PGParms.dw1
@@ -111,13 +108,6 @@ Module CircularGearSubs
 			End If
 		Next k
 		PittFatigPowerCylGr = (Math.PI * omega * b / 60000000 * Z_I / (Ko * Kv * Ks * KH * Zr)) * (dw * SigmaHLim * Zn * Zw / (ZE * SF_Surface * YTheta * YZ)) ^ 2
-		RptStr = Format(b, "0.00").PadLeft(10) & _
-			Format(Z_I, "0.00").PadLeft(10) & _
-			Format(dw, "0.00").PadLeft(10) & _
-			Format(SigmaHLim, "0.00").PadLeft(10) & _
-			Format(Zn, "0.00").PadLeft(10) & _
-			Format(Zw, "0.00").PadLeft(10) & _
-			Format(ZE, "0.00").PadLeft(10)
 	End Function
 
 	Public Function BendFatigPowerCylGr(ByVal PGParms As ProjectParameters.GearDesc, _
