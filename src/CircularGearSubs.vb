@@ -129,7 +129,6 @@ Module CircularGearSubs
 		Dim Sigma_FP As Double
 		Dim YJ As Double
 		Dim KB As Double
-		Dim KY As Double
 		Dim omegaCalc As Double
 		Dim YN As Double
 
@@ -143,7 +142,6 @@ Module CircularGearSubs
 		Ko = TestFactors.Ko
 		Kv = TestFactors.Kv
 		Ks = TestFactors.Ks(PorG)
-		KY = TestFactors.Ky(PorG)
 		SF_Bending = TestFactors.SF_Bending
 		YTheta = TestFactors.YTheta
 		YZ = TestFactors.YZ
