@@ -140,7 +140,7 @@ Module AGMAFunctions
 
     Function CV1_DPG(ByVal PGParms As ProjectParameters.GearDesc) As Double  'Dyn Fact for all but critical application pinion
         Dim N1 As Double = PGParms.Z1       'nr of teeth pinion
-        Dim delt As Double = PGParms.beta
+        Dim beta As Double = PGParms.beta
         Dim DP As Double = 25.4 / PGParms.mn_Module     'transverse diametral pitch
         Dim W1 As Double = PGParms.omega1         'pinion speed
         Dim bevel As Boolean = PGParms.Conical
@@ -148,10 +148,10 @@ Module AGMAFunctions
         ' DP = 25.4/module converts a millimetre module to diametral pitch. The pitch diameter
         ' N1/(DP·cos) is then in inches, and multiplying by π·W1/12 gives feet per minute when W1
         ' is in rev/min.
-        Dim V1t As Double = Math.PI * N1 * W1 / (12.0 * DP * Math.Cos(delt * (Math.PI / 180))) 'PITCH LINE VELOCITY
+        Dim V1t As Double = Math.PI * N1 * W1 / (12.0 * DP * Math.Cos(beta * (Math.PI / 180))) 'PITCH LINE VELOCITY
         Dim Vs1, Bsv, Slope, CV As Double
         ' For bevel gears the cosine is multiplied back out, so the helix angle has no effect.
-        If bevel Then V1t = V1t * Math.Cos(delt * (Math.PI / 180))
+        If bevel Then V1t = V1t * Math.Cos(beta * (Math.PI / 180))
         If Ni < 12 Then
             Bsv = (12 - Ni) ^ 0.667 / 4
             Vs1 = 50 + 56 * (1 - Bsv)
@@ -195,19 +195,19 @@ Module AGMAFunctions
     End Function
 
     Function YNTfactorBevel(ByVal HoursLife As Double, ByVal RPM As Double) As Double
-        Dim NL1, NL, N As Double
+        Dim YnT, NL, N As Double
         N = RPM * 60.0 * HoursLife         'number of revolutions
         NL = N
         ' The three pieces meet, giving 2.7 at 1000 cycles and about 1.04 at 3e6 cycles.
         Select Case NL
             Case Is <= 1000                 'Constant life factor Very short life
-                NL1 = 2.7
+                YnT = 2.7
             Case Is <= 3.0E+06              'Long life of more than 1000 cycles
-                NL1 = 6.1514 * (N ^ -0.1192)
+                YnT = 6.1514 * (N ^ -0.1192)
             Case Else                       'High life
-                NL1 = 1.683 * (N ^ -0.0323)
+                YnT = 1.683 * (N ^ -0.0323)
         End Select
-        Return NL1
+        Return YnT
     End Function
 
     Function ZE_Factor(ByVal PGMaterial() As ProjectParameters.GearMaterial) As Double
@@ -232,18 +232,18 @@ Module AGMAFunctions
     End Function
 
     Function PhiTOperating(ByRef PGParms As ProjectParameters.GearDesc) As Double
-        Dim aw, inv_aw As Double
+        Dim inv_aw As Double
         Dim alpha_n As Double = PGParms.alpha_N * (Math.PI / 180)          'convert to radians
         Dim alpha_t As Double = Math.Atan(Math.Tan(alpha_n) / Math.Cos(PGParms.beta * (Math.PI / 180)))
-        Dim N1, N2, E1, E2, MTExt As Double
+        Dim N1, N2, x1, x2, MTExt As Double
         N1 = PGParms.Z1
         N2 = PGParms.Z2
-        E1 = PGParms.ProfileShift1
-        E2 = PGParms.ProfileShift2
+        x1 = PGParms.ProfileShift1
+        x2 = PGParms.ProfileShift2
         If PGParms.MeshType = InternalGearMesh Then MTExt = -1 Else MTExt = 1
         ' For MeshType 1 the signs flip, so the shift and tooth sums become differences.
-        aw = (2 * Math.Tan(alpha_n)) * (E1 + E2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
-        PhiTOperating = InverseInvolute(aw)
+        inv_aw = (2 * Math.Tan(alpha_n)) * (x1 + x2 * MTExt) / (N2 + N1 * MTExt) + Involute(alpha_t)
+        PhiTOperating = InverseInvolute(inv_aw)
     End Function
 
 
