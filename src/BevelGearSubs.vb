@@ -1350,7 +1350,6 @@ Module BevelGearSubs
         Dim YK As Double
         Dim YZ As Double
         Dim SF_Bending As Double
-        Dim Result As String
         Dim betam As Double
         Dim YnT As Double
         Dim i As Integer
@@ -1402,21 +1401,6 @@ Module BevelGearSubs
         ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
         BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
-
-        Result = Format(b, "0.000").PadLeft(8)
-        Result += Format(yH, "0.000").PadLeft(8)
-        Result += Format(Ybeta, "0.0").PadLeft(8)
-        Result += Format(Ks, "0.000").PadLeft(8)
-        Result += Format(KH_Beta, "0.000").PadLeft(8)
-        Result += Format(Ko, "0.0").PadLeft(8)
-        Result += Format(Kv, "0.0##").PadLeft(8)
-        Result += Format(sigmaFlim, "0.000").PadLeft(8)
-        Result += Format(d, "0.000").PadLeft(8)
-        Result += Format(mn, "0.000").PadLeft(8)
-        Result += Format(YnT, "0.000").PadLeft(8)
-        Result += Format(YK, "0.0").PadLeft(8)
-        Result += Format(YZ, "0.0").PadLeft(8)
-        Result += Format(SF_Bending, "0.0").PadLeft(8)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
