@@ -1428,7 +1428,6 @@ Module BevelGearSubs
         Dim ZN As Double
         Dim ZW As Double
         Dim ZL As Double
-        Dim MSG As String
         Dim SF_Surface As Double
         Dim Yth As Double
         Dim YZ As Double
@@ -1475,21 +1474,6 @@ Module BevelGearSubs
         PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
                     (sigmaHlim * d * ZN * ZW / (ZL * SF_Surface * Yth * YZ)) ^ 2
 
-        MSG = Format(b, "0.000").PadLeft(8)
-        MSG += Format(Z_I, "0.000").PadLeft(8)
-        MSG += Format(Kv, "0.0").PadLeft(8)
-        MSG += Format(KH_Beta, "0.000").PadLeft(8)
-        MSG += Format(Ko, "0.0").PadLeft(8)
-        MSG += Format(Ks, "0.0##").PadLeft(8)
-        MSG += Format(Zxc, "0.000").PadLeft(8)
-        MSG += Format(sigmaHlim, "0.000").PadLeft(8)
-        MSG += Format(d, "0.000").PadLeft(8)
-        MSG += Format(ZN, "0.000").PadLeft(8)
-        MSG += Format(ZW, "0.0").PadLeft(8)
-        MSG += Format(ZL, "0.0").PadLeft(8)
-        MSG += Format(SF_Surface, "0.0").PadLeft(8)
-        MSG += Format(Yth, "0.000").PadLeft(8)
-        MSG += Format(YZ, "0.000").PadLeft(8)
         Return PittPower
     End Function 'PittFatigPowerBevel
 
