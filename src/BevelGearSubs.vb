@@ -1344,7 +1344,7 @@ Module BevelGearSubs
         Dim Ks As Double
         Dim sigmaFlim As Double
         Dim Ybeta As Double
-        Dim yH As Double
+        Dim YJ As Double
         Dim mn As Double
         Dim omega As Double
         Dim YK As Double
@@ -1377,7 +1377,7 @@ Module BevelGearSubs
                 GearDesignAnalysisDimensions.ProjectParameters.Dstr = "SigmaFlim".PadRight(20) +
                         Format(sigmaFlim, "0.0##").PadLeft(8)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then PrintLine(GearDesignAnalysisDimensions.ProjectParameters.FileDebug, GearDesignAnalysisDimensions.ProjectParameters.Dstr)
-        yH = TestFactors.YJ(PorG)
+        YJ = TestFactors.YJ(PorG)
         YnT = AGMAFunctions.YNTfactorBevel(HoursLife, etha)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then GearDesignAnalysisDimensions.ProjectParameters.Dstr =
             "YNT - Stress Cycle life Factor".PadRight(30) + Format(YnT, "0.###").PadLeft(8)
@@ -1400,7 +1400,7 @@ Module BevelGearSubs
         YK = TestFactors.YTheta
         ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
+        BendPower = omega * b / 1.91E+7 * YJ * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
