@@ -1347,7 +1347,7 @@ Module BevelGearSubs
         Dim YJ As Double
         Dim mn As Double
         Dim omega As Double
-        Dim YK As Double
+        Dim YTheta As Double
         Dim YZ As Double
         Dim SF_Bending As Double
         Dim betam As Double
@@ -1397,10 +1397,10 @@ Module BevelGearSubs
         d = PGParms.dw1
         mn = PGParms.mn_Module
         SF_Bending = TestFactors.SF_Bending
-        YK = TestFactors.YTheta
+        YTheta = TestFactors.YTheta
         ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        BendPower = omega * b / 1.91E+7 * YJ * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
+        BendPower = omega * b / 1.91E+7 * YJ * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YTheta * YZ * SF_Bending)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
