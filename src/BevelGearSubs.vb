@@ -1427,7 +1427,7 @@ Module BevelGearSubs
         Dim sigmaHlim As Double
         Dim ZN As Double
         Dim ZW As Double
-        Dim ZL As Double
+        Dim ZE As Double
         Dim SF_Surface As Double
         Dim Yth As Double
         Dim YZ As Double
@@ -1446,7 +1446,7 @@ Module BevelGearSubs
         SF_Surface = TestFactors.SF_Surface
         Yth = TestFactors.YTheta
         YZ = TestFactors.YZ
-        ZL = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
+        ZE = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
         Z_I = TestFactors.Z_I
         ZW = TestFactors.Zw(PorG)
         sigmaHlim = sigmaHlimFunction(PGParms, PorG)
@@ -1472,7 +1472,7 @@ Module BevelGearSubs
         ' PittPower grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
         ' power.
         PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
-                    (sigmaHlim * d * ZN * ZW / (ZL * SF_Surface * Yth * YZ)) ^ 2
+                    (sigmaHlim * d * ZN * ZW / (ZE * SF_Surface * Yth * YZ)) ^ 2
 
         Return PittPower
     End Function 'PittFatigPowerBevel
