@@ -1478,12 +1478,12 @@ Module BevelGearSubs
     End Function 'PittFatigPowerBevel
 
     ''' <summary>
-    ''' Bands by mt. Below 12 is always an error. Each band up to 17 caps r = 1/Ratio at its own
+    ''' Bands by PinionTeeth. Below 12 is always an error. Each band up to 17 caps r = 1/Ratio at its own
     ''' limit, from 0.47 to 0.9. The bands from 17 to under 45 cap r at 1. Exactly 45 has its own
     ''' row, and anything above 45 is an error. Whenever Err is set the coefficients stay zero, so
-    ''' the result is 0. Example: mt = 20 and Ratio 3 give 0.409 - 1.141/3 + 0.8011/9 = 0.1177.
+    ''' the result is 0. Example: PinionTeeth = 20 and Ratio 3 give 0.409 - 1.141/3 + 0.8011/9 = 0.1177.
     ''' </summary>
-    Public Function K_BevelCircThk(ByVal mt As Double, ByVal Ratio As Double, ByRef Err As Boolean) As Double
+    Public Function K_BevelCircThk(ByVal PinionTeeth As Double, ByVal Ratio As Double, ByRef Err As Boolean) As Double
         Dim Alpha As Double
         Dim Beta As Double
         Dim Gamma As Double
@@ -1492,8 +1492,8 @@ Module BevelGearSubs
         Ratio = 1 / Ratio
         Ka = 0.28
         Err = False
-        Select Case mt
-            Case Is < 12 'Below 12 mt use next value drop first recommended
+        Select Case PinionTeeth
+            Case Is < 12 'Below 12 teeth use next value drop first recommended
                 Err = True
                 Ka = 0
             Case Is < 13
