@@ -1487,15 +1487,15 @@ Module BevelGearSubs
         Dim Alpha As Double
         Dim Beta As Double
         Dim Gamma As Double
-        Dim Ka As Double
+        Dim CircThkFactor As Double
 
         Ratio = 1 / Ratio
-        Ka = 0.28
+        CircThkFactor = 0.28
         Err = False
         Select Case PinionTeeth
             Case Is < 12 'Below 12 teeth use next value drop first recommended
                 Err = True
-                Ka = 0
+                CircThkFactor = 0
             Case Is < 13
                 If Ratio > 0.47 Then
                     Err = True
@@ -1579,8 +1579,8 @@ Module BevelGearSubs
             Case Else
                 Err = True
         End Select
-        Ka = Alpha + Beta * Ratio + Gamma * Ratio ^ 2
-        Return Ka
+        CircThkFactor = Alpha + Beta * Ratio + Gamma * Ratio ^ 2
+        Return CircThkFactor
     End Function
     ''' <summary>
     ''' Returns the pinion pitch angle in degrees, by the same formulas Bevel_ZI_YJ uses. A shaft
