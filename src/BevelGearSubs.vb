@@ -1344,13 +1344,12 @@ Module BevelGearSubs
         Dim Ks As Double
         Dim sigmaFlim As Double
         Dim Ybeta As Double
-        Dim yH As Double
+        Dim YJ As Double
         Dim mn As Double
         Dim omega As Double
-        Dim YK As Double
+        Dim YTheta As Double
         Dim YZ As Double
         Dim SF_Bending As Double
-        Dim Result As String
         Dim betam As Double
         Dim YnT As Double
         Dim i As Integer
@@ -1378,7 +1377,7 @@ Module BevelGearSubs
                 GearDesignAnalysisDimensions.ProjectParameters.Dstr = "SigmaFlim".PadRight(20) +
                         Format(sigmaFlim, "0.0##").PadLeft(8)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then PrintLine(GearDesignAnalysisDimensions.ProjectParameters.FileDebug, GearDesignAnalysisDimensions.ProjectParameters.Dstr)
-        yH = TestFactors.YJ(PorG)
+        YJ = TestFactors.YJ(PorG)
         YnT = AGMAFunctions.YNTfactorBevel(HoursLife, etha)
         If GearDesignAnalysisDimensions.ProjectParameters.DBG = True Then GearDesignAnalysisDimensions.ProjectParameters.Dstr =
             "YNT - Stress Cycle life Factor".PadRight(30) + Format(YnT, "0.###").PadLeft(8)
@@ -1398,25 +1397,10 @@ Module BevelGearSubs
         d = PGParms.dw1
         mn = PGParms.mn_Module
         SF_Bending = TestFactors.SF_Bending
-        YK = TestFactors.YTheta
+        YTheta = TestFactors.YTheta
         ' BendPower is linear in b, sigmaFlim and YnT and inverse in every K and Y divisor, so doubling
         ' Ko halves it.
-        BendPower = omega * b / 1.91E+7 * yH * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YK * YZ * SF_Bending)
-
-        Result = Format(b, "0.000").PadLeft(8)
-        Result += Format(yH, "0.000").PadLeft(8)
-        Result += Format(Ybeta, "0.0").PadLeft(8)
-        Result += Format(Ks, "0.000").PadLeft(8)
-        Result += Format(KH_Beta, "0.000").PadLeft(8)
-        Result += Format(Ko, "0.0").PadLeft(8)
-        Result += Format(Kv, "0.0##").PadLeft(8)
-        Result += Format(sigmaFlim, "0.000").PadLeft(8)
-        Result += Format(d, "0.000").PadLeft(8)
-        Result += Format(mn, "0.000").PadLeft(8)
-        Result += Format(YnT, "0.000").PadLeft(8)
-        Result += Format(YK, "0.0").PadLeft(8)
-        Result += Format(YZ, "0.0").PadLeft(8)
-        Result += Format(SF_Bending, "0.0").PadLeft(8)
+        BendPower = omega * b / 1.91E+7 * YJ * Ybeta / (Ks * KH_Beta * Ko * Kv) * sigmaFlim * d * mn / 1.0 * YnT / (YTheta * YZ * SF_Bending)
 
         ' Dstr is set even when DBG is off; only the print depends on DBG.
         GearDesignAnalysisDimensions.ProjectParameters.Dstr =
@@ -1443,8 +1427,7 @@ Module BevelGearSubs
         Dim sigmaHlim As Double
         Dim ZN As Double
         Dim ZW As Double
-        Dim ZL As Double
-        Dim MSG As String
+        Dim ZE As Double
         Dim SF_Surface As Double
         Dim Yth As Double
         Dim YZ As Double
@@ -1463,7 +1446,7 @@ Module BevelGearSubs
         SF_Surface = TestFactors.SF_Surface
         Yth = TestFactors.YTheta
         YZ = TestFactors.YZ
-        ZL = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
+        ZE = TestFactors.ZE        'This is actually due to dimension of stress and is also Ze
         Z_I = TestFactors.Z_I
         ZW = TestFactors.Zw(PorG)
         sigmaHlim = sigmaHlimFunction(PGParms, PorG)
@@ -1489,45 +1472,30 @@ Module BevelGearSubs
         ' PittPower grows with the square of the stress term, so a 10% rise in sigmaHlim gives 21% more
         ' power.
         PittPower = etha * b / 1.91E+7 * Z_I / (Kv * KH_Beta * Ko * Ks * Zxc) *
-                    (sigmaHlim * d * ZN * ZW / (ZL * SF_Surface * Yth * YZ)) ^ 2
+                    (sigmaHlim * d * ZN * ZW / (ZE * SF_Surface * Yth * YZ)) ^ 2
 
-        MSG = Format(b, "0.000").PadLeft(8)
-        MSG += Format(Z_I, "0.000").PadLeft(8)
-        MSG += Format(Kv, "0.0").PadLeft(8)
-        MSG += Format(KH_Beta, "0.000").PadLeft(8)
-        MSG += Format(Ko, "0.0").PadLeft(8)
-        MSG += Format(Ks, "0.0##").PadLeft(8)
-        MSG += Format(Zxc, "0.000").PadLeft(8)
-        MSG += Format(sigmaHlim, "0.000").PadLeft(8)
-        MSG += Format(d, "0.000").PadLeft(8)
-        MSG += Format(ZN, "0.000").PadLeft(8)
-        MSG += Format(ZW, "0.0").PadLeft(8)
-        MSG += Format(ZL, "0.0").PadLeft(8)
-        MSG += Format(SF_Surface, "0.0").PadLeft(8)
-        MSG += Format(Yth, "0.000").PadLeft(8)
-        MSG += Format(YZ, "0.000").PadLeft(8)
         Return PittPower
     End Function 'PittFatigPowerBevel
 
     ''' <summary>
-    ''' Bands by mt. Below 12 is always an error. Each band up to 17 caps r = 1/Ratio at its own
+    ''' Bands by PinionTeeth. Below 12 is always an error. Each band up to 17 caps r = 1/Ratio at its own
     ''' limit, from 0.47 to 0.9. The bands from 17 to under 45 cap r at 1. Exactly 45 has its own
     ''' row, and anything above 45 is an error. Whenever Err is set the coefficients stay zero, so
-    ''' the result is 0. Example: mt = 20 and Ratio 3 give 0.409 - 1.141/3 + 0.8011/9 = 0.1177.
+    ''' the result is 0. Example: PinionTeeth = 20 and Ratio 3 give 0.409 - 1.141/3 + 0.8011/9 = 0.1177.
     ''' </summary>
-    Public Function K_BevelCircThk(ByVal mt As Double, ByVal Ratio As Double, ByRef Err As Boolean) As Double
+    Public Function K_BevelCircThk(ByVal PinionTeeth As Double, ByVal Ratio As Double, ByRef Err As Boolean) As Double
         Dim Alpha As Double
         Dim Beta As Double
         Dim Gamma As Double
-        Dim Ka As Double
+        Dim CircThkFactor As Double
 
         Ratio = 1 / Ratio
-        Ka = 0.28
+        CircThkFactor = 0.28
         Err = False
-        Select Case mt
-            Case Is < 12 'Below 12 mt use next value drop first recommended
+        Select Case PinionTeeth
+            Case Is < 12 'Below 12 teeth use next value drop first recommended
                 Err = True
-                Ka = 0
+                CircThkFactor = 0
             Case Is < 13
                 If Ratio > 0.47 Then
                     Err = True
@@ -1611,8 +1579,8 @@ Module BevelGearSubs
             Case Else
                 Err = True
         End Select
-        Ka = Alpha + Beta * Ratio + Gamma * Ratio ^ 2
-        Return Ka
+        CircThkFactor = Alpha + Beta * Ratio + Gamma * Ratio ^ 2
+        Return CircThkFactor
     End Function
     ''' <summary>
     ''' Returns the pinion pitch angle in degrees, by the same formulas Bevel_ZI_YJ uses. A shaft
