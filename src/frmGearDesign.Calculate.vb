@@ -71,7 +71,7 @@ Partial Public Class frmGearDesign
         Dim SFW(15) As Double
         Dim SP(15) As Double
         Dim SB(15) As Double
-        Dim PP(15) As Double
+        Dim SZI(15) As Double
         Dim SYJ(15) As Double
 
         'Open debug file
@@ -1013,7 +1013,7 @@ Partial Public Class frmGearDesign
                                 SFW(JTCount) = PGParms.b
                                 SP(JTCount) = PPitt
                                 SB(JTCount) = PBend
-                                PP(JTCount) = AGMAFacts.Z_I
+                                SZI(JTCount) = AGMAFacts.Z_I
                                 SYJ(JTCount) = AGMAFacts.YJ(0)
                                 JTCount = JTCount + 1 ' Increment number of solutions
                                 Exit For
@@ -1079,7 +1079,7 @@ Partial Public Class frmGearDesign
                 ' while the spur/helical branch keeps them in inches. The report lines and the
                 ' result boxes below convert according to gear type for this reason.
                 D = Dia(0)
-                Dim Zip As Double = PP(Idx)
+                Dim Zip As Double = SZI(Idx)
                 Dim YJp As Double = SYJ(Idx)
                 SA = ("Pinion Diameter ".PadRight(35) & Format(D / 25.4, "0.000") & "-in").PadRight(55) &
                      Format(D, "0.00").PadLeft(6) & "-mm"
