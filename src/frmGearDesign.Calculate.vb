@@ -640,9 +640,9 @@ Partial Public Class frmGearDesign
                             NTI(1) = CInt(NTI(0) * RATIO)
                             ' This is the DP that would make the chosen tooth count sit
                             ' exactly on D with no profile shift.
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTE = NTI(0) + NTI(1)
                             ' Standard center distance = (z1+z2) / (2·DP·cos helix). For
@@ -664,9 +664,9 @@ Partial Public Class frmGearDesign
                                 PrintLine(FP, "Nr. Pinion teeth increased to 14 to prevent undercut")
                             End If
                             NTI(1) = CInt(NTI(0) * RATIO)
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTE = NTI(0) + NTI(1)
                             CD = NTE / N / (2 * Math.Cos(HelixAng * DegToRad))
@@ -736,9 +736,9 @@ Partial Public Class frmGearDesign
                                 NTI(0) = 14
                                 PrintLine(FP, "Nr. Pinion teeth increased to 14 to prevent undercut")
                             End If
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTI(1) = CInt(NTI(0) * RATIO)
                             NTE = NTI(0) + NTI(1)
