@@ -35,7 +35,7 @@ Partial Public Class frmGearDesign
         Dim AGMAFacts As AGMAFactors
         Dim SA As String
         Dim KL As Double = 0
-        Dim Mspec, SF As Double
+        Dim Mspec As Double
         Dim LoopCounter As Integer
 
         Cycles = 0
@@ -226,20 +226,6 @@ Partial Public Class frmGearDesign
         ' Pinion and gear always get the same material.
         PGMaterial(0) = MaterialData(NM)
         PGMaterial(1) = PGMaterial(0)
-
-        If GearType = Spur Or GearType = Helical Then 'Spur, helical
-            If rbMetric.Checked = True Then
-                SF = StressMultMm
-            Else
-                SF = StressMultInch
-            End If
-        Else 'Bevel, spiral bevel
-            If rbMetric.Checked = True Then
-                SF = StressMultMm
-            Else
-                SF = StressMultInch
-            End If
-        End If
 
         PGParms.HB1 = MaterialData(NM).CoreBHN
         PGParms.HB2 = PGParms.HB1
