@@ -22,14 +22,13 @@ Partial Public Class frmGearDesign
         Dim RATIO As Double
         Dim DPS As Integer
         Dim MNPP, P, HelixAng, ZI, J, SpecialJ, CKS, KV As Double
-        Dim PadWidth, NM, NC As Integer
+        Dim PadWidth, NM As Integer
         Dim RatioActual As Double
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
         Dim SPM As Double
         Dim QualityNr As Integer
         Dim KM As Double
-        Dim NQ As Integer
         Dim JTCount As Integer
         Dim OS, ContStress, BendStress, SFS, ShaftAng, SpiralAng, SFin As Double
         Dim AGMAFacts As AGMAFactors
@@ -54,7 +53,6 @@ Partial Public Class frmGearDesign
         J = 0
         CKS = 0
         Dim NTI(1) As Integer
-        NC = 0
         PAPN = 0
         SPM = 0
         Dim ProfShift(1) As Double
@@ -345,7 +343,6 @@ Partial Public Class frmGearDesign
         End Select
         PGParms.alpha_N = PAPN
 
-        NQ = cmbQuality.SelectedIndex
         If rbMetric.Checked = True Then
             ' The quality number is read from a fixed character position in the list text.
             ' English numbers are turned around as 17 - Q, so 11 becomes 6.
