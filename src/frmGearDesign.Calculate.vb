@@ -67,8 +67,6 @@ Partial Public Class frmGearDesign
         Dim SG(15) As Double
         Dim SD(15) As Double
         Dim SFW(15) As Double
-        Dim SP(15) As Double
-        Dim SB(15) As Double
         Dim SZI(15) As Double
         Dim SYJ(15) As Double
 
@@ -994,8 +992,6 @@ Partial Public Class frmGearDesign
                                 SG(JTCount) = S(0)
                                 SD(JTCount) = ConeDist
                                 SFW(JTCount) = PGParms.b
-                                SP(JTCount) = PPitt
-                                SB(JTCount) = PBend
                                 SZI(JTCount) = AGMAFacts.Z_I
                                 SYJ(JTCount) = AGMAFacts.YJ(0)
                                 JTCount = JTCount + 1 ' Increment number of solutions
