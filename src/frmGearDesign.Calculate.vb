@@ -933,11 +933,7 @@ Partial Public Class frmGearDesign
                 ' block runs only on pass 0 and then leaves the loop.
                 POWER = POWER / PowerConst
                 Dim Dia(1) As Double
-                Dim RR As Double = 1
-                Dim SR As Double = 1
-                Dim YN As Double = AGMAFunctions.YNfactor(HoursLife, OS, PGParms.BHNCode1, PGParms.BHNCode1)
                 Dim MR As Double = 25
-                Dim LoopIt As Boolean = True
                 'iterate on a reasonable range of pinion teeth
                 For NZ As Integer = 18 To 30
                     NTI(0) = NZ
