@@ -669,7 +669,7 @@ Partial Public Class frmGearDesign
                                 Exit Sub
                             End If
                             Dim PCT1S As Double = Math.Acos(RBPC)
-                            Dim SPACE1 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
+                            Dim SPM1 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
 
                             Dim P2 As Double = RndOff(GearType, False, N)
                             P = 25.4 / P2
@@ -688,9 +688,9 @@ Partial Public Class frmGearDesign
                                 Exit Sub
                             End If
                             PCT1S = Math.Acos(RBPC)
-                            Dim SPACE2 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
+                            Dim SPM2 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
 
-                            If Math.Abs(SPACE1) <= Math.Abs(SPACE2) Then
+                            If Math.Abs(SPM1) <= Math.Abs(SPM2) Then
                                 N = P1
                                 P = 25.4 / N
                                 NTI(0) = NT1P
