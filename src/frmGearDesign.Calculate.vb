@@ -22,20 +22,19 @@ Partial Public Class frmGearDesign
         Dim RATIO As Double
         Dim DPS As Integer
         Dim MNPP, P, HelixAng, ZI, J, SpecialJ, CKS, KV As Double
-        Dim PadWidth, NM, NC As Integer
+        Dim PadWidth, NM As Integer
         Dim RatioActual As Double
         Dim Ds As Boolean
         Dim POWER, PAPN As Double
         Dim SPM As Double
         Dim QualityNr As Integer
         Dim KM As Double
-        Dim NQ As Integer
         Dim JTCount As Integer
         Dim OS, ContStress, BendStress, SFS, ShaftAng, SpiralAng, SFin As Double
         Dim AGMAFacts As AGMAFactors
         Dim SA As String
         Dim KL As Double = 0
-        Dim Mspec, SF As Double
+        Dim Mspec As Double
         Dim LoopCounter As Integer
 
         Cycles = 0
@@ -54,7 +53,6 @@ Partial Public Class frmGearDesign
         J = 0
         CKS = 0
         Dim NTI(1) As Integer
-        NC = 0
         PAPN = 0
         SPM = 0
         Dim ProfShift(1) As Double
@@ -69,9 +67,7 @@ Partial Public Class frmGearDesign
         Dim SG(15) As Double
         Dim SD(15) As Double
         Dim SFW(15) As Double
-        Dim SP(15) As Double
-        Dim SB(15) As Double
-        Dim PP(15) As Double
+        Dim SZI(15) As Double
         Dim SYJ(15) As Double
 
         'Open debug file
@@ -227,20 +223,6 @@ Partial Public Class frmGearDesign
         PGMaterial(0) = MaterialData(NM)
         PGMaterial(1) = PGMaterial(0)
 
-        If GearType = Spur Or GearType = Helical Then 'Spur, helical
-            If rbMetric.Checked = True Then
-                SF = StressMultMm
-            Else
-                SF = StressMultInch
-            End If
-        Else 'Bevel, spiral bevel
-            If rbMetric.Checked = True Then
-                SF = StressMultMm
-            Else
-                SF = StressMultInch
-            End If
-        End If
-
         PGParms.HB1 = MaterialData(NM).CoreBHN
         PGParms.HB2 = PGParms.HB1
         PGParms.HTTypeP = MaterialData(NM).HTType
@@ -359,7 +341,6 @@ Partial Public Class frmGearDesign
         End Select
         PGParms.alpha_N = PAPN
 
-        NQ = cmbQuality.SelectedIndex
         If rbMetric.Checked = True Then
             ' The quality number is read from a fixed character position in the list text.
             ' English numbers are turned around as 17 - Q, so 11 becomes 6.
@@ -640,9 +621,9 @@ Partial Public Class frmGearDesign
                             NTI(1) = CInt(NTI(0) * RATIO)
                             ' This is the DP that would make the chosen tooth count sit
                             ' exactly on D with no profile shift.
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTE = NTI(0) + NTI(1)
                             ' Standard center distance = (z1+z2) / (2·DP·cos helix). For
@@ -664,9 +645,9 @@ Partial Public Class frmGearDesign
                                 PrintLine(FP, "Nr. Pinion teeth increased to 14 to prevent undercut")
                             End If
                             NTI(1) = CInt(NTI(0) * RATIO)
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTE = NTI(0) + NTI(1)
                             CD = NTE / N / (2 * Math.Cos(HelixAng * DegToRad))
@@ -688,7 +669,7 @@ Partial Public Class frmGearDesign
                                 Exit Sub
                             End If
                             Dim PCT1S As Double = Math.Acos(RBPC)
-                            Dim SPACE1 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
+                            Dim SPM1 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
 
                             Dim P2 As Double = RndOff(GearType, False, N)
                             P = 25.4 / P2
@@ -707,9 +688,9 @@ Partial Public Class frmGearDesign
                                 Exit Sub
                             End If
                             PCT1S = Math.Acos(RBPC)
-                            Dim SPACE2 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
+                            Dim SPM2 As Double = NTE * (Involute(PCT1S) - Involute(POPN)) / (2 * Math.Tan(PAPN * DegToRad))
 
-                            If Math.Abs(SPACE1) <= Math.Abs(SPACE2) Then
+                            If Math.Abs(SPM1) <= Math.Abs(SPM2) Then
                                 N = P1
                                 P = 25.4 / N
                                 NTI(0) = NT1P
@@ -736,9 +717,9 @@ Partial Public Class frmGearDesign
                                 NTI(0) = 14
                                 PrintLine(FP, "Nr. Pinion teeth increased to 14 to prevent undercut")
                             End If
-                            Dim X1 As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
-                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(X1, "0.###") & " Normal DP").PadRight(55) &
-                                 Format(25.4 / X1, "0.###").PadLeft(6) & " Normal Module "
+                            Dim DPZeroShift As Double = NTI(0) / (D * Math.Cos(HelixAng * DegToRad))
+                            SA = ("%%% DP/Module - Zero Profile Shift ".PadRight(35) & Format(DPZeroShift, "0.###") & " Normal DP").PadRight(55) &
+                                 Format(25.4 / DPZeroShift, "0.###").PadLeft(6) & " Normal Module "
                             PrintLine(FP, SA)
                             NTI(1) = CInt(NTI(0) * RATIO)
                             NTE = NTI(0) + NTI(1)
@@ -952,11 +933,7 @@ Partial Public Class frmGearDesign
                 ' block runs only on pass 0 and then leaves the loop.
                 POWER = POWER / PowerConst
                 Dim Dia(1) As Double
-                Dim RR As Double = 1
-                Dim SR As Double = 1
-                Dim YN As Double = AGMAFunctions.YNfactor(HoursLife, OS, PGParms.BHNCode1, PGParms.BHNCode1)
                 Dim MR As Double = 25
-                Dim LoopIt As Boolean = True
                 'iterate on a reasonable range of pinion teeth
                 For NZ As Integer = 18 To 30
                     NTI(0) = NZ
@@ -1011,9 +988,7 @@ Partial Public Class frmGearDesign
                                 SG(JTCount) = S(0)
                                 SD(JTCount) = ConeDist
                                 SFW(JTCount) = PGParms.b
-                                SP(JTCount) = PPitt
-                                SB(JTCount) = PBend
-                                PP(JTCount) = AGMAFacts.Z_I
+                                SZI(JTCount) = AGMAFacts.Z_I
                                 SYJ(JTCount) = AGMAFacts.YJ(0)
                                 JTCount = JTCount + 1 ' Increment number of solutions
                                 Exit For
@@ -1079,7 +1054,7 @@ Partial Public Class frmGearDesign
                 ' while the spur/helical branch keeps them in inches. The report lines and the
                 ' result boxes below convert according to gear type for this reason.
                 D = Dia(0)
-                Dim Zip As Double = PP(Idx)
+                Dim Zip As Double = SZI(Idx)
                 Dim YJp As Double = SYJ(Idx)
                 SA = ("Pinion Diameter ".PadRight(35) & Format(D / 25.4, "0.000") & "-in").PadRight(55) &
                      Format(D, "0.00").PadLeft(6) & "-mm"
