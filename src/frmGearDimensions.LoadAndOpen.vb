@@ -7,7 +7,7 @@ Partial Public Class frmGearDimensions
 
 #Region "Form Load"
     Private Sub frmGearDimensions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim filenr As Integer, SaveString As String
+        Dim filenr As Integer, DimensionFolder As String
 
         NrErrorMessages = 0
         rbLACR.Visible = False
@@ -15,9 +15,9 @@ Partial Public Class frmGearDimensions
         gbUnits.Visible = False
         ProjectParameters.ConvertUnits = False
 
-        SaveString = ProjectParameters.DataFile + "Dimension"
-        SaveFileDialog1.InitialDirectory = SaveString
-        OpenFileDialog1.InitialDirectory = SaveString
+        DimensionFolder = ProjectParameters.DataFile + "Dimension"
+        SaveFileDialog1.InitialDirectory = DimensionFolder
+        OpenFileDialog1.InitialDirectory = DimensionFolder
 
 
         lblDimensionVersion.Text = "Version 2015-11-26"
@@ -54,8 +54,8 @@ Partial Public Class frmGearDimensions
 
         'check if the dimension directory is present and get the file name for new input items
 
-        If My.Computer.FileSystem.DirectoryExists(SaveString) Then
-            OpenFileDialog1.InitialDirectory = SaveString
+        If My.Computer.FileSystem.DirectoryExists(DimensionFolder) Then
+            OpenFileDialog1.InitialDirectory = DimensionFolder
         Else
             Exit Sub
         End If
