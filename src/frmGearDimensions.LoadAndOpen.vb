@@ -86,7 +86,7 @@ Partial Public Class frmGearDimensions
 
             ' FileDataName is kept here and put back after the output is written, undoing anything
             ' the calculation or save leaves in it.
-            Dim RegressionValue As String = FileDataName
+            Dim SavedFileDataName As String = FileDataName
             Dim FileToPrintRegression As String
 
             ' Replaces every "Input" in the path, case-sensitively, including any in the file
@@ -113,7 +113,7 @@ Partial Public Class frmGearDimensions
             End While
 
 
-            FileDataName = RegressionValue
+            FileDataName = SavedFileDataName
             FileClose(ndd1)
             FileClose(ndd2) 'close files
             ' The regression run ends here without restoring the last-used inputs.
