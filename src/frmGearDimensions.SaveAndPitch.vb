@@ -14,9 +14,9 @@ Partial Public Class frmGearDimensions
 	''' </summary>
 	Private Sub SaveData(ByVal FileDataName As String)
 		Dim FreeFileNumber As Integer
-		Dim ERR_DATA As Boolean
+		Dim unusedFlag As Boolean
 
-		ERR_DATA = False
+		unusedFlag = False
 
 		FreeFileNumber = FreeFile()
 		' OpenMode.Output creates the file, or empties it if it exists, so a failed save can leave
@@ -84,12 +84,12 @@ Partial Public Class frmGearDimensions
 		WriteLine(FreeFileNumber, rbStandardProfileShiftG.Checked)
 		WriteLine(FreeFileNumber, rbStandardProfileShiftP.Checked)
 
-		WriteLine(FreeFileNumber, ERR_DATA)
-		WriteLine(FreeFileNumber, ERR_DATA)
-		WriteLine(FreeFileNumber, ERR_DATA)
-		WriteLine(FreeFileNumber, ERR_DATA)
-		WriteLine(FreeFileNumber, ERR_DATA)
-		WriteLine(FreeFileNumber, ERR_DATA)
+		WriteLine(FreeFileNumber, unusedFlag)
+		WriteLine(FreeFileNumber, unusedFlag)
+		WriteLine(FreeFileNumber, unusedFlag)
+		WriteLine(FreeFileNumber, unusedFlag)
+		WriteLine(FreeFileNumber, unusedFlag)
+		WriteLine(FreeFileNumber, unusedFlag)
 		WriteLine(FreeFileNumber, txtModule.Text)
 		WriteLine(FreeFileNumber, txtDiametralPitch.Text)
 		WriteLine(FreeFileNumber, txtCircularPitchMM.Text)
