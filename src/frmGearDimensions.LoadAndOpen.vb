@@ -7,7 +7,7 @@ Partial Public Class frmGearDimensions
 
 #Region "Form Load"
     Private Sub frmGearDimensions_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim filenr As Integer, SaveString As String
+        Dim filenr As Integer, DimensionFolder As String
 
         NrErrorMessages = 0
         rbLACR.Visible = False
@@ -15,9 +15,9 @@ Partial Public Class frmGearDimensions
         gbUnits.Visible = False
         ProjectParameters.ConvertUnits = False
 
-        SaveString = ProjectParameters.DataFile + "Dimension"
-        SaveFileDialog1.InitialDirectory = SaveString
-        OpenFileDialog1.InitialDirectory = SaveString
+        DimensionFolder = ProjectParameters.DataFile + "Dimension"
+        SaveFileDialog1.InitialDirectory = DimensionFolder
+        OpenFileDialog1.InitialDirectory = DimensionFolder
 
 
         lblDimensionVersion.Text = "Version 2015-11-26"
@@ -54,8 +54,8 @@ Partial Public Class frmGearDimensions
 
         'check if the dimension directory is present and get the file name for new input items
 
-        If My.Computer.FileSystem.DirectoryExists(SaveString) Then
-            OpenFileDialog1.InitialDirectory = SaveString
+        If My.Computer.FileSystem.DirectoryExists(DimensionFolder) Then
+            OpenFileDialog1.InitialDirectory = DimensionFolder
         Else
             Exit Sub
         End If
@@ -86,7 +86,7 @@ Partial Public Class frmGearDimensions
 
             ' FileDataName is kept here and put back after the output is written, undoing anything
             ' the calculation or save leaves in it.
-            Dim RegressionValue As String = FileDataName
+            Dim SavedFileDataName As String = FileDataName
             Dim FileToPrintRegression As String
 
             ' Replaces every "Input" in the path, case-sensitively, including any in the file
@@ -113,7 +113,7 @@ Partial Public Class frmGearDimensions
             End While
 
 
-            FileDataName = RegressionValue
+            FileDataName = SavedFileDataName
             FileClose(ndd1)
             FileClose(ndd2) 'close files
             ' The regression run ends here without restoring the last-used inputs.
