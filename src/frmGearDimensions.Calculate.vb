@@ -40,7 +40,7 @@ Partial Public Class frmGearDimensions
         Dim ToothDepth(1) As Double
         Dim ArgInv As Double
         Dim TPS(1), TPP(1), SpecifiedProfileShift(1), TPS_TP(1) As Double
-        Dim AW2, ProfileShiftReduced As Double
+        Dim ProfileShiftSumMin, ProfileShiftReduced As Double
         Dim ta(1) As Boolean
         Dim ProfileShiftSum As Double
         Dim Quality_AGMA_A(1) As Integer
@@ -916,16 +916,16 @@ Partial Public Class frmGearDimensions
             Next iq
 
             If (BDogClutch = True) Then
-                AW2 = TPS_TP(0) + TPS_TP(1)
+                ProfileShiftSumMin = TPS_TP(0) + TPS_TP(1)
             Else
-                ' AW2 starts as the shift sum at which the operating pressure angle falls to 5 deg
+                ' ProfileShiftSumMin starts as the shift sum at which the operating pressure angle falls to 5 deg
                 ' (0.0873 rad). This sum is negative. If the two undercut minima need more, it is
                 ' raised to their sum, so it ends as the smallest allowed shift sum.
-                AW2 = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
-                If (TPS_TP(0) + TPS_TP(1)) > AW2 Then
-                    TPS_TP(0) = Math.Max(TPS_TP(0), Nteeth(0) * AW2 / (Nteeth(0) + Math.Abs(Nteeth(1))))
-                    TPS_TP(1) = Math.Max(TPS_TP(1), AW2 - TPS_TP(0))
-                    AW2 = TPS_TP(0) + TPS_TP(1)
+                ProfileShiftSumMin = (Nteeth(0) + Math.Abs(Nteeth(1))) * (Involute(0.08726646259971647) - Involute(PressureAngleTransverse)) / (2.0# * Math.Tan(ArgInv))
+                If (TPS_TP(0) + TPS_TP(1)) > ProfileShiftSumMin Then
+                    TPS_TP(0) = Math.Max(TPS_TP(0), Nteeth(0) * ProfileShiftSumMin / (Nteeth(0) + Math.Abs(Nteeth(1))))
+                    TPS_TP(1) = Math.Max(TPS_TP(1), ProfileShiftSumMin - TPS_TP(0))
+                    ProfileShiftSumMin = TPS_TP(0) + TPS_TP(1)
                 End If
             End If
 
@@ -1033,10 +1033,10 @@ Partial Public Class frmGearDimensions
             If BDogClutch = True Or BCalculateHelixAngle = True Then
                 GP = 0.0#
             Else
-                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * AW2 * Math.Tan(ArgInv) / TeethSum)
-                ' GP is the operating centre distance at shift sum AW2. That is the smallest
+                InvArgB = InverseInvolute(Involute(PressureAngleTransverse) + 2.0# * ProfileShiftSumMin * Math.Tan(ArgInv) / TeethSum)
+                ' GP is the operating centre distance at shift sum ProfileShiftSumMin. That is the smallest
                 ' centre distance that avoids undercut, and it is quoted in the undercut messages.
-                ' A dog clutch gets 0, and so does a solved helix angle, whose AW2 was found
+                ' A dog clutch gets 0, and so does a solved helix angle, whose ProfileShiftSumMin was found
                 ' for the helix angle before it was solved and whose branch reads no GP.
                 GP = CenterDistance_Standard * Math.Cos(PressureAngleTransverse) / Math.Cos(InvArgB)
             End If
@@ -1079,7 +1079,7 @@ Partial Public Class frmGearDimensions
 
                 ElseIf (ta(0) Or ta(1)) = False Then
                     ' Here the undercut only warns and the run continues.
-                    If Not rbInternalGear.Checked And AW2 > ProfileShiftSum Then
+                    If Not rbInternalGear.Checked And ProfileShiftSumMin > ProfileShiftSum Then
                         YesNo = msgboxA("**Standard operating center distance will cause undercutting." + vbNewLine + "To avoid undercutting, change to " + Format(ScaleCoef * Math.Abs(GP), "0.000") + " Minimum or use preferred Profile shifts", MsgBoxStyle.Information, "Data Check")
                     Else
                         ProfileShift(0) = 0.0#
