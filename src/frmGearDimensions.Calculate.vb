@@ -37,7 +37,7 @@ Partial Public Class frmGearDimensions
         Dim ScaleCoef, TeethSum As Double
         Dim TiSTS(1) As Double
         Dim ODReduced As Double
-        Dim ToothDepth(1) As Double
+        Dim ODReductionMax(1) As Double
         Dim ArgInv As Double
         Dim TPS(1), TPP(1), SpecifiedProfileShift(1), TPS_TP(1) As Double
         Dim ProfileShiftSumMin, ProfileShiftReduced As Double
@@ -1350,7 +1350,7 @@ Partial Public Class frmGearDimensions
                     ' OD.
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ODReductionMax(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
@@ -1372,7 +1372,7 @@ Partial Public Class frmGearDimensions
 
                     ODReduced = DiameterODMax(i) - (CrestMinDeflt - CrestThickness(i)) / Math.Tan(PressureAngleTip)
                     WholeDepthReduced = (CrestMinDeflt - CrestThickness(i)) / (2.0# * Math.Tan(PressureAngleTip))
-                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ToothDepth(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
+                    ProfileShiftReduced = K_MinCrest(CrestMinDeflt, DiameterPitch(i), GModule, hz, ProfileShift(i), ODReductionMax(i), DiameterBase(i), PressureAngleTransverse, HelixAngleUsed, AllowanceMin(i))
 
                     MessageText = MsgPrefix + " tooth crest width = " + Format(ScaleCoef * CrestThickness(i), "0.000") + " is too thin for case hardened gear, MINIMUM = " + Format(ScaleCoef * CrestMinDeflt, "0.000") + _
                            vbNewLine + "To correct this, either reduce O.D. to " + Format(ScaleCoef * ODReduced, "0.000") + " max and note on DRG." + vbNewLine + _
