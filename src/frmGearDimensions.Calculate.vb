@@ -50,7 +50,7 @@ Partial Public Class frmGearDimensions
         Dim MessageText As String = ""
         Dim Tolerance_FD(1) As Double
         Dim ApproachLength(1) As Double
-        Dim BasePitch, ContactRatio, RackThickness, tPia As Double
+        Dim BasePitch, ContactRatio, RackSpaceWidth, tPia As Double
         Dim x As String = ""
         Dim WholeDepthReduced, rwork As Double
         Dim iq As Integer = 0
@@ -1413,13 +1413,13 @@ Partial Public Class frmGearDimensions
                 End If
 
                 If (i = 1 And MeshCode = 2) Then
-                    ' Rack tooth thickness is half the circular pitch plus the allowance / cos an.
-                    RackThickness = 0.5 * CircularPitchMM + Math.Abs(AllowanceMin(i)) / Math.Cos(ArgInv)
+                    ' Rack space width is half the circular pitch plus the allowance / cos an.
+                    RackSpaceWidth = 0.5 * CircularPitchMM + Math.Abs(AllowanceMin(i)) / Math.Cos(ArgInv)
                     tPia = BallDiameter(i) * Math.Cos(ArgInv)
-                    dimdif = 0.5 * (tPia - RackThickness)
+                    dimdif = 0.5 * (tPia - RackSpaceWidth)
                     DimensionOverPinsMax = 0.5 * BallDiameter(i) * (1.0# + Math.Sin(ArgInv)) + dimdif / Math.Tan(ArgInv)
-                    RackThickness = 0.5 * CircularPitchMM + Math.Abs(AllowanceMax(i)) / Math.Cos(ArgInv)
-                    dimdif = 0.5 * (tPia - RackThickness)
+                    RackSpaceWidth = 0.5 * CircularPitchMM + Math.Abs(AllowanceMax(i)) / Math.Cos(ArgInv)
+                    dimdif = 0.5 * (tPia - RackSpaceWidth)
                     DimensionOverPinsMin = 0.5 * BallDiameter(i) * (1.0# + Math.Sin(ArgInv)) + dimdif / Math.Tan(ArgInv)
                     Addendum = hz
                     ToothThicknessMax = CircularPitchMM / 2.0# + AllowanceMin(i) / Math.Cos(ArgInv)
