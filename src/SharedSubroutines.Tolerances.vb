@@ -11,7 +11,7 @@ Partial Module SharedSubroutines
                         ByVal DiameterBase As Double, ByVal FI As Double, ByVal HelixAngleRad As Double,
                         ByVal AllowanceMin As Double) As Double
 
-        Dim K_ProfileShift, K_DiameterAddendum, K_RollAngle As Double
+        Dim K_ProfileShift, K_DiameterAddendum, K_PressureAngleTip As Double
         Dim K_Thickness_Pitch, K_Thickness_Top, Kf_HelixAngle As Double
 
         K_ProfileShift = ProfileShift
@@ -21,7 +21,7 @@ Partial Module SharedSubroutines
             ' Each 0.001 step of shift removes 0.002*GModule from the tip diameter.
             K_DiameterAddendum = DiameterPitch + 2 * ModuleStub + 2 * K_ProfileShift * GModule - ODReductionMax
 
-            K_RollAngle = Acos(DiameterBase / K_DiameterAddendum)
+            K_PressureAngleTip = Acos(DiameterBase / K_DiameterAddendum)
 
             ' Helix angle at the tip diameter. Its tangent scales with diameter, so a tip 10%
             ' larger than pitch gives a tangent 10% larger.
@@ -33,7 +33,7 @@ Partial Module SharedSubroutines
 
             ' Carries that thickness out to the tip diameter along the involute, then multiplies
             ' by the cosine of the tip helix angle.
-            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_RollAngle)) * Cos(Kf_HelixAngle)
+            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_PressureAngleTip)) * Cos(Kf_HelixAngle)
 
             ' Stops at the first shift whose tip thickness exceeds CrestMin, or at the -0.5 floor.
             ' If DiameterBase exceeds the tip diameter, Acos returns NaN and the thickness test is
