@@ -12,7 +12,7 @@ Partial Module SharedSubroutines
                         ByVal AllowanceMin As Double) As Double
 
         Dim K_ProfileShift, K_DiameterAddendum, K_PressureAngleTip As Double
-        Dim K_Thickness_Pitch, K_Thickness_Top, Kf_HelixAngle As Double
+        Dim K_Thickness_Pitch, K_Thickness_Top, K_HelixAngleTip As Double
 
         K_ProfileShift = ProfileShift
 
@@ -25,7 +25,7 @@ Partial Module SharedSubroutines
 
             ' Helix angle at the tip diameter. Its tangent scales with diameter, so a tip 10%
             ' larger than pitch gives a tangent 10% larger.
-            Kf_HelixAngle = Atan(K_DiameterAddendum * Tan(HelixAngleRad) / DiameterPitch)
+            K_HelixAngleTip = Atan(K_DiameterAddendum * Tan(HelixAngleRad) / DiameterPitch)
 
             ' Transverse thickness at the pitch diameter for this shift, widened by twice the
             ' minimum allowance taken through the pressure angle.
@@ -33,7 +33,7 @@ Partial Module SharedSubroutines
 
             ' Carries that thickness out to the tip diameter along the involute, then multiplies
             ' by the cosine of the tip helix angle.
-            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_PressureAngleTip)) * Cos(Kf_HelixAngle)
+            K_Thickness_Top = K_DiameterAddendum * (K_Thickness_Pitch / DiameterPitch + Involute(FI) - Involute(K_PressureAngleTip)) * Cos(K_HelixAngleTip)
 
             ' Stops at the first shift whose tip thickness exceeds CrestMin, or at the -0.5 floor.
             ' If DiameterBase exceeds the tip diameter, Acos returns NaN and the thickness test is
