@@ -556,13 +556,13 @@ fExitFunction:
 			End If
 
 			'Ausgabe testen
-			Deriv = Dif2 - Dif1
-			FProgressive = Deriv / Increment
+			FProgressive = Dif2 - Dif1
+			Deriv = FProgressive / Increment
 
 			' A flat difference keeps the previous step and the old Dif1, so the search moves on
 			' instead of dividing by zero.
-			If Not FProgressive = 0 Then
-				Increment = -Dif2 / FProgressive
+			If Not Deriv = 0 Then
+				Increment = -Dif2 / Deriv
 				Increment = Math.Min(Math.Abs(Increment), 0.01) * Math.Sign(Increment)
 
 				Dif1 = Dif2
