@@ -490,7 +490,7 @@ fExitFunction:
 	End Sub
 
 	Public Sub K4Slide(ByVal CenterDistance_Operating As Double, ByVal FIOperating As Double, ByVal ProfileShiftSum As Double, ByVal MeshCode As Integer, ByVal GModule As Double, ByVal ModuleStub As Double, ByVal Nteeth() As Integer,
-	 ByVal BackLashMin() As Double, ByVal DI() As Double, ByVal DiameterBase() As Double, ByVal ProfileShiftMin() As Double, ByRef ProfileShift() As Double)
+	 ByVal BackLashMin() As Double, ByVal DiameterPitch() As Double, ByVal DiameterBase() As Double, ByVal ProfileShiftMin() As Double, ByRef ProfileShift() As Double)
 		'Purpose:  adjust ProfileShift(0)  so that the sliding of pinion and gear is balanced.
 		'Input Variables:
 		'CenterDistance_Operating :operating center distance
@@ -501,7 +501,7 @@ fExitFunction:
 		'Nteeth() Integer:
 		'ProfileShiftMin() Double:
 		'BackLashMin() Double: minimum backlash allowance per gear
-		'DI() Double:   Inside diameter of gearset for dimensional analysis
+		'DiameterPitch() Double:   Pitch diameter of each gear
 
 		'Local Variables:
 		Dim Increment, FProgressive As Double
@@ -524,8 +524,8 @@ fExitFunction:
 		ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
 
 		'Calculate explicitly diameter of contact
-		teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
-		teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
+		teilr(0) = (DiameterPitch(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
+		teilr(1) = (DiameterPitch(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 
 		Dif1 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 		' This is a secant search for SliDif = 0. The first step is 0.0004, and later steps come
@@ -536,8 +536,8 @@ fExitFunction:
 		Do 'Start iteration process for ProfileShift
 			ProfileShift(0) = ProfileShift(0) + Increment 'increment profile shift
 			ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
-			teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
-			teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
+			teilr(0) = (DiameterPitch(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
+			teilr(1) = (DiameterPitch(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 			Dif2 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 			' Bounds are tested before convergence, so a balance point below the minimum or above
 			' 1 is reported as no solution.
