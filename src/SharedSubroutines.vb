@@ -6,8 +6,8 @@ Partial Module SharedSubroutines
 	''' <summary>
 	''' Angle in radians; inv(20°) is about 0.014904.
 	''' </summary>
-	Public Function Involute(ByVal BetaR As Double) As Double
-		Return Math.Tan(BetaR) - BetaR
+	Public Function Involute(ByVal AngleRad As Double) As Double
+		Return Math.Tan(AngleRad) - AngleRad
 	End Function
 	Public Function InverseInvolute(ByVal Involute As Double) As Double
 		Dim Term As Double
