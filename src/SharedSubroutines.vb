@@ -6,8 +6,8 @@ Partial Module SharedSubroutines
 	''' <summary>
 	''' Angle in radians; inv(20°) is about 0.014904.
 	''' </summary>
-	Public Function Involute(ByVal BetaR As Double) As Double
-		Return Math.Tan(BetaR) - BetaR
+	Public Function Involute(ByVal AngleRad As Double) As Double
+		Return Math.Tan(AngleRad) - AngleRad
 	End Function
 	Public Function InverseInvolute(ByVal Involute As Double) As Double
 		Dim Term As Double
@@ -264,8 +264,6 @@ fExitFunction:
 		' Min(0) To Max(38)
 		Dim RowIndex1, IndexX, IndexY As Integer
 
-		Dim Qmin0() As Integer = New Integer() {0, 14, 16, 18, 20, 24, 28, 28, 32, 36, 40, 44, 48, 56, 64, 72, 80, 88, _
-		 100, 112, 128, 112, 128, 144, 160, 180, 200, 224, 252, 284, 320, 360, 400, 440, 500, 560, 640, 720, 800}
 		Dim Qmax0() As Integer = New Integer() {0, 17, 20, 22, 25, 30, 35, 35, 40, 45, 50, 55, 60, 70, 80, 90, 100, 110, _
 		 125, 140, 160, 180, 200, 225, 250, 280, 315, 355, 400, 450, 500, 550, 625, 700, 800, 900, 1000, 1100, 1250}
 		Dim QminBC() As Integer = New Integer() {0, 10, 12, 13, 15, 18, 21, 21, 24, 27, 30, 33, 36, 42, 48, 54, 60, 66, _
@@ -490,7 +488,7 @@ fExitFunction:
 	End Sub
 
 	Public Sub K4Slide(ByVal CenterDistance_Operating As Double, ByVal FIOperating As Double, ByVal ProfileShiftSum As Double, ByVal MeshCode As Integer, ByVal GModule As Double, ByVal ModuleStub As Double, ByVal Nteeth() As Integer,
-	 ByVal BackLashMin() As Double, ByVal DI() As Double, ByVal DiameterBase() As Double, ByVal ProfileShiftMin() As Double, ByRef ProfileShift() As Double)
+	 ByVal BackLashMin() As Double, ByVal DiameterPitch() As Double, ByVal DiameterBase() As Double, ByVal ProfileShiftMin() As Double, ByRef ProfileShift() As Double)
 		'Purpose:  adjust ProfileShift(0)  so that the sliding of pinion and gear is balanced.
 		'Input Variables:
 		'CenterDistance_Operating :operating center distance
@@ -501,7 +499,7 @@ fExitFunction:
 		'Nteeth() Integer:
 		'ProfileShiftMin() Double:
 		'BackLashMin() Double: minimum backlash allowance per gear
-		'DI() Double:   Inside diameter of gearset for dimensional analysis
+		'DiameterPitch() Double:   Pitch diameter of each gear
 
 		'Local Variables:
 		Dim Increment, FProgressive As Double
@@ -524,8 +522,8 @@ fExitFunction:
 		ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
 
 		'Calculate explicitly diameter of contact
-		teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
-		teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
+		teilr(0) = (DiameterPitch(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
+		teilr(1) = (DiameterPitch(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 
 		Dif1 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 		' This is a secant search for SliDif = 0. The first step is 0.0004, and later steps come
@@ -536,8 +534,8 @@ fExitFunction:
 		Do 'Start iteration process for ProfileShift
 			ProfileShift(0) = ProfileShift(0) + Increment 'increment profile shift
 			ProfileShift(1) = ProfileShiftSum - ProfileShift(0)
-			teilr(0) = (DI(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
-			teilr(1) = (DI(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
+			teilr(0) = (DiameterPitch(0) + 2 * ModuleStub + 2 * ProfileShift(0) * GModule - 1.4 * BackLashMin(0)) / 2 ' DIP.n
+			teilr(1) = (DiameterPitch(1) + 2 * ModuleStub + 2 * ProfileShift(1) * GModule - 1.4 * BackLashMin(1)) / 2 ' DIG.n
 			Dif2 = SliDif(FfDist, teilr(0), teilr(1), BaseRadius(0), BaseRadius(1), Ratio, ProfileShift(0))
 			' Bounds are tested before convergence, so a balance point below the minimum or above
 			' 1 is reported as no solution.
@@ -556,13 +554,13 @@ fExitFunction:
 			End If
 
 			'Ausgabe testen
-			Deriv = Dif2 - Dif1
-			FProgressive = Deriv / Increment
+			FProgressive = Dif2 - Dif1
+			Deriv = FProgressive / Increment
 
 			' A flat difference keeps the previous step and the old Dif1, so the search moves on
 			' instead of dividing by zero.
-			If Not FProgressive = 0 Then
-				Increment = -Dif2 / FProgressive
+			If Not Deriv = 0 Then
+				Increment = -Dif2 / Deriv
 				Increment = Math.Min(Math.Abs(Increment), 0.01) * Math.Sign(Increment)
 
 				Dif1 = Dif2
