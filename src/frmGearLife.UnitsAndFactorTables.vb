@@ -77,7 +77,7 @@ Partial Public Class frmGearLife
     ''' </summary>
     Private Function LShare(ByVal PGParms As ProjectParameters.GearDesc) As Boolean
 
-        Dim b, mc, PL, n, Wt, Lp, alphaN, Vp, Jpinch As Double
+        Dim b, mc, PL, n, PowerHp, Lp, alphaN, Vp, Jpinch As Double
         Dim Zp, e As Integer
         Zp = PGParms.Z1 : mc = 25.4 / PGParms.mn_Module
         alphaN = PGParms.alpha_N * (Math.PI / 180.0)
@@ -85,7 +85,7 @@ Partial Public Class frmGearLife
         ' With dw1 in mm and omega1 in rpm, this is pi * d[in] * rpm / 12 in ft/min. A zero Vp
         ' with nonzero power makes Temp infinite, and the cap at 16 below then turns that into n =
         ' 16.
-        Wt = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
+        PowerHp = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
         Jpinch = Zp
         Dim C2s, Cp As Double
 
@@ -105,7 +105,7 @@ Partial Public Class frmGearLife
         Dim Temp As Double
         ' 33000 ft-lbf/min per hp turns power and pitch line velocity into tangential load in lbf.
         ' n is that load per inch of face, divided by 500.
-        Temp = 33000 * Wt / Vp
+        Temp = 33000 * PowerHp / Vp
         n = Temp / b
         n = n / 500.0
         If n > 16.0 Then n = 16.0 'n=number of half cycles of load reversals per second
