@@ -72,14 +72,14 @@ Partial Public Class frmGearLife
     End Sub
     ''' <summary>
     ''' Returns True when Lp does not exceed C2s, otherwise False. Inputs are metric and are turned
-    ''' into inch units here: mc = 25.4 / module (module 5 gives 5.08), face width in inches, power
+    ''' into inch units here: DP = 25.4 / module (module 5 gives 5.08), face width in inches, power
     ''' in hp.
     ''' </summary>
     Private Function LShare(ByVal PGParms As ProjectParameters.GearDesc) As Boolean
 
-        Dim b, mc, PL, n, PowerHp, Lp, alphaN, Vp, Jpinch As Double
+        Dim b, DP, PL, n, PowerHp, Lp, alphaN, Vp, Jpinch As Double
         Dim Zp, e As Integer
-        Zp = PGParms.Z1 : mc = 25.4 / PGParms.mn_Module
+        Zp = PGParms.Z1 : DP = 25.4 / PGParms.mn_Module
         alphaN = PGParms.alpha_N * (Math.PI / 180.0)
         b = PGParms.b / 25.4 : e = 17 - PGParms.Quality
         ' With dw1 in mm and omega1 in rpm, this is pi * d[in] * rpm / 12 in ft/min. A zero Vp
@@ -89,16 +89,16 @@ Partial Public Class frmGearLife
         Jpinch = Zp
         Dim C2s, Cp As Double
 
-        ' Example: mc = 5.08 gives Cp = 5.0337 * 0.7059 - 0.5153 = 3.038.
-        Cp = 5.0337 * Math.Log10(mc) - 0.5153
+        ' Example: DP = 5.08 gives Cp = 5.0337 * 0.7059 - 0.5153 = 3.038.
+        Cp = 5.0337 * Math.Log10(DP) - 0.5153
         ' Jpinch is the pinion tooth count. Up to 20.2 teeth the formula uses 20.2 in place of the
-        ' count, and it adds a correction term when mc is 20 or more.
-        If (Jpinch <= 20.2) And (mc >= 20) Then
-            PL = 15.0 * ((20.2 / mc) ^ (0.24 * mc ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - mc) * (20 - Jpinch) / mc
-        ElseIf (Jpinch <= 20.2) And (mc < 20) Then
-            PL = 15.0 * ((20.2 / mc) ^ (0.24 * mc ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
+        ' count, and it adds a correction term when DP is 20 or more.
+        If (Jpinch <= 20.2) And (DP >= 20) Then
+            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - DP) * (20 - Jpinch) / DP
+        ElseIf (Jpinch <= 20.2) And (DP < 20) Then
+            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         Else
-            PL = 14.5 * ((Jpinch / mc) ^ (0.24 * mc ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
+            PL = 14.5 * ((Jpinch / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         End If
         PL = PL / 10000.0 ' Scale max PL to in. of contact for pitch line
         Lp = PL * Math.Sin(alphaN)
