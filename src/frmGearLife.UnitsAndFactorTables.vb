@@ -77,7 +77,7 @@ Partial Public Class frmGearLife
     ''' </summary>
     Private Function LShare(ByVal PGParms As ProjectParameters.GearDesc) As Boolean
 
-        Dim b, DP, PL, n, PowerHp, Lp, alphaN, Vp, Jpinch As Double
+        Dim b, DP, PL, n, PowerHp, Lp, alphaN, Vp, PinionTeeth As Double
         Dim Zp, e As Integer
         Zp = PGParms.Z1 : DP = 25.4 / PGParms.mn_Module
         alphaN = PGParms.alpha_N * (Math.PI / 180.0)
@@ -86,19 +86,19 @@ Partial Public Class frmGearLife
         ' with nonzero power makes Temp infinite, and the cap at 16 below then turns that into n =
         ' 16.
         PowerHp = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
-        Jpinch = Zp
+        PinionTeeth = Zp
         Dim C2s, Cp As Double
 
         ' Example: DP = 5.08 gives Cp = 5.0337 * 0.7059 - 0.5153 = 3.038.
         Cp = 5.0337 * Math.Log10(DP) - 0.5153
-        ' Jpinch is the pinion tooth count. Up to 20.2 teeth the formula uses 20.2 in place of the
+        ' PinionTeeth is Zp as a Double. Up to 20.2 teeth the formula uses 20.2 in place of the
         ' count, and it adds a correction term when DP is 20 or more.
-        If (Jpinch <= 20.2) And (DP >= 20) Then
-            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - DP) * (20 - Jpinch) / DP
-        ElseIf (Jpinch <= 20.2) And (DP < 20) Then
+        If (PinionTeeth <= 20.2) And (DP >= 20) Then
+            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - DP) * (20 - PinionTeeth) / DP
+        ElseIf (PinionTeeth <= 20.2) And (DP < 20) Then
             PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         Else
-            PL = 14.5 * ((Jpinch / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
+            PL = 14.5 * ((PinionTeeth / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         End If
         PL = PL / 10000.0 ' Scale max PL to in. of contact for pitch line
         Lp = PL * Math.Sin(alphaN)
@@ -109,9 +109,9 @@ Partial Public Class frmGearLife
         n = Temp / b
         n = n / 500.0
         If n > 16.0 Then n = 16.0 'n=number of half cycles of load reversals per second
-        ' At the cap n = 16 with Jpinch = 15 this gives C2s = 0.00419 in.
+        ' At the cap n = 16 with PinionTeeth = 15 this gives C2s = 0.00419 in.
         C2s = 0.0000823529 + 0.000331404 * n - 0.00000464896 * n ^ 2
-        C2s = C2s * (15.0 / Jpinch) ^ 0.6
+        C2s = C2s * (15.0 / PinionTeeth) ^ 0.6
         If Lp > C2s Then Return False Else Return True
     End Function
 
