@@ -120,9 +120,9 @@ Partial Public Class frmGearLife
                                 ' is the pitch radius Z1·m/2 divided by its sine. For example, Σ =
                                 ' 90°, Z1 = 15, Z2 = 30, m = 5 gives tan = 0.5, an angle of
                                 ' 26.565°, and a cone distance of 37.5 / 0.4472 = 83.85.
-                                Dim GearPitchAng As Double = Math.Atan(Math.Sin(Shaftangle) / (Math.Cos(Shaftangle) + PGParms.Z2 / PGParms.Z1))
+                                Dim PinionPitchAng As Double = Math.Atan(Math.Sin(Shaftangle) / (Math.Cos(Shaftangle) + PGParms.Z2 / PGParms.Z1))
 
-                                PGParms.ConeDist = PGParms.Z1 * PGParms.mn_Module / (2 * Math.Sin(GearPitchAng))
+                                PGParms.ConeDist = PGParms.Z1 * PGParms.mn_Module / (2 * Math.Sin(PinionPitchAng))
 
                                 'Now get Face Width
                                 W12 = Math.Truncate(0.3 * PGParms.ConeDist * 1000) / 1000
