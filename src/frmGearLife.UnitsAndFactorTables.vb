@@ -265,7 +265,7 @@ Partial Public Class frmGearLife
         ProjectParameters.SuppressPrint = True
 
         Dim SZ, J, A As Integer, F As Boolean, HA_Temp, PA, PA2, Tk As Double
-        Dim U(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
+        Dim HelixAngleSteps(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
 
         rbModule.Checked = True : txtModule.Text = "1" : rbExternal.Checked = True : txtSpeed.Text = "1000" : txtPower.Text = "0.01"
         cmbMaterialPinion.SelectedIndex = 1 : cmbMaterialGear.SelectedIndex = 1 : rbExternal.Checked = True
@@ -285,11 +285,11 @@ Partial Public Class frmGearLife
         14, 12, 12, 14, 12, 12, 14, 12, 21, 14, 12, 21, 14, 12, 21, 14, 12, 17, 12, 12,
         17, 12, 12, 14, 12, 12, 12}
 
-        ' U (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
-        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. U
+        ' HelixAngleSteps (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
+        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. HelixAngleSteps
         ' starts with two zeros, so the spur case runs twice, each time with its own
         ' MinPinionTeeth minimum.
-        U = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
+        HelixAngleSteps = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
 
         PinionTeeth = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Pinz = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
@@ -324,9 +324,9 @@ Partial Public Class frmGearLife
                 txtCutterTipRadPinion.Text = Format(Tk, "0.###")
                 txtCutterTipRadGear.Text = txtCutterTipRadPinion.Text
 
-                For B As Integer = 0 To U.GetUpperBound(0)
-                    txtHelixAngleDeg.Text = Format(U(B), "0.0")
-                    HA_Temp = U(B)
+                For B As Integer = 0 To HelixAngleSteps.GetUpperBound(0)
+                    txtHelixAngleDeg.Text = Format(HelixAngleSteps(B), "0.0")
+                    HA_Temp = HelixAngleSteps(B)
                     If HA_Temp > 0.0 Then
                         rbHelical.Checked = True
                         ' Helical face width is 2 * pi / sin(beta): 10 deg gives 36.18.
