@@ -264,7 +264,7 @@ Partial Public Class frmGearLife
         ' SuppressPrint stays True for the whole batch and is reset only at the end.
         ProjectParameters.SuppressPrint = True
 
-        Dim SZ, J, A As Integer, F As Boolean, HA_Temp, PA, PA2, Tk As Double
+        Dim A As Integer, HA_Temp, PA, PA2, Tk As Double
         Dim HelixAngleSteps(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
 
         rbModule.Checked = True : txtModule.Text = "1" : rbExternal.Checked = True : txtSpeed.Text = "1000" : txtPower.Text = "0.01"
@@ -273,7 +273,6 @@ Partial Public Class frmGearLife
 
         txtModule.Text = "5"
         PGParms.mn_Module = Val(txtModule.Text) : mn = PGParms.mn_Module
-        F = True
         txtToothThinning.Text = Format(0.048 * mn, "0.####")
         PressureAngleSteps = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
@@ -302,7 +301,6 @@ Partial Public Class frmGearLife
                "Gt".PadLeft(4) + "ZI".PadLeft(8) + "YJ".PadLeft(8) + "YJ".PadLeft(8)
         PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
-        SZ = MinPinionTeeth.GetUpperBound(0) : J = PressureAngleSteps.GetUpperBound(0)
         A = 0 : ProjectParameters.Dstr = "Page " + Format(20.0 + A / 2.0, "0") : PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
         ' Each pass of this loop advances A by 21 (7 helix angles times 3 profile shifts), so only
         ' the first three passes run, starting at A = 0, 21 and 42. The guard below skips the
