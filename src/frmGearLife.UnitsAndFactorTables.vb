@@ -25,9 +25,7 @@ Partial Public Class frmGearLife
         ' 0.0492 in and returns as 1.250 mm, but 1.2345 mm returns as 1.234.
         Dim Cf_in As Double = 1 / 25.4
         Dim Cf_hp = PowerConst
-        Dim FormatF, FormatI As String
 
-        FormatI = "#,##0.0##" : FormatF = "0.0###"
         txtFaceWidth.Text = Format(Value(txtFaceWidth.Text, "") * Cf_in, "0.####") ' Face Width [in]
         txtConeDist.Text = Format(Value(txtConeDist.Text, "") * Cf_in, "0.###")
         txtCutterTipRadPinion.Text = Format(Value(txtCutterTipRadPinion.Text, "") * Cf_in, "0.####")
@@ -53,10 +51,7 @@ Partial Public Class frmGearLife
         lblElasticModulusG.Text = "Modulus of Elasticity [N/mm^2]"
 
         Dim Cf_mm As Double = 25.4
-        Dim Cf_kW = 1 / PowerConst
-        Dim FormatF, FormatI As String
 
-        FormatI = "#,##0.0##" : FormatF = "0.0##"
         txtFaceWidth.Text = Format(Value(txtFaceWidth.Text, "") * Cf_mm, "0.###")
         txtConeDist.Text = Format(Value(txtConeDist.Text, "") * Cf_mm, "0.###")
         txtCutterTipRadPinion.Text = Format(Value(txtCutterTipRadPinion.Text, "") * Cf_mm, "0.000")
