@@ -370,7 +370,6 @@ Partial Public Class frmGearDesign
         ' "AGMA Q12" in inch.
         Dim tmpSelect As Int32 = cmbQuality.SelectedIndex
         Dim StrListQualityInch = {"AGMA Q15", "AGMA Q14", "AGMA Q13", "AGMA Q12", "AGMA Q11", "AGMA Q10", "AGMA Q 9", "AGMA Q 8"}
-        Dim StrListQualityIMetric = {"DIN 2", "DIN 3", "DIN 4", "DIN 5", "DIN 6", "DIN 7", "DIN 8", "DIN 9"}
         Dim StrListQualityISO = {"ISO 2", "ISO 3", "ISO 4", "ISO 5", "ISO 6", "ISO 7", "ISO 8", "ISO 9"}
         cmbQuality.Items.Clear()
         If rbMetric.Checked Then

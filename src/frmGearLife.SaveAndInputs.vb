@@ -477,14 +477,6 @@ Partial Public Class frmGearLife
                                           "AGMA Q10", _
                                           "AGMA Q 9", _
                                           "AGMA Q 8"}
-        Dim DinQualities As String() = {"DIN 2", _
-                                        "DIN 3", _
-                                        "DIN 4", _
-                                        "DIN 5", _
-                                        "DIN 6", _
-                                        "DIN 7", _
-                                        "DIN 8", _
-                                        "DIN 9"}
         Dim IsoQualities As String() = {"ISO 2", _
                                         "ISO 3", _
                                         "ISO 4", _
