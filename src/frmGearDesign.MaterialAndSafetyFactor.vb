@@ -12,21 +12,21 @@ Partial Public Class frmGearDesign
         i = cboMaterial.SelectedIndex
         ' SelectedIndex is -1 when nothing is chosen, so this falls back to the first material.
         i = Max(i, 0)
-        Dim KC As Double
+        Dim StressUnitFactor As Double
 
-        ' KC applies to every gear type.
+        ' StressUnitFactor applies to every gear type.
         If rbEnglish.Checked = True Then
             ' English units scale the stored strengths by this factor, so a stored 100 shows
             ' as about 14,504.
-            KC = StressMultInch
+            StressUnitFactor = StressMultInch
         Else
-            KC = StressMultMm
+            StressUnitFactor = StressMultMm
         End If
 
         ' Val turns non-numeric stored text into 0. Results are rounded to whole numbers with
         ' thousands separators.
-        txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Bend) * KC, "#,##0.")
-        txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Contact) * KC, "#,##0.")
+        txtBendingFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Bend) * StressUnitFactor, "#,##0.")
+        txtSurfaceFatigue.Text = Format(Val(ProjectParameters.MaterialData(i).Contact) * StressUnitFactor, "#,##0.")
     End Sub
 
     Private Sub rbSFStandard_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) _
