@@ -25,9 +25,7 @@ Partial Public Class frmGearLife
         ' 0.0492 in and returns as 1.250 mm, but 1.2345 mm returns as 1.234.
         Dim Cf_in As Double = 1 / 25.4
         Dim Cf_hp = PowerConst
-        Dim FormatF, FormatI As String
 
-        FormatI = "#,##0.0##" : FormatF = "0.0###"
         txtFaceWidth.Text = Format(Value(txtFaceWidth.Text, "") * Cf_in, "0.####") ' Face Width [in]
         txtConeDist.Text = Format(Value(txtConeDist.Text, "") * Cf_in, "0.###")
         txtCutterTipRadPinion.Text = Format(Value(txtCutterTipRadPinion.Text, "") * Cf_in, "0.####")
@@ -53,10 +51,7 @@ Partial Public Class frmGearLife
         lblElasticModulusG.Text = "Modulus of Elasticity [N/mm^2]"
 
         Dim Cf_mm As Double = 25.4
-        Dim Cf_kW = 1 / PowerConst
-        Dim FormatF, FormatI As String
 
-        FormatI = "#,##0.0##" : FormatF = "0.0##"
         txtFaceWidth.Text = Format(Value(txtFaceWidth.Text, "") * Cf_mm, "0.###")
         txtConeDist.Text = Format(Value(txtConeDist.Text, "") * Cf_mm, "0.###")
         txtCutterTipRadPinion.Text = Format(Value(txtCutterTipRadPinion.Text, "") * Cf_mm, "0.000")
@@ -72,46 +67,46 @@ Partial Public Class frmGearLife
     End Sub
     ''' <summary>
     ''' Returns True when Lp does not exceed C2s, otherwise False. Inputs are metric and are turned
-    ''' into inch units here: mc = 25.4 / module (module 5 gives 5.08), face width in inches, power
+    ''' into inch units here: DP = 25.4 / module (module 5 gives 5.08), face width in inches, power
     ''' in hp.
     ''' </summary>
     Private Function LShare(ByVal PGParms As ProjectParameters.GearDesc) As Boolean
 
-        Dim b, mc, PL, n, Wt, Lp, alphaN, Vp, Jpinch As Double
+        Dim b, DP, PL, n, PowerHp, Lp, alphaN, Vp, PinionTeeth As Double
         Dim Zp, e As Integer
-        Zp = PGParms.Z1 : mc = 25.4 / PGParms.mn_Module
+        Zp = PGParms.Z1 : DP = 25.4 / PGParms.mn_Module
         alphaN = PGParms.alpha_N * (Math.PI / 180.0)
         b = PGParms.b / 25.4 : e = 17 - PGParms.Quality
         ' With dw1 in mm and omega1 in rpm, this is pi * d[in] * rpm / 12 in ft/min. A zero Vp
         ' with nonzero power makes Temp infinite, and the cap at 16 below then turns that into n =
         ' 16.
-        Wt = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
-        Jpinch = Zp
+        PowerHp = PGParms.P * PowerConst : Vp = PGParms.dw1 * PGParms.omega1 * Math.PI / (12.0 * 25.4)  'Vp = pitchline velocity ft/min
+        PinionTeeth = Zp
         Dim C2s, Cp As Double
 
-        ' Example: mc = 5.08 gives Cp = 5.0337 * 0.7059 - 0.5153 = 3.038.
-        Cp = 5.0337 * Math.Log10(mc) - 0.5153
-        ' Jpinch is the pinion tooth count. Up to 20.2 teeth the formula uses 20.2 in place of the
-        ' count, and it adds a correction term when mc is 20 or more.
-        If (Jpinch <= 20.2) And (mc >= 20) Then
-            PL = 15.0 * ((20.2 / mc) ^ (0.24 * mc ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - mc) * (20 - Jpinch) / mc
-        ElseIf (Jpinch <= 20.2) And (mc < 20) Then
-            PL = 15.0 * ((20.2 / mc) ^ (0.24 * mc ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
+        ' Example: DP = 5.08 gives Cp = 5.0337 * 0.7059 - 0.5153 = 3.038.
+        Cp = 5.0337 * Math.Log10(DP) - 0.5153
+        ' PinionTeeth is Zp as a Double. Up to 20.2 teeth the formula uses 20.2 in place of the
+        ' count, and it adds a correction term when DP is 20 or more.
+        If (PinionTeeth <= 20.2) And (DP >= 20) Then
+            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)) - 0.075 * (20 - DP) * (20 - PinionTeeth) / DP
+        ElseIf (PinionTeeth <= 20.2) And (DP < 20) Then
+            PL = 15.0 * ((20.2 / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         Else
-            PL = 14.5 * ((Jpinch / mc) ^ (0.24 * mc ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
+            PL = 14.5 * ((PinionTeeth / DP) ^ (0.24 * DP ^ -0.15)) * 1.16 ^ (10 - Cp) * 1.4 ^ (8 - e)
         End If
         PL = PL / 10000.0 ' Scale max PL to in. of contact for pitch line
         Lp = PL * Math.Sin(alphaN)
         Dim Temp As Double
         ' 33000 ft-lbf/min per hp turns power and pitch line velocity into tangential load in lbf.
         ' n is that load per inch of face, divided by 500.
-        Temp = 33000 * Wt / Vp
+        Temp = 33000 * PowerHp / Vp
         n = Temp / b
         n = n / 500.0
         If n > 16.0 Then n = 16.0 'n=number of half cycles of load reversals per second
-        ' At the cap n = 16 with Jpinch = 15 this gives C2s = 0.00419 in.
+        ' At the cap n = 16 with PinionTeeth = 15 this gives C2s = 0.00419 in.
         C2s = 0.0000823529 + 0.000331404 * n - 0.00000464896 * n ^ 2
-        C2s = C2s * (15.0 / Jpinch) ^ 0.6
+        C2s = C2s * (15.0 / PinionTeeth) ^ 0.6
         If Lp > C2s Then Return False Else Return True
     End Function
 
@@ -264,8 +259,8 @@ Partial Public Class frmGearLife
         ' SuppressPrint stays True for the whole batch and is reset only at the end.
         ProjectParameters.SuppressPrint = True
 
-        Dim SZ, J, A As Integer, F As Boolean, HA_Temp, PA, PA2, Tk As Double
-        Dim U(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
+        Dim A As Integer, HA_Temp, PA, PA2, Tk As Double
+        Dim HelixAngleSteps(), PressureAngleSteps() As Double, MinPinionTeeth(), PinionTeeth(), Pinz() As Integer
 
         rbModule.Checked = True : txtModule.Text = "1" : rbExternal.Checked = True : txtSpeed.Text = "1000" : txtPower.Text = "0.01"
         cmbMaterialPinion.SelectedIndex = 1 : cmbMaterialGear.SelectedIndex = 1 : rbExternal.Checked = True
@@ -273,7 +268,6 @@ Partial Public Class frmGearLife
 
         txtModule.Text = "5"
         PGParms.mn_Module = Val(txtModule.Text) : mn = PGParms.mn_Module
-        F = True
         txtToothThinning.Text = Format(0.048 * mn, "0.####")
         PressureAngleSteps = New Double() {14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
         14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5, 14.5,
@@ -285,11 +279,11 @@ Partial Public Class frmGearLife
         14, 12, 12, 14, 12, 12, 14, 12, 21, 14, 12, 21, 14, 12, 21, 14, 12, 17, 12, 12,
         17, 12, 12, 14, 12, 12, 12}
 
-        ' U (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
-        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. U
+        ' HelixAngleSteps (7 entries) and ProfileShift (3 entries) must keep giving 7 x 3 = 21 steps per
+        ' pressure angle, or A falls out of step with PressureAngleSteps and MinPinionTeeth. HelixAngleSteps
         ' starts with two zeros, so the spur case runs twice, each time with its own
         ' MinPinionTeeth minimum.
-        U = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
+        HelixAngleSteps = New Double() {0.0, 0.0, 10.0, 15.0, 20.0, 25.0, 30.0}
 
         PinionTeeth = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
         Pinz = New Integer() {12, 14, 17, 21, 26, 35, 55, 135}
@@ -302,7 +296,6 @@ Partial Public Class frmGearLife
                "Gt".PadLeft(4) + "ZI".PadLeft(8) + "YJ".PadLeft(8) + "YJ".PadLeft(8)
         PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
 
-        SZ = MinPinionTeeth.GetUpperBound(0) : J = PressureAngleSteps.GetUpperBound(0)
         A = 0 : ProjectParameters.Dstr = "Page " + Format(20.0 + A / 2.0, "0") : PrintLine(ProjectParameters.FileIj, ProjectParameters.Dstr)
         ' Each pass of this loop advances A by 21 (7 helix angles times 3 profile shifts), so only
         ' the first three passes run, starting at A = 0, 21 and 42. The guard below skips the
@@ -324,9 +317,9 @@ Partial Public Class frmGearLife
                 txtCutterTipRadPinion.Text = Format(Tk, "0.###")
                 txtCutterTipRadGear.Text = txtCutterTipRadPinion.Text
 
-                For B As Integer = 0 To U.GetUpperBound(0)
-                    txtHelixAngleDeg.Text = Format(U(B), "0.0")
-                    HA_Temp = U(B)
+                For B As Integer = 0 To HelixAngleSteps.GetUpperBound(0)
+                    txtHelixAngleDeg.Text = Format(HelixAngleSteps(B), "0.0")
+                    HA_Temp = HelixAngleSteps(B)
                     If HA_Temp > 0.0 Then
                         rbHelical.Checked = True
                         ' Helical face width is 2 * pi / sin(beta): 10 deg gives 36.18.
