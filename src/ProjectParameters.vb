@@ -259,7 +259,7 @@ Module ProjectParameters
     ''' <summary>
     ''' The trailing backslash lets file names be appended directly.
     ''' </summary>
-    Public DataFile As String = "C:\Evneto\"
+    Public DataFolder As String = "C:\Evneto\"
     Public TempPrintFile As String = "C:\Evneto\Temp\PrintTemp"
     Public MaterialDataFileName As String = "MaterialData.txt"
     Public MaterialTable(,) As String = {{"Select Material", "Heat Treat", "Yield", "Bend", "Contact", "CoreBHN", "KL1Code1", "Elastic", "Poisson's", "HT Type"}, _

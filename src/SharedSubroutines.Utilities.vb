@@ -114,7 +114,7 @@ Partial Module SharedSubroutines
   Public Sub SaveMaterialData(ByVal NrOfMaterials As Int32)
     'Write the entire material file from the MaterialData array
 
-    Dim Materialfilename As String = ProjectParameters.DataFile + MaterialDataFileName
+    Dim Materialfilename As String = ProjectParameters.DataFolder + MaterialDataFileName
     Dim Mfile As Int32 = FreeFile()
     ' Output mode replaces the whole file. Only entries 1 to NrOfMaterials are written, after the
     ' header line.
@@ -139,10 +139,10 @@ Partial Module SharedSubroutines
     comFolder = My.Application.Info.DirectoryPath & "\"
     ' The folder checks don't map "\" where it isn't the separator, so the data folder is named
     ' with the separator of this machine.
-    DataFile = DataFile.Replace("\"c, Path.DirectorySeparatorChar)
+    DataFolder = DataFolder.Replace("\"c, Path.DirectorySeparatorChar)
     TempPrintFile = TempPrintFile.Replace("\"c, Path.DirectorySeparatorChar)
     For Each Folder As String In {"Design", "Analysis", "Dimension", "Temp"}
-      Directory.CreateDirectory(DataFile & Folder)
+      Directory.CreateDirectory(DataFolder & Folder)
     Next
     Dim rKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\EvneTo")
     ShowReadMe = CBool(rKey.GetValue("ShowReadMe", True))
@@ -155,7 +155,7 @@ Partial Module SharedSubroutines
   ''' "Select Material" entry. A missing file is made from the default table.
   ''' </summary>
   Public Sub LoadMaterialData()
-    Dim Materialfilename As String = ProjectParameters.DataFile + MaterialDataFileName
+    Dim Materialfilename As String = ProjectParameters.DataFolder + MaterialDataFileName
     MaterialData(0).Name = MaterialTable(0, 0)
     MaterialData(0).HeatTreat = ""
     If Not File.Exists(Materialfilename) Then

@@ -76,7 +76,7 @@ Partial Public Class frmGearDesign
         If DBG Then PrintLine(FileDebug, "Start debug design ", CurrentDate)
 
         ' Inputs are saved before they are checked, so rejected entries are saved too.
-        FileDataName = DataFile & SaveForNext
+        FileDataName = DataFolder & SaveForNext
         SaveData(FileDataName)
 
         If rbSpur.Checked = True Then

@@ -28,7 +28,7 @@ Partial Public Class frmGearDesign
         ProjectParameters.NrOfMaterials = NrMaterialsInFile
         rbMetric.Checked = True
 
-        DesignFolder = ProjectParameters.DataFile & "Design"
+        DesignFolder = ProjectParameters.DataFolder & "Design"
 
         SaveFileDialog1.InitialDirectory = DesignFolder
         OpenFileDialog1.InitialDirectory = DesignFolder
@@ -144,7 +144,7 @@ Partial Public Class frmGearDesign
             FileNr = FreeFile()
             ' This is the last session file. If it is missing, unreadable or lacks the marker, the
             ' form opens silently with its defaults, and the quality list and colours are not set.
-            FileDataName = ProjectParameters.DataFile & SaveForNext
+            FileDataName = ProjectParameters.DataFolder & SaveForNext
             Try
                 FileOpen(FileNr, FileDataName, OpenMode.Input, OpenAccess.Read)
                 Dim FileDataInput As String = ""

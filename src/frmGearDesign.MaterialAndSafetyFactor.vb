@@ -60,7 +60,7 @@ Partial Public Class frmGearDesign
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) _
     Handles cmdCancel.Click
         ' Cancel still saves the current data, to the data file name with SaveForNext appended.
-        FileDataName = ProjectParameters.DataFile & SaveForNext
+        FileDataName = ProjectParameters.DataFolder & SaveForNext
         Call SaveData(FileDataName)
         Me.Close()
     End Sub

@@ -164,10 +164,10 @@ Partial Public Class frmGearDesign
     Private Sub TransferData()
         Dim InputData As Boolean = False
 
-        ' The name is joined to DataFile without a separator, so DataFile must end with one.
+        ' The name is joined to DataFolder without a separator, so DataFolder must end with one.
         ' OpenMode.Output replaces any earlier run.
         Dim OutputFile As String = "LastAnalysisRun.txt"
-        FileDataName = ProjectParameters.DataFile & OutputFile
+        FileDataName = ProjectParameters.DataFolder & OutputFile
         Dim fn As Integer = FreeFile()
         FileOpen(fn, FileDataName, OpenMode.Output, OpenAccess.Write)
         ' Each WriteLine call writes one comma-delimited line, with strings in quotes and Booleans

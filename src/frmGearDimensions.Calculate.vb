@@ -15,7 +15,7 @@ Partial Public Class frmGearDimensions
         Dim IErrorMessage As Integer
 
         ' Inputs are saved before any check, so even an abandoned run keeps what was typed.
-        FileDataName = DataFile & SaveForNext
+        FileDataName = DataFolder & SaveForNext
         SaveData(FileDataName)
 
         Dim BacklashSpecialMax, BacklashSpecialMin As Double

@@ -15,7 +15,7 @@ Partial Public Class frmGearDimensions
         gbUnits.Visible = False
         ProjectParameters.ConvertUnits = False
 
-        DimensionFolder = ProjectParameters.DataFile + "Dimension"
+        DimensionFolder = ProjectParameters.DataFolder + "Dimension"
         SaveFileDialog1.InitialDirectory = DimensionFolder
         OpenFileDialog1.InitialDirectory = DimensionFolder
 
@@ -124,7 +124,7 @@ Partial Public Class frmGearDimensions
             filenr = FreeFile()
             ' If the last-used input file cannot be opened, the defaults set above stay in place
             ' and ConvertUnits stays False.
-            FileDataName = ProjectParameters.DataFile + SaveForNext
+            FileDataName = ProjectParameters.DataFolder + SaveForNext
             Try
                 FileOpen(filenr, FileDataName, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception

@@ -49,12 +49,12 @@ Partial Public Class frmGearDimensions
     End Sub
 
     ''' <summary>
-    ''' Cancel still writes the current screen to ProjectParameters.DataFile plus SaveForNext before
+    ''' Cancel still writes the current screen to ProjectParameters.DataFolder plus SaveForNext before
     ''' closing, so the entries are kept for the next session.
     ''' </summary>
     Private Sub cmdCancel_Click(sender As Object, e As EventArgs) Handles cmdCancel.Click
 
-        FileDataName = ProjectParameters.DataFile & SaveForNext
+        FileDataName = ProjectParameters.DataFolder & SaveForNext
         SaveData(FileDataName)
         Me.Close()
 

@@ -24,7 +24,7 @@ Partial Public Class frmGearLife
         Dim ForceFormat As String, CapacityFormat As String, TorqueFormat As String
         Dim FactorForce As Double, ForceGear As Double, ForcePinion As Double, BD As String
         Dim Material1 As Integer, Ratio As Double, MeshSign As Double
-        Dim LengthUnit As String, DimRad As Double, HeadingPad As Integer
+        Dim LengthUnit As String, LengthFactor As Double, HeadingPad As Integer
         Dim HandMatch As Boolean, Material0 As Integer, Units As Double
         Dim GearBendPower(,) As Double, PittingPower(,) As Double, unittxt As String, StaticBend() As Double
         Dim Pname As String, HertzU As String, FactorHertz As Double
@@ -54,7 +54,7 @@ Partial Public Class frmGearLife
         Try
             ' Inputs are saved before validation, so rejected values are also kept for the next
             ' session.
-            FileDataName = DataFile & SaveForNext
+            FileDataName = DataFolder & SaveForNext
             SaveData(FileDataName)
 
             ' Face width, cone distance and cutter tip radii are entered in the displayed unit and
@@ -674,14 +674,14 @@ Partial Public Class frmGearLife
             If EITest Then IntExtTestHeading &= DebugStringA : IntExtTestValues &= DebugString
             If First Then
                 DebugStringA = DebugStringA & vbCrLf
-                My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugStringA, True)
+                My.Computer.FileSystem.WriteAllText(DataFolder & "Temp\DebugList.txt", DebugStringA, True)
 
                 DebugStringA = ""
                 First = False
             End If
 
             DebugString = DebugString & vbCrLf
-            My.Computer.FileSystem.WriteAllText(DataFile & "Temp\DebugList.txt", DebugString, True)
+            My.Computer.FileSystem.WriteAllText(DataFolder & "Temp\DebugList.txt", DebugString, True)
             DebugString = ""
             Nr_pts = 11
             FileClose(PrintFileNr)
@@ -765,10 +765,10 @@ Partial Public Class frmGearLife
             ' 12.043 (that is, √145.038), kW→hp 1.341022, and N→lbf 0.224809. Torque uses
             ' N·m→in·lbf 8.850746 or N·m→ft·lbf 0.7375622.
             If rbMetric.Checked Then
-                DimRad = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : FactorZE = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
+                LengthFactor = 1 : LengthUnit = " mm" : FactorHertz = 1 : HertzU = " N/mm^2" : FactorZE = 1 : StressU = "(N/mm^2)^0.5" : Units = 1 : unittxt = "[kW]"
                 FactorForce = 1 : FactorTorque = 1 : BV = "[N M]" : BD = "[N]"
             Else
-                DimRad = 0.03937007874015748 : LengthUnit = " in"
+                LengthFactor = 0.03937007874015748 : LengthUnit = " in"
                 FactorHertz = StressMultInch : HertzU = " Lbf/in^2"
                 FactorZE = 12.043 : StressU = "(Lbf/in^2)^0.5"
 
@@ -786,11 +786,11 @@ Partial Public Class frmGearLife
             Ratio = Abs(PGParms.Z1 / PGParms.Z2)
             Atext = "Face Width    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
-            Atext = Atext & Format(PGParms.b * DimRad, "0.###").PadLeft(10) & LengthUnit
+            Atext = Atext & Format(PGParms.b * LengthFactor, "0.###").PadLeft(10) & LengthUnit
             PrintLine(PrintFileNr, Atext)
             If Cylindrical = False Then
                 Atext = "Cone Distance    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(PGParms.ConeDist * DimRad, "0.###").PadLeft(10) & LengthUnit
+                Atext = Atext & Format(PGParms.ConeDist * LengthFactor, "0.###").PadLeft(10) & LengthUnit
                 PrintLine(PrintFileNr, Atext)
             End If
 
@@ -850,20 +850,20 @@ Partial Public Class frmGearLife
                     ' Bevel working depth is 2m and whole depth is 2.188m + 0.0508 mm. For
                     ' example, m=4 gives 8 and 8.803 mm. Spiral bevel depths use 1.7m and 1.888m,
                     ' which gives 6.8 and 7.552 mm at m=4.
-                    Atext = Atext & Format((2 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & LengthUnit
+                    Atext = Atext & Format((2 * PGParms.mn_Module * LengthFactor), "0.###").PadLeft(10) & LengthUnit
                     PrintLine(PrintFileNr, Atext)
                     Atext = "Whole Depth   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
-                    Atext = Atext & Format((2.188 * PGParms.mn_Module + 0.0508) * DimRad, "0.###").PadLeft(10) & LengthUnit
+                    Atext = Atext & Format((2.188 * PGParms.mn_Module + 0.0508) * LengthFactor, "0.###").PadLeft(10) & LengthUnit
                     PrintLine(PrintFileNr, Atext)
                 Case 4
                     Atext = "Working Depth    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
-                    Atext = Atext & Format((1.7 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & LengthUnit
+                    Atext = Atext & Format((1.7 * PGParms.mn_Module * LengthFactor), "0.###").PadLeft(10) & LengthUnit
                     PrintLine(PrintFileNr, Atext)
                     Atext = "Whole Depth   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
 
-                    Atext = Atext & Format((1.888 * PGParms.mn_Module * DimRad), "0.###").PadLeft(10) & LengthUnit
+                    Atext = Atext & Format((1.888 * PGParms.mn_Module * LengthFactor), "0.###").PadLeft(10) & LengthUnit
                     PrintLine(PrintFileNr, Atext)
 
             End Select
@@ -883,20 +883,20 @@ Partial Public Class frmGearLife
                 ' 30° helix gives 46.19 mm. The operating value is added when it differs by more
                 ' than 0.001 mm.
                 RefPitchDia = PGParms.Z1 * PGParms.mn_Module / Cos(PGParms.beta * (PI / 180)) : Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(RefPitchDia * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                Atext = Atext & Format(RefPitchDia * LengthFactor, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.dw1 - RefPitchDia) > 0.001 Then
                     Atext = "Pinion Pitch Diameter - Operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                    Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                    Atext = Atext & Format(PGParms.dw1 * LengthFactor, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 End If
                 Atext = "Circular Pitch   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(PI * PGParms.mn_Module * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                Atext = Atext & Format(PI * PGParms.mn_Module * LengthFactor, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
             Else
                 Atext = "Pinion Pitch Diameter  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(PGParms.dw1 * DimRad, "0.###").PadLeft(10) & LengthUnit
+                Atext = Atext & Format(PGParms.dw1 * LengthFactor, "0.###").PadLeft(10) & LengthUnit
                 PrintLine(PrintFileNr, Atext)
                 Atext = "Gear Pitch Diameter    .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 ' The gear pitch diameter is the pinion value scaled by Z2/Z1.
-                Atext = Atext & Format(PGParms.dw1 * (Abs(PGParms.Z2) / Abs(PGParms.Z1)) * DimRad, "0.###").PadLeft(10) & LengthUnit
+                Atext = Atext & Format(PGParms.dw1 * (Abs(PGParms.Z2) / Abs(PGParms.Z1)) * LengthFactor, "0.###").PadLeft(10) & LengthUnit
                 PrintLine(PrintFileNr, Atext)
                 Atext = "Pinion Pitch Angle  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
                 Atext = Atext & Format((PitchAngle(0) * (180 / PI)), "0.##").PadLeft(10) & " deg" : PrintLine(PrintFileNr, Atext)
@@ -906,19 +906,19 @@ Partial Public Class frmGearLife
 
             If Cylindrical Then
                 Atext = "Center Distance - Standard   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                Atext = Atext & Format(Abs(PGParms.a_std) * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                Atext = Atext & Format(Abs(PGParms.a_std) * LengthFactor, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 If Abs(PGParms.a_std - PGParms.a) > 0.001 Then
                     Atext = "Center Distance - Operating  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-                    Atext = Atext & Format(Abs(PGParms.a) * DimRad, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                    Atext = Atext & Format(Abs(PGParms.a) * LengthFactor, "0.###").PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                 End If
             End If
 
             Atext = "Cutter tip radius - Pinion   .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-            Atext = Atext & Format((PGParms.CutterTipRadius1 * DimRad), "0.00#").PadLeft(10) & LengthUnit
+            Atext = Atext & Format((PGParms.CutterTipRadius1 * LengthFactor), "0.00#").PadLeft(10) & LengthUnit
             PrintLine(PrintFileNr, Atext)
 
             Atext = "Cutter tip radius - Gear  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
-            Atext = Atext & Format((PGParms.CutterTipRadius2 * DimRad), "0.00#").PadLeft(10) & LengthUnit
+            Atext = Atext & Format((PGParms.CutterTipRadius2 * LengthFactor), "0.00#").PadLeft(10) & LengthUnit
             PrintLine(PrintFileNr, Atext)
 
             Atext = "Reference Power  .  .  .  .  .  .  .  .  .  .  .  .  .  .".Substring(0, 45)
@@ -1135,7 +1135,7 @@ Partial Public Class frmGearLife
                     PrintLine(PrintFileNr, Atext)
                     Atext = "Quality".PadRight(45) & cmbQuality.Text.PadLeft(10)
                     PrintLine(PrintFileNr, Atext)
-                    Atext = "b  - Face Width".PadRight(45) & (Format(PGParms.b * DimRad, "0.###")).PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                    Atext = "b  - Face Width".PadRight(45) & (Format(PGParms.b * LengthFactor, "0.###")).PadLeft(10) & LengthUnit : PrintLine(PrintFileNr, Atext)
                     Atext = "z1 - Pinion Teeth".PadRight(45) & Format(PGParms.Z1, "0").PadLeft(10)
                     PrintLine(PrintFileNr, Atext)
                     If rbRack.Checked Then
@@ -1264,7 +1264,7 @@ Partial Public Class frmGearLife
                         Atext = "Normal Diametral Pitch".PadRight(47) & (Format(25.4 / PGParms.mn_Module, "0.###")).PadLeft(7)
                     End If
                     PrintLine(PrintFileNr, Atext)
-                    Atext = "de1 (d) - Pinion outer pitch diameter".PadRight(47) & (Format(PGParms.dw1 * DimRad, "0.###")).PadLeft(7) & LengthUnit : PrintLine(PrintFileNr, Atext)
+                    Atext = "de1 (d) - Pinion outer pitch diameter".PadRight(47) & (Format(PGParms.dw1 * LengthFactor, "0.###")).PadLeft(7) & LengthUnit : PrintLine(PrintFileNr, Atext)
                     Atext = "KA (Ko) - Overload Factor 7".PadRight(47) & (Format(Testfactors.Ko, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "KHbeta (Km) - Load distribution factor 12".PadRight(47) & (Format(Testfactors.KHBeta, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)
                     Atext = "Ktheta (Kt) - Temperature factor 18".PadRight(47) & (Format(Testfactors.YTheta, "0.###")).PadLeft(7) : PrintLine(PrintFileNr, Atext)

@@ -13,7 +13,7 @@ Partial Public Class frmGearLife
     Private Sub frmGearLife_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblVersionAnalysis.Text = "Version 2016-04-28"
         Dim RegKey As RegistryKey
-        Dim DataFile As String
+        Dim DataFolder As String
         Dim DataFileNumberOfMaterials As Integer
         ' GetValue returns -1 when "NrMaterialsInFile" is absent. With -1 the material loop below
         ' adds no entries.
@@ -45,9 +45,9 @@ Partial Public Class frmGearLife
         txtDPStub.Visible = False
         lblSlash.Visible = False
 
-        DataFile = ProjectParameters.DataFile & "Analysis"
-        SaveFileDialog1.InitialDirectory = DataFile
-        OpenFileDialog1.InitialDirectory = DataFile
+        DataFolder = ProjectParameters.DataFolder & "Analysis"
+        SaveFileDialog1.InitialDirectory = DataFolder
+        OpenFileDialog1.InitialDirectory = DataFolder
         ' The upper bound is inclusive, so NrOfMaterials is the highest index and NrOfMaterials +
         ' 1 entries are added. Combo index j matches MaterialData(j), and saved files store this
         ' index, so the list order must not change.
@@ -182,13 +182,13 @@ Partial Public Class frmGearLife
         Else
             ' This is normal start-up. A missing folder, a missing file or a wrong marker leaves
             ' the defaults in place without any message.
-            If Not My.Computer.FileSystem.DirectoryExists(DataFile) Then
+            If Not My.Computer.FileSystem.DirectoryExists(DataFolder) Then
                 Exit Sub
             End If
-            OpenFileDialog1.InitialDirectory = DataFile
+            OpenFileDialog1.InitialDirectory = DataFolder
             fileinputnumber =
                 FreeFile()
-            fileDataName = ProjectParameters.DataFile & SaveForNext
+            fileDataName = ProjectParameters.DataFolder & SaveForNext
             Try
                 FileOpen(fileinputnumber, fileDataName, OpenMode.Input, OpenAccess.Read)
             Catch ex As Exception

@@ -505,9 +505,9 @@ Partial Public Class frmGearLife
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnCancel.Click
-        ' Cancel still saves. It rebuilds the path from DataFile and SaveForNext and writes all
+        ' Cancel still saves. It rebuilds the path from DataFolder and SaveForNext and writes all
         ' inputs before closing, so cancelling does not discard entries.
-        fileDataName = ProjectParameters.DataFile + SaveForNext
+        fileDataName = ProjectParameters.DataFolder + SaveForNext
         SaveData(fileDataName)
         Me.Close()
     End Sub

@@ -22,12 +22,12 @@ Public Class DimensionsTests
 
     ''' <summary>Recalculates the saved screen as "/R ...\Dimension\Input\Name" does; returns the Output file.</summary>
     Private Shared Function Rerun(Name As String) As String
-        Dim Folder As String = ProjectParameters.DataFile & "Dimension" & Sep
+        Dim Folder As String = ProjectParameters.DataFolder & "Dimension" & Sep
         Directory.CreateDirectory(Folder & "Input")
         Directory.CreateDirectory(Folder & "Output")
-        File.Copy(ProjectParameters.DataFile & "LastDimensionRun.txt", Folder & "Input" & Sep & Name)
+        File.Copy(ProjectParameters.DataFolder & "LastDimensionRun.txt", Folder & "Input" & Sep & Name)
         ProjectParameters.RegressionTest = True
-        ProjectParameters.RegressionFileDataInput = ProjectParameters.DataFile & "Dimension\Input\" & Name
+        ProjectParameters.RegressionFileDataInput = ProjectParameters.DataFolder & "Dimension\Input\" & Name
         Try
             Call New frmGearDimensions().Show()
         Finally

@@ -17,10 +17,10 @@ Public Class GearDesignTests
         Form.txtLife.Text = "10000"
         Setup(Form)
         Form.cmdCancel.PerformClick()
-        Directory.CreateDirectory(DataFile & "Input")
-        Directory.CreateDirectory(DataFile & "Output")
-        Dim InputFile As String = Path.Combine(DataFile & "Input", "design.txt")
-        File.Copy(DataFile & "LastDesignRun.txt", InputFile, True)
+        Directory.CreateDirectory(DataFolder & "Input")
+        Directory.CreateDirectory(DataFolder & "Output")
+        Dim InputFile As String = Path.Combine(DataFolder & "Input", "design.txt")
+        File.Copy(DataFolder & "LastDesignRun.txt", InputFile, True)
         Return InputFile
     End Function
 
@@ -49,7 +49,7 @@ Public Class GearDesignTests
         Assert.Equal({8.504, 216.0}, Values(Report, "Gear Pitch Diameter"))
         Assert.Equal({5.669, 144.0}, Values(Report, "Center Distance - Standard"))
         ' A saved design whose Standard safety factor box is empty is sized with 1.0 all the same.
-        Dim InputFile As String = Path.Combine(DataFile & "Input", "design.txt")
+        Dim InputFile As String = Path.Combine(DataFolder & "Input", "design.txt")
         File.WriteAllText(InputFile, File.ReadAllText(InputFile).Replace("""1.00""", """"""))
         Report = Regression(InputFile)
         Assert.Equal({1.0, 48.0}, {Values(Report, "Safety Factor")(0), Values(Report, "Number of teeth - Pinion")(0)})

@@ -230,7 +230,7 @@ Public Class GearLifeTests
     End Sub
 
     ''' <summary>
-    ''' The file Gear Design's Transfer writes as DataFile &amp; "LastAnalysisRun.txt" (its layout:
+    ''' The file Gear Design's Transfer writes as DataFolder &amp; "LastAnalysisRun.txt" (its layout:
     ''' sizing by module/DP, standard tip radii, lives halving from the design life).
     ''' </summary>
     <Fact>

@@ -5,9 +5,9 @@
 Public Class SampleTests
     ''' <summary>Runs a window on a copy of a shipped sample; returns the Output file it wrote.</summary>
     Private Function RunSample(Sample As String, Open As Action) As String
-        Directory.CreateDirectory(DataFile & "Input")
-        Directory.CreateDirectory(DataFile & "Output")
-        Dim InputFile As String = Path.Combine(DataFile & "Input", Sample)
+        Directory.CreateDirectory(DataFolder & "Input")
+        Directory.CreateDirectory(DataFolder & "Output")
+        Dim InputFile As String = Path.Combine(DataFolder & "Input", Sample)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Sample Input", Sample), InputFile, True)
         Return Regression(InputFile, Open)
     End Function

@@ -7,10 +7,10 @@
 ''' </summary>
 Module TestFolders
     Function StartInNewFolder() As String
-        ProjectParameters.DataFile = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
-        ProjectParameters.TempPrintFile = ProjectParameters.DataFile & "Temp" & Path.DirectorySeparatorChar & "PrintTemp"
+        ProjectParameters.DataFolder = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName()) & Path.DirectorySeparatorChar
+        ProjectParameters.TempPrintFile = ProjectParameters.DataFolder & "Temp" & Path.DirectorySeparatorChar & "PrintTemp"
         StartUp()
-        Return ProjectParameters.DataFile
+        Return ProjectParameters.DataFolder
     End Function
 
     ''' <summary>
